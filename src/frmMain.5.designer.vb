@@ -1,0 +1,64 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents rtbH20 As System.Windows.Forms.RichTextBox
+    Friend WithEvents rtbD2018 As System.Windows.Forms.RichTextBox
+    Friend WithEvents rtbH2018 As System.Windows.Forms.RichTextBox
+    Friend WithEvents cmdComputeBuffer As System.Windows.Forms.Button
+
+    Friend WithEvents grdSolutesAdded As System.Windows.Forms.DataGridView
+    Friend WithEvents grdSolutesAvailable As System.Windows.Forms.DataGridView
+    Public WithEvents Label10 As System.Windows.Forms.Label
+    Public WithEvents Label11 As System.Windows.Forms.Label
+    Public WithEvents _lbl2_0 As System.Windows.Forms.Label
+    Public WithEvents _lbl2_1 As System.Windows.Forms.Label
+    Public WithEvents Label12 As System.Windows.Forms.Label
+    Public WithEvents txtSearch As System.Windows.Forms.TextBox
+    Public WithEvents cmdRemoveSolute As System.Windows.Forms.Button
+    Public WithEvents cmdAddSolute As System.Windows.Forms.Button
+    Public WithEvents _fraComputeChoices_0 As System.Windows.Forms.GroupBox
+    Public WithEvents lblDensity As System.Windows.Forms.Label
+    Public WithEvents lblViscosity As System.Windows.Forms.Label
+    Public WithEvents lblRefractive As System.Windows.Forms.Label
+    Public WithEvents chkUseViscosity As System.Windows.Forms.CheckBox
+    Public WithEvents chkUseDensity As System.Windows.Forms.CheckBox
+    Public WithEvents chkUseRefractive As System.Windows.Forms.CheckBox
+    Friend WithEvents chkHeavy As System.Windows.Forms.CheckBox
+    Friend WithEvents txtNewBufpH As FloatBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents lblHeavy As System.Windows.Forms.Label
+    Friend WithEvents lblHeavy2 As System.Windows.Forms.Label
+    Public WithEvents Label27 As System.Windows.Forms.Label
+    Public WithEvents Label25 As System.Windows.Forms.Label
+    Public WithEvents txtFringes As FloatBox
+    Public WithEvents Label9 As System.Windows.Forms.Label
+    Public WithEvents Label32 As System.Windows.Forms.Label
+    Public WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents ReSize1 As LarcomAndYoung.Windows.Forms.ReSize
+    Friend WithEvents rtbReport As MyRichTextBox
+    Friend WithEvents PrintDialog1 As PrintDialog
+    Friend WithEvents PrintDocument1 As Printing.PrintDocument
+    Public WithEvents cmdCopyReport As System.Windows.Forms.Button
+    Friend WithEvents Label33 As System.Windows.Forms.Label
+    Public WithEvents grpDiffExpType As System.Windows.Forms.GroupBox
+    Public WithEvents optMeasuredD As System.Windows.Forms.RadioButton
+    Public WithEvents optMeasuredRstokes As System.Windows.Forms.RadioButton
+    Public WithEvents txtMWfromSD As FloatBox
+    Public WithEvents lblMWfromSD As System.Windows.Forms.Label
+    Friend WithEvents chkEvalKD As MyToggleButton
+    Public WithEvents txtVelKD As FloatBox
+    Public WithEvents lblVelKD As System.Windows.Forms.Label
+    Friend WithEvents rtbS20wLabelVel As System.Windows.Forms.RichTextBox
+    Friend WithEvents rtbD20wLabelVel As System.Windows.Forms.RichTextBox
+    Friend WithEvents rtbD20wLabelDiff As System.Windows.Forms.RichTextBox
+    Friend WithEvents mnuSaveSample As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSaveBuffer As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileNew As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuSaveVelExperiment As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSaveEqExperiment As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSaveDiffExperiment As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSaveResults As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuSaveDefaults As System.Windows.Forms.ToolStripMenuItem
+End Class
