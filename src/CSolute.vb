@@ -175,7 +175,7 @@ Friend Class CSolute
         Else
             ' Same polynomial without the f term, taken relative to 1 and scaled by
             ' WaterViscosity.
-            CalcViscosityIncrement = WaterViscosity * (mvarViscosityData.a - 1 + (mvarViscosityData.b * 0.001 * Math.Sqrt(mdblMolarity)) + _
+            CalcViscosityIncrement = Vis20Water * (mvarViscosityData.a - 1 + (mvarViscosityData.b * 0.001 * Math.Sqrt(mdblMolarity)) + _
                     (mvarViscosityData.c * 0.01 * mdblMolarity) + (mvarViscosityData.d * 0.001 * mdblMolarity * mdblMolarity) + _
                     (mvarViscosityData.e * 0.0001 * mdblMolarity * mdblMolarity * mdblMolarity))
             fMaxC = mvarViscosityData.MaxC

@@ -29,21 +29,12 @@ Module Database_module
     ''' These shared selections are read directly by class code. DiffExperimentClass.CalcMWfromSandD
     ''' uses CurrentVelExp and CurrentSample, so both must be set before it runs.
     ''' </summary>
-    Public CurrentSample As CSample
-    Public CurrentVelExp As CVelocityExperiment
-    Public CurrentExpt As ExperimentClass
-    Public CurrentEquilibriumExpt As CEquilibriumExperiment
+    Public CurrentEquilibriumExpt As EqExperimentClass
     Public CurrentDiffExpt As DiffExperimentClass
-    Public CurrentSedimentationCoefficientDistribution As CSedimentationCoefficientDistribution
-    Public CurrentBuffer As CBuffer
     Public CurrentSolute As CSolute
     Public CurrentDiffDilutionSeries As DilutionSeriesClass
     Public CurrentSedDilutionSeries As DilutionSeriesClass
-    Public CurrentTcExp As CTcExperiment
     Public AllBuffers As Collection
-    Public CurrentComposition As CComposition
-    Public CurrentDenaturant As DenaturantClass
-    Public CurrentCompositionSolute As CCompositionSolute
 
     ''' <summary>
     ''' VB names are case-insensitive, so inside CBuffer its own constants concprecision and
@@ -58,7 +49,6 @@ Module Database_module
     ''' DefaultDiffTemp, DefaultkD and DefaultVisc are copied into each new DiffExperimentClass.
     ''' Later changes here do not reach objects already built.
     ''' </summary>
-    Public DefaultDiffTemp As Double '''' default temp in C for diffusion experiments
     Public DefaultVbar20 As Double '''' default vbar20w for protein samples, etc.
     Public DefaultCp20w As Double '''' default Cp20w for protein samples, etc.
     Public DefaultCp As Double '''' default Cp20w for protein samples, etc.
@@ -67,16 +57,11 @@ Module Database_module
     ''' The CBuffer and DiffExperimentClass constructors read DefaultVisc, not DefaultViscosity.
     ''' </summary>
     Public DefaultViscosity As Double '''' default viscosity to be used
-    Public DefaultVisc As Double
     Public DefaultVbar220w As Double '''' temporary variable
     ''' <summary>
     ''' DefaultRho, DefaultRI, DefaultRIWavelength and DefaultVisc seed each new CBuffer. If they
     ''' are not loaded first, a buffer starts with zeros.
     ''' </summary>
-    Public DefaultRho As Double '''' default density to be used
-    Public DefaultRI As Double '''' default RI to be used
-    Public DefaultRIWavelength As Double '''' default RI to be used
-    Public DefaultkD As Double '''' kD for diffusion, expts
     Public DefaultF As Double
     Public DefaultRhoT As Double '''' default density temperature to be used
     Public DefaultViscT As Double '''' default viscosity temp, C

@@ -55,6 +55,9 @@ Friend Module Globals_Renamed
     Public Const VBarTeller As Double = 0.7654
     Public Const R As Double = 8.314461815324E+12
     Public Const NA As Double = 6.02214076E+23
+    Public Const RGas As Double = 83144626.1815324 'gas constant in erg/(mol K)
+    Public Const DegKelvin As Double = 273.15 'add to a temperature in degrees C to get K
+    Public Const BPConst As Double = 900 '(60/2)^2: omega^2 = (pi*RPM)^2/BPConst in rad^2/s^2
     Public Const Boltzmann As Double = 1.380649E-23
     Public Const PI As Double = 3.1415926536
     Public Const s20wk As Double = 0.009

@@ -22,11 +22,11 @@ Partial Class frmMain
             Shape = txtFhydOverFo.Value
         End If
         Select Case CurrentResults.ShapeChoice
-            Case CResult.rsltShapeChoice.rsltFrom_b_over_a, CResult.rsltShapeChoice.rsltFrom_Theo_b_over_a
+            Case CResult.rsltShapeChoice.rsltProlate, CResult.rsltShapeChoice.rsltOblate
                 ' For the b/a choices the boxes hold full lengths 2a and 2b, so they are halved to
                 ' semi-axes. A 2a of 10 becomes 5.
                 GraphSampleShape(txt2a.Value / 2, txt2b.Value / 2, Shape)
-            Case CResult.rsltShapeChoice.rsltFrom_Dr_b_over_a, CResult.rsltShapeChoice.rsltFrom_Dr_Theo_b_over_a
+            Case CResult.rsltShapeChoice.rsltRod, CResult.rsltShapeChoice.rsltDisk
                 GraphSampleShape(txt2a.Value, txt2b.Value, Shape)
             ' Other shape choices leave the chart as it is.
             Case Else

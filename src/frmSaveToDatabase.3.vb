@@ -173,7 +173,7 @@ Partial Public Class frmSaveToDatabase
 
                 '*** use the Dirty flag as a way to indicate that the set record still resides in the frmMain comboboxes and is not automatically
                 '*** created by the set+save subs
-                If VelExpToSave.EquilibriumExptID > 0 And SampleToSave.MWState = CSample.sampMWState.sampSedEq And EqExpToSave.EquilibriumDataState <> GlobalEqState.eqState.none And EqExpToSave.SampleID = SampleToSave.ID Then  'MODIFIED: 5/13/13: previously, not checked if equib. links to correct sample
+                If VelExpToSave.EquilibriumExptID > 0 And SampleToSave.MWState = CSample.sampMWState.sampSedEq And EqExpToSave.EquilibriumDataState <> EqExperimentClass.expEquilDataState.expUnknown And EqExpToSave.SampleID = SampleToSave.ID Then  'MODIFIED: 5/13/13: previously, not checked if equib. links to correct sample
                     ' The equilibrium link is applied only when several things hold. The sample's
                     ' MW state must be sedimentation equilibrium, the equilibrium data set must
                     ' not be empty, and that experiment must belong to the sample being saved.
@@ -185,7 +185,7 @@ Partial Public Class frmSaveToDatabase
 
                 ' This is the same rule for diffusion, which applies only under the s/D MW state
                 ' and only to a diffusion experiment on the same sample.
-                If VelExpToSave.DiffusionExptID > 0 And SampleToSave.MWState = CSample.sampMWState.sampSoverD And DiffExpToSave.D20wState <> GlobalD20wState.None And DiffExpToSave.SampleID = SampleToSave.ID Then 'not originally check sample ID here; added 5/13/13
+                If VelExpToSave.DiffusionExptID > 0 And SampleToSave.MWState = CSample.sampMWState.sampSoverD And DiffExpToSave.D20wState <> DiffExperimentClass.expD20wState.expUnknown And DiffExpToSave.SampleID = SampleToSave.ID Then 'not originally check sample ID here; added 5/13/13
                     chkLinkDiffExpt.Checked = True
                     Call SetDiffExptToID(VelExpToSave.DiffusionExptID, False)
                     SetLinkedDiffExptToID(VelExpToSave.DiffusionExptID)
@@ -288,7 +288,7 @@ Partial Public Class frmSaveToDatabase
                     SetLinkedSampleToID(EqExpToSave.SampleID)
                 End If
 
-                If EqExpToSave.DiffusionExptID > 0 And SampleToSave.MWState = CSample.sampMWState.sampSedEq And DiffExpToSave.D20wState <> GlobalD20wState.None And DiffExpToSave.SampleID = SampleToSave.ID Then 'sample check added 5/13/13; previously not checked
+                If EqExpToSave.DiffusionExptID > 0 And SampleToSave.MWState = CSample.sampMWState.sampSedEq And DiffExpToSave.D20wState <> DiffExperimentClass.expD20wState.expUnknown And DiffExpToSave.SampleID = SampleToSave.ID Then 'sample check added 5/13/13; previously not checked
                     chkLinkVelExpt.Checked = True
                     Call SetVelExptToID(EqExpToSave.VelocityExptID, False)
                     SetLinkedVelExptToID(EqExpToSave.VelocityExptID)
@@ -378,7 +378,7 @@ Partial Public Class frmSaveToDatabase
 
                 'equilibrium experiment link only applies if associated form is 
                 'open and data record in form has been set (i.e. valid ID
-                If DiffExpToSave.EquilibriumExptID > 0 And SampleToSave.MWState = CSample.sampMWState.sampSedEq And EqExpToSave.EquilibriumDataState <> GlobalEqState.eqState.none And EqExpToSave.SampleID = SampleToSave.ID Then  'MODIFIED: 5/13/13: previously, not checked if equib. links to correct sample
+                If DiffExpToSave.EquilibriumExptID > 0 And SampleToSave.MWState = CSample.sampMWState.sampSedEq And EqExpToSave.EquilibriumDataState <> EqExperimentClass.expEquilDataState.expUnknown And EqExpToSave.SampleID = SampleToSave.ID Then  'MODIFIED: 5/13/13: previously, not checked if equib. links to correct sample
                     chkLinkEqExpt.Checked = True
                     Call SetEqExptToID(DiffExpToSave.EquilibriumExptID, False)
                     SetLinkedEqExptToID(DiffExpToSave.EquilibriumExptID)
@@ -386,7 +386,7 @@ Partial Public Class frmSaveToDatabase
 
                 'velocity experiment link only applies if associated form is 
                 'open and data record in form has been set (i.e. valid ID
-                If DiffExpToSave.VelocityExptID > 0 And SampleToSave.MWState = CSample.sampMWState.sampSoverD And VelExpToSave.S20wState <> GlobalS20wState.None And VelExpToSave.SampleID = SampleToSave.ID Then  'MODIFIED: 5/13/13: previously, not checked if velocity expt links to correct sample
+                If DiffExpToSave.VelocityExptID > 0 And SampleToSave.MWState = CSample.sampMWState.sampSoverD And VelExpToSave.S20wState <> CVelocityExperiment.expS20wState.expUnknown And VelExpToSave.SampleID = SampleToSave.ID Then  'MODIFIED: 5/13/13: previously, not checked if velocity expt links to correct sample
                     chkLinkVelExpt.Checked = True
                     Call SetVelExptToID(DiffExpToSave.VelocityExptID, False)
                     SetLinkedVelExptToID(DiffExpToSave.VelocityExptID)
@@ -485,7 +485,7 @@ Partial Public Class frmSaveToDatabase
                 'MODIFIED: 5/13/13: should be assessing state of Equib data set, not combo box
                 '(earlier version made sure an entry was selected in combo box on main form)
                 'ADDED: 5/13/13 link only to equib experiment on same sample
-                If EqExpToSave.ID > 0 And SampleToSave.MWState = CSample.sampMWState.sampSedEq And EqExpToSave.EquilibriumDataState <> GlobalEqState.eqState.none And EqExpToSave.SampleID = SampleToSave.ID Then
+                If EqExpToSave.ID > 0 And SampleToSave.MWState = CSample.sampMWState.sampSedEq And EqExpToSave.EquilibriumDataState <> EqExperimentClass.expEquilDataState.expUnknown And EqExpToSave.SampleID = SampleToSave.ID Then
                     chkLinkEqExpt.Checked = True
                     SetEqExptToID(EqExpToSave.ID, False)
                     SetLinkedEqExptToID(EqExpToSave.ID)
@@ -495,7 +495,7 @@ Partial Public Class frmSaveToDatabase
                 'MODIFIED: 5/13/13: should be assessing state of Diff data set, not combo box
                 '(earlier version made sure an entry was selected in combo box on main form)
                 'ADDED: 5/13/13 link only to diffusion experiment data set on same sample
-                If DiffExpToSave.ID > 0 And SampleToSave.MWState = CSample.sampMWState.sampSoverD And DiffExpToSave.D20wState <> GlobalD20wState.None And DiffExpToSave.SampleID = SampleToSave.ID Then
+                If DiffExpToSave.ID > 0 And SampleToSave.MWState = CSample.sampMWState.sampSoverD And DiffExpToSave.D20wState <> DiffExperimentClass.expD20wState.expUnknown And DiffExpToSave.SampleID = SampleToSave.ID Then
                     chkLinkDiffExpt.Checked = True
                     SetDiffExptToID(DiffExpToSave.ID, False)
                     SetLinkedDiffExptToID(DiffExpToSave.ID)
@@ -504,7 +504,7 @@ Partial Public Class frmSaveToDatabase
                 'MODIFIED: 5/13/13: should be assessing state of velocity data set, not combo box
                 '(earlier version made sure an entry was selected in combo box on main form)
                 'ADDED: 5/13/13 link only to velocity experiment data set on same sample
-                If VelExpToSave.ID > 0 And SampleToSave.MWState = CSample.sampMWState.sampSoverD And VelExpToSave.S20wState <> GlobalS20wState.None And VelExpToSave.SampleID = SampleToSave.ID Then
+                If VelExpToSave.ID > 0 And SampleToSave.MWState = CSample.sampMWState.sampSoverD And VelExpToSave.S20wState <> CVelocityExperiment.expS20wState.expUnknown And VelExpToSave.SampleID = SampleToSave.ID Then
                     chkLinkVelExpt.Checked = True
                     SetVelExptToID(VelExpToSave.ID, False)
                     SetLinkedVelExptToID(VelExpToSave.ID)
