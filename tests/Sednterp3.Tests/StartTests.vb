@@ -1,0 +1,17 @@
+''' <summary>The program's start: the main form loads from the shipped database.</summary>
+Public Class StartTests
+    <Fact>
+    Public Sub MainWindowLoadsTheShippedDatabase()
+        Dim dbPath As String = TestDatabase.Make()
+        Sednterp_3.Settings.Default.DatabasePath = dbPath
+        Dim main As frmMain = Sednterp_3.My.MyProject.Forms.frmMain
+        main.Show() ' runs frmMain_Load; its splash closes itself
+        Assert.Equal("SEDNTERP - " & dbPath, main.Text)
+        Assert.Equal(21, main.grdAmino.Rows.Count)
+        Assert.Equal(4, main.grdConjugate.Rows.Count)
+        Assert.Equal({"Glycerol", "Guanidine hydrochloride", "KCl", "NaCl", "Sucrose", "Urea"}, SoluteNames)
+        Assert.Equal(0.73, DefaultVBar)
+        Assert.Equal(675.0, DefaultDnDcWavelength)
+        Assert.Equal(2, main.cmbDenaturants.Items.Count)
+    End Sub
+End Class
