@@ -45,7 +45,7 @@ Partial Friend Class frmMain
                 ' Results need a molar mass and at least one of s(20,w) or D(20,w). D(20,w) may
                 ' come from either the velocity or the diffusion experiment, so all three must be
                 ' unknown to block.
-                If (CurrentVelExp.S020wState = CVelocityExperiment.expS020wState.expUnknown And CurrentVelExp.D020wState = CVelocityExperiment.expD020wState.expUnknown And CurrentDiffExp.D020wState = CVelocityExperiment.expD020wState.expUnknown) Then
+                If (CurrentVelExp.S020wState = CVelocityExperiment.expS020wState.expUnknown And CurrentVelExp.S20wState = CVelocityExperiment.expS20wState.expUnknown And CurrentVelExp.D020wState = CVelocityExperiment.expD020wState.expUnknown And CurrentVelExp.D20wState = CVelocityExperiment.expD20wState.expUnknown And CurrentDiffExp.D020wState = CVelocityExperiment.expD020wState.expUnknown And CurrentDiffExp.D20wState = DiffExperimentClass.expD20wState.expUnknown) Then
                     MsgBox("Either an s(20,w) or D(20,w) value is needed before you can compute hydrodynamic results", MsgBoxStyle.Exclamation, TheProgram)
                     e.Cancel = True
                 End If

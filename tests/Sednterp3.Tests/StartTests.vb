@@ -2,11 +2,8 @@
 Public Class StartTests
     <Fact>
     Public Sub MainWindowLoadsTheShippedDatabase()
-        Dim dbPath As String = TestDatabase.Make()
-        Sednterp_3.Settings.Default.DatabasePath = dbPath
-        Dim main As frmMain = Sednterp_3.My.MyProject.Forms.frmMain
-        main.Show() ' runs frmMain_Load; its splash closes itself
-        Assert.Equal("SEDNTERP - " & dbPath, main.Text)
+        Dim main As frmMain = MainWindow.Loaded()
+        Assert.Equal("SEDNTERP - " & MainWindow.DatabasePath, main.Text)
         Assert.Equal(21, main.grdAmino.Rows.Count)
         Assert.Equal(4, main.grdConjugate.Rows.Count)
         Assert.Equal({"Glycerol", "Guanidine hydrochloride", "KCl", "NaCl", "Sucrose", "Urea"}, SoluteNames)
