@@ -129,7 +129,7 @@ Partial Module Database_module
         Dim id As Long
 
         FillIdSequenceTable()
-        id = GetHighestID("VelocExperiment") + 1
+        id = GetHighestID("Results") + 1
         SaveResult(0) = id
         SaveResult(1) = rslt.ResultsName
         SaveResult(2) = rslt.Rin

@@ -41,6 +41,18 @@ Module MainWindow
         Return said
     End Function
 
+    ''' <summary>Raises a control's event as the user's action would: OnClick, OnLeave, OnValidated...</summary>
+    Sub Raise(c As Control, name As String)
+        c.GetType().GetMethod("On" & name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic, Nothing, {GetType(EventArgs)}, Nothing).Invoke(c, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Types text into a number box and leaves it, as the user does.</summary>
+    Sub Type(box As FloatBox, text As String)
+        box.Text = text
+        Raise(box, "Leave")
+        Raise(box, "Validated")
+    End Sub
+
     ''' <summary>Mono's message box keeps its text in a field, not in a label.</summary>
     Private Function StringFields(f As Form) As IEnumerable(Of String)
         Return f.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).

@@ -1,54 +1,160 @@
 ''' <summary>The Results tab, entered as the user enters it, with CResult as the form joins them.</summary>
 Public Class ResultsTests
 
-    ''' <summary>A 66 kDa protein, vbar 0.733, s20,w 4.4 S, with the vbar method.</summary>
-    Private Shared Function Prepare() As frmMain
+    Private Const NA As Double = 6.02214076E+23
+
+    ''' <summary>A 66 kDa protein, vbar 0.733, s20,w 4.4 S, the vbar method; the tab is then entered.</summary>
+    Private Shared Function Enter(Optional sstar As Double = 4.4E-13) As frmMain
         Dim main As frmMain = MainWindow.Loaded()
         main.tabMain.SelectedIndex = 0
         CurrentSample.MW = 66000
         CurrentSample.MWState = CSample.sampMWState.sampExact
         CurrentSample.VBar20 = 0.733
-        CurrentVelExp = New CVelocityExperiment With {.Sstar = 4.4E-13, .Temperature = 20, .Vbar = 0.733, .Rho = Rho20Water, .Viscosity = Vis20Water}
+        CurrentVelExp = New CVelocityExperiment With {.Sstar = sstar, .Temperature = 20, .Vbar = 0.733, .Rho = Rho20Water, .Viscosity = Vis20Water}
         CurrentVelExp.CalcS20w()
         CurrentResults.RState = CResult.rsltRState.rsltVbar
         CurrentResults.fState = CResult.rsltfState.rsltFrom_S
+        CurrentResults.Delta1State = CResult.rsltDelta1State.rsltDefault
+        CurrentResults.ShapeChoice = CResult.rsltShapeChoice.rsltProlate
         Return main
     End Function
 
-    <Fact>
-    Public Sub FrictionalRatioFromSedimentationCoefficient()
-        Dim main As frmMain = Prepare()
-        Assert.Empty(MainWindow.Answering(DialogResult.OK, Sub() main.tabMain.SelectedIndex = 3))
-        Assert.Equal(3, main.tabMain.SelectedIndex)
-        ' f = M (1 - vbar rho) / (NA s); f0 = 6 pi eta R0 with R0 = (3 M vbar / (4 pi NA))^(1/3).
-        Dim r0 As Double = (3 * 66000 * 0.733 / (4 * Math.PI * 6.02214076E+23)) ^ (1 / 3)
-        Dim f As Double = 66000 * (1 - 0.733 * Rho20Water) / (6.02214076E+23 * 4.4E-13)
-        Assert.Equal(f / (6 * Math.PI * Vis20Water * r0), main.txtFoverF0.Value, 2)
-        Assert.InRange(main.txtFoverF0.Value, 1.25, 1.4)
-    End Sub
+    Private Shared Function Go(main As frmMain) As List(Of String)
+        Return MainWindow.Answering(DialogResult.OK, Sub() main.tabMain.SelectedIndex = 3)
+    End Function
 
     <Fact>
-    Public Sub EntryNeedsMolarMassAndAnSOrDValue()
-        Dim main As frmMain = Prepare()
-        CurrentSample.MWState = CSample.sampMWState.sampUnknown
-        Dim said As List(Of String) = MainWindow.Answering(DialogResult.OK, Sub() main.tabMain.SelectedIndex = 3)
-        Assert.NotEqual(3, main.tabMain.SelectedIndex)
-        Assert.Contains(said, Function(s) s.Contains("molar mass must be known"))
-        ' s20,w known only uncorrected for concentration (ks unknown) is enough.
-        CurrentSample.MWState = CSample.sampMWState.sampExact
-        Assert.Equal(CVelocityExperiment.expS020wState.expUnknown, CurrentVelExp.S020wState)
-        Assert.Empty(MainWindow.Answering(DialogResult.OK, Sub() main.tabMain.SelectedIndex = 3))
+    Public Sub FrictionalRatioAndStokesRadiusFromSedimentation()
+        Dim main As frmMain = Enter()
+        Assert.Empty(Go(main))
         Assert.Equal(3, main.tabMain.SelectedIndex)
+        ' f = M (1 - vbar rho) / (NA s); f0 = 6 pi eta R0 with R0 = (3 M vbar / (4 pi NA))^(1/3).
+        Dim r0 As Double = (3 * 66000 * 0.733 / (4 * Math.PI * NA)) ^ (1 / 3)
+        Dim f As Double = 66000 * (1 - 0.733 * Rho20Water) / (NA * 4.4E-13)
+        Assert.Equal(r0, main.txtR0.Value, 12)
+        Assert.Equal(f / (6 * Math.PI * Vis20Water * r0), main.txtFoverF0.Value, 2)
+        Assert.InRange(main.txtFoverF0.Value, 1.25, 1.4)
+        Assert.Equal(f / (6 * Math.PI * Vis20Water), main.txtRstokesFromF.Value, 10)
+        Assert.True(main.chrtAxialRatio.Series(0).Points.Count > 10)
     End Sub
 
     <Fact>
     Public Sub FrictionalRatioBelowOneIsRefused()
-        Dim main As frmMain = Prepare()
         ' 10 S is too fast for a 66 kDa protein: f/f0 comes out below 1.
-        CurrentVelExp.Sstar = 1.0E-12
-        CurrentVelExp.CalcS20w()
-        Dim said As List(Of String) = MainWindow.Answering(DialogResult.OK, Sub() main.tabMain.SelectedIndex = 3)
+        Dim main As frmMain = Enter(1.0E-12)
+        Dim said As List(Of String) = Go(main)
         Assert.InRange(main.txtFoverF0.Value, 0.1, 0.99)
         Assert.Contains(said, Function(s) s.Contains("f/fo ratio is < 1"))
+    End Sub
+
+    <Fact>
+    Public Sub EntryNeedsMolarMassAndAnSOrDValue()
+        Dim main As frmMain = Enter()
+        CurrentSample.MWState = CSample.sampMWState.sampUnknown
+        Dim said As List(Of String) = Go(main)
+        Assert.NotEqual(3, main.tabMain.SelectedIndex)
+        Assert.Contains(said, Function(s) s.Contains("molar mass must be known"))
+        ' An s20,w not yet corrected for concentration (ks unknown) is enough.
+        CurrentSample.MWState = CSample.sampMWState.sampExact
+        Assert.Equal(CVelocityExperiment.expS020wState.expUnknown, CurrentVelExp.S020wState)
+        Assert.Empty(Go(main))
+        Assert.Equal(3, main.tabMain.SelectedIndex)
+    End Sub
+
+    <Fact>
+    Public Sub TellerMethodTypedRadiusAndFrictionFromD()
+        Dim main As frmMain = Enter()
+        Go(main)
+        main.chkTellerMethod.Checked = True
+        Assert.Equal(6.72E-09 * 66000 ^ (1 / 3), main.txtR0.Value, 12)
+        Assert.Equal(6 * Math.PI * Vis20Water * 6.72E-09 * 66000 ^ (1 / 3), main.txtF0.Value, 12)
+        ' A typed radius becomes the user's R0.
+        MainWindow.Type(main.txtR0, "3")
+        Assert.Equal(6 * Math.PI * Vis20Water * 3.0E-07, main.txtF0.Value, 12)
+        ' f from the diffusion experiment's D20,w: f = kT / D.
+        CurrentDiffExp.D20w = 6.0E-07
+        main.optCalcFromD.Checked = True
+        Assert.Equal(1.380649E-16 * 293.15 / 6.0E-07, main.txtF.Value, 10)
+        main.chkVbarMethod.Checked = True
+        main.optCalcFromS.Checked = True
+    End Sub
+
+    <Fact>
+    Public Sub HydrationChoices()
+        Dim main As frmMain = Enter()
+        Go(main)
+        main.cmbHydration.SelectedIndex = 1 ' default
+        Assert.Equal(DefaultDelta1, main.txtHydration.Value)
+        Dim fRatio As Double = main.txtFoverF0.Value
+        Assert.Equal(((0.733 + DefaultDelta1 / DefaultRhoBound) / 0.733) ^ (1 / 3), main.txtFhydOverFo.Value, 6)
+        Assert.Equal(fRatio / main.txtFhydOverFo.Value, main.txtPerrin.Value, 6)
+        main.cmbHydration.SelectedIndex = 0 ' unknown: all of f/f0 is hydration, the largest delta1
+        Assert.Equal((fRatio ^ 3 - 1) * 0.733 * DefaultRhoBound, main.txtHydration.Value, 6)
+        MainWindow.Type(main.txtHydration, "0.45")
+        Assert.Equal(CResult.rsltDelta1State.rsltExact, CurrentResults.Delta1State)
+        Assert.Equal(((0.733 + 0.45 / DefaultRhoBound) / 0.733) ^ (1 / 3), main.txtFhydOverFo.Value, 6)
+    End Sub
+
+    ''' <summary>
+    ''' Each shape: the axial ratio found from f/f0 with the default hydration, typed back in as the
+    ''' known ratio, gives that hydration again; the drawing keeps the lengths shown in 2a and 2b
+    ''' when it is redrawn on a resize.
+    ''' </summary>
+    <Theory>
+    <InlineData(0, 0.02)>
+    <InlineData(1, 0.02)>
+    <InlineData(2, 0.001)>
+    <InlineData(3, 0.001)>
+    Public Sub EachShapeAxialRatioFromFrictionAndBack(shape As Integer, tolerance As Double)
+        Dim main As frmMain = Enter()
+        Go(main)
+        main.cmbHydration.SelectedIndex = 1
+        Dim options As RadioButton() = {main.optProlate, main.optOblate, main.optRod, main.optDisk}
+        Dim said As List(Of String) = MainWindow.Answering(DialogResult.OK, Sub() options(shape).Checked = True)
+        Assert.Empty(said)
+        Assert.Equal(shape, CInt(CurrentResults.ShapeChoice))
+        Dim ratio As Double = main.txtAoverB.Value
+        Assert.True(ratio > 1)
+        Assert.True(main.txt2a.Value > main.txt2b.Value)
+        Dim title As String = main.chrtShape.Titles(1).Text
+        main.chrtShape.Width += 20
+        Assert.Equal(title, main.chrtShape.Titles(1).Text)
+        ' Typed back as the known axial ratio, the ratio gives the default hydration again.
+        CurrentResults.AoverBIn = ratio
+        said = MainWindow.Answering(DialogResult.OK, Sub() main.cmbHydration.SelectedIndex = 4 + shape)
+        Assert.Empty(said)
+        Assert.Equal(DefaultDelta1, main.txtHydration.Value, tolerance)
+        main.optProlate.Checked = True
+        main.cmbHydration.SelectedIndex = 1
+    End Sub
+
+    <Fact>
+    Public Sub ShapeChartEnlargesOnClickAndReturns()
+        Dim main As frmMain = Enter()
+        Go(main)
+        Dim normal As Drawing.Size = main.chrtShape.Size
+        MainWindow.Raise(main.chrtShape, "Click")
+        Assert.Equal(main.chrtShape.Parent.Width, main.chrtShape.Width)
+        MainWindow.Raise(main.chrtShape, "Click")
+        Assert.Equal(normal, main.chrtShape.Size)
+    End Sub
+
+    <Fact>
+    Public Sub StoredResultFillsTheTab()
+        Dim main As frmMain = Enter()
+        Go(main)
+        main.cmbHydration.SelectedIndex = 2
+        MainWindow.Type(main.txtHydration, "0.4")
+        CurrentResults.ResultsName = "Stored result"
+        Dim id As Long = SaveResultRecord(CurrentResults)
+        Assert.Equal(id, CurrentResults.ID)
+        FillResultList()
+        main.tabMain.SelectedIndex = 0
+        CurrentResults = New CResult
+        Dim index As Integer = Array.IndexOf(ResultListIds, id)
+        MainWindow.Answering(DialogResult.OK, Sub() main.cmbResultName.SelectedIndex = index)
+        Assert.Equal(id, CurrentResults.ID)
+        Assert.Equal(CResult.rsltDelta1State.rsltExact, CurrentResults.Delta1State)
+        Assert.Equal(0.4, main.txtHydration.Value, 6)
     End Sub
 End Class
