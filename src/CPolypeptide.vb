@@ -58,11 +58,11 @@ Friend Class CPolypeptide
     Overloads Function CalcCharge(Optional ByVal fpH As Double = 7) As Double
         Dim fChainCharge As Double
         If mblnTitrateCarboxy = True Then
-            fChainCharge = 1 / (1 + 10 ^ (fpH - mdblpKCarboxy))
+            fChainCharge = -(1 - 1 / (1 + 10 ^ (fpH - mdblpKCarboxy)))
             CalcCharge = CalcCharge + NChains * fChainCharge
         End If
         If mblnTitrateAmino = True Then
-            fChainCharge = -(1 - 1 / (1 + 10 ^ (fpH - mdblpKAmino)))
+            fChainCharge = 1 / (1 + 10 ^ (fpH - mdblpKAmino))
             CalcCharge = CalcCharge + NChains * fChainCharge
         End If
         CalcCharge = CalcCharge + MyBase.CalcCharge(fpH)

@@ -261,6 +261,7 @@ Partial Module Database_module
         Dim i As Long
         Dim linecount As Long
         count = 0
+        frmMain.cmbDenaturants.Items.Clear()
         For i = 0 To DenaturantsTable.Rows.Count - 1
             ' Both passes use the same Active test in the same row order, so DenaturantListIds
             ' stays parallel to the combobox items. With no active rows, count is 0 and the ReDim

@@ -114,6 +114,7 @@ Partial Module Database_module
             samp.UseDenaturant = 0
         Else
             samp.UseDenaturant = SampleTable.Rows(rowCnt)("UseDenaturant")
+            LoadDenaturantByID(samp.UseDenaturant, Nothing)
         End If
 
         ' NumChains, AddCovolume and AddTerminii have no NULL fallback, unlike the neighbouring

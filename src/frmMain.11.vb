@@ -618,7 +618,6 @@ Partial Friend Class frmMain
             Handles txtHydr.Validated
         CurrentSample.Delta1 = txtHydr.Value
         CurrentSample.Delta1State = CSample.sampDelta1State.sampExact
-        CurrentSample.Delta1State = CSample.sampDelta1State.sampDefault
         ' The hydration value is also copied into the current results.
         CurrentResults.Delta1In = txtHydr.Value
         CurrentResults.Delta1State = CResult.rsltDelta1State.rsltDefault

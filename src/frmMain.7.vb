@@ -238,6 +238,7 @@ Partial Friend Class frmMain
         ' The composition is rebuilt from scratch, so residues absent from the new sequence do not
         ' carry over.
         WorkingSample.Polypeptide.Clear()
+        ReDim AminoMoles(Amino3LetterCodeView.Count - 1)
         For FoundCount = 0 To grdAmino.Rows.Count - 1
             If CDbl(CvDbl(grdAmino.Rows(FoundCount).Cells(2).FormattedValue)) > 0 Then
                 If opt1LetterCodes.Checked Then
@@ -286,7 +287,7 @@ Partial Friend Class frmMain
         Dim pt As Integer
         WorkingSample.CalcExtinctions()
         Dim Spectrum As Double(,) = WorkingSample.Extinctions
-        chrtTitration.Series(0).Points.Clear()
+        chrtAbsSpectrum.Series(0).Points.Clear()
         ' A spectrum with only one column has no absorbance values, so nothing is plotted.
         If UBound(Spectrum, 2) = 0 Then Exit Sub
         chrtAbsSpectrum.Series(0).Points.Clear()

@@ -343,11 +343,11 @@ Partial Friend Class frmMain
         Else chkPeptideNMer.Checked = False
         txtPeptideNMer.Text = CurrentSample.NMer.ToString
         txtChainNumber.Text = CurrentSample.Polypeptide.NChains.ToString
-        ' UseDenaturant 0 means none. Otherwise it is a 1-based position in cmbDenaturants, so 2
-        ' selects index 1.
+        ' UseDenaturant 0 means none. Otherwise it is the denaturant's database id, whose position
+        ' in cmbDenaturants DenaturantListIds gives.
         If CurrentSample.UseDenaturant > 0 Then
             chkDenature.Checked = True
-            cmbDenaturants.SelectedIndex = CurrentSample.UseDenaturant - 1
+            cmbDenaturants.SelectedIndex = Array.IndexOf(DenaturantListIds, CLng(CurrentSample.UseDenaturant))
         Else
             chkDenature.Checked = False
         End If

@@ -500,7 +500,6 @@ Partial Friend Class frmMain
     Private Sub cmdHydrKnown_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkHydrKnown.Click
 
         CurrentSample.Delta1State = CSample.sampDelta1State.sampExact
-        CurrentSample.Delta1State = CSample.sampDelta1State.sampDefault
         CurrentResults.Delta1State = CResult.rsltDelta1State.rsltExact
         ShowDelta1State(CSample.sampDelta1State.sampExact)
         Me.txtHydr.Focus()
@@ -512,7 +511,6 @@ Partial Friend Class frmMain
 
         'this sample's Hydration is Not known - but, use defatuls
         CurrentSample.Delta1State = CSample.sampDelta1State.sampUnknown
-        CurrentSample.Delta1State = CSample.sampDelta1State.sampDefault
         CurrentResults.Delta1State = CResult.rsltDelta1State.rsltUnknown
         ShowDelta1State(CSample.sampDelta1State.sampUnknown)
         ' An unknown hydration is shown as zero.
@@ -525,7 +523,6 @@ Partial Friend Class frmMain
     Private Sub cmdHydrFromComp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkHydrFromComp.Click
 
         CurrentSample.Delta1State = CSample.sampDelta1State.sampComposition
-        CurrentSample.Delta1State = CSample.sampDelta1State.sampDefault
         CurrentResults.Delta1State = CResult.rsltDelta1State.rsltComposition
         SetupCompositionPanel()
         Me.pnlSampleComposition.BringToFront()

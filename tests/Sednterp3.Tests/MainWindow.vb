@@ -18,16 +18,22 @@ Module MainWindow
 
     ''' <summary>
     ''' Runs the action; each modal box it opens is answered with the given result. Returns the texts
-    ''' of the boxes' labels, so a test can check what the program told the user.
+    ''' of the boxes, so a test can check what the program told the user.
     ''' </summary>
     Function Answering(result As DialogResult, action As Action) As List(Of String)
+        Return Answering(Sub(f) f.DialogResult = result, action)
+    End Function
+
+    ''' <summary>Runs the action; each modal form it opens is handed once to respond.</summary>
+    Function Answering(respond As Action(Of Form), action As Action) As List(Of String)
         Dim said As New List(Of String)
+        Dim seen As New HashSet(Of Form)
         Dim t As New Timer With {.Interval = 50}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If f.Modal AndAlso Not TypeOf f Is frmSplash Then
+                                   If f.Modal AndAlso f.Visible AndAlso Not TypeOf f Is frmSplash AndAlso seen.Add(f) Then
                                        said.Add(String.Join(" ", AllText(f).Concat(StringFields(f))))
-                                       f.DialogResult = result
+                                       respond(f)
                                    End If
                                Next
                            End Sub

@@ -1,0 +1,171 @@
+''' <summary>The Sample tab and its composition panel, through the main form's own handlers.</summary>
+Public Class SampleTests
+
+    ' Shipped residue values (src/sednterp3.sql).
+    Private Const GlyMr As Double = 57.0519, AlaMr As Double = 71.0788, Water As Double = 18.0153
+
+    ''' <summary>A new data entry form, as File > New gives it.</summary>
+    Private Shared Function Fresh() As frmMain
+        Dim main As frmMain = MainWindow.Loaded()
+        main.tabMain.SelectedIndex = 0
+        main.mnuFileNew.PerformClick()
+        Return main
+    End Function
+
+    ''' <summary>Opens the composition panel and enters a sequence through the sequence dialog.</summary>
+    Private Shared Function Compose(sequence As String, Optional respond As Action(Of Form) = Nothing) As frmMain
+        Dim main As frmMain = Fresh()
+        MainWindow.Raise(main.chkMWfromComp, "Click")
+        MainWindow.Answering(Sub(f)
+                                 If TypeOf f Is frmSeq Then
+                                     DirectCast(f, frmSeq).txtSeq.Text = sequence & vbCrLf
+                                     DirectCast(f, frmSeq).cmdOk.PerformClick()
+                                 ElseIf respond IsNot Nothing Then
+                                     respond(f)
+                                 End If
+                             End Sub, Sub() main.cmdPeptideEdit.PerformClick())
+        Return main
+    End Function
+
+    Private Shared Function Moles(main As frmMain, nameThree As String) As String
+        For Each row As DataGridViewRow In main.grdAmino.Rows
+            If CStr(row.Cells(0).FormattedValue) = nameThree Then Return CStr(row.Cells(2).FormattedValue)
+        Next
+        Return Nothing
+    End Function
+
+    <Fact>
+    Public Sub TypedMolarMass()
+        Dim main As frmMain = Fresh()
+        MainWindow.Raise(main.chkMWKnown, "Click")
+        MainWindow.Type(main.txtMW, "66000")
+        Assert.Equal(66000.0, CurrentSample.MW)
+        Assert.Equal(CSample.sampMWState.sampExact, CurrentSample.MWState)
+    End Sub
+
+    <Fact>
+    Public Sub SequenceGivesMolarMassAndVbarAndReturnsThemToTheSample()
+        Dim main As frmMain = Compose("GGA")
+        Assert.Equal("2", Moles(main, "GLY"))
+        Assert.Equal("1", Moles(main, "ALA"))
+        Dim mass As Double = 2 * GlyMr + AlaMr + Water
+        Assert.Equal(mass, main.txtMWFromComp.Value, 4)
+        ' Residue volumes plus the termini's volume and the covolume, over the mass with one water.
+        Dim vbar25 As Double = (2 * GlyMr * 0.64 + AlaMr * 0.74 + TerminiiVolume + Covolume) / mass
+        Assert.Equal(vbar25, main.txtVbarFromComp.Value, 5)
+        ' Hydration: mol water per residue times 18.0153 over the residues' mass.
+        Assert.Equal((2 * 1 + 1.5) * Water / (2 * GlyMr + AlaMr), main.txtDelta1FromComp.Value, 4)
+        main.chkReturnMr.Checked = True
+        main.chkReturnVbar.Checked = True
+        main.chkReturnHydration.Checked = True
+        main.cmdCompositionOk.PerformClick()
+        Assert.Equal(mass, CurrentSample.MW, 4)
+        Assert.Equal(CSample.sampMWState.sampComposition, CurrentSample.MWState)
+        ' The composition's vbar is a 25 C value: 20 C is 0.000425 x 5 lower.
+        Assert.Equal(vbar25 - 0.000425 * 5, main.txtVbar.Value, 5)
+        Assert.Equal(CSample.sampDelta1State.sampComposition, CurrentSample.Delta1State)
+    End Sub
+
+    <Fact>
+    Public Sub ResequencingDropsResiduesNoLongerInTheSequence()
+        Dim main As frmMain = Compose("GGA")
+        main.cmdCompositionOk.PerformClick()
+        MainWindow.Raise(main.chkMWfromComp, "Click")
+        MainWindow.Answering(Sub(f)
+                                 DirectCast(f, frmSeq).txtSeq.Text = "GG" & vbCrLf
+                                 DirectCast(f, frmSeq).cmdOk.PerformClick()
+                             End Sub, Sub() main.cmdPeptideEdit.PerformClick())
+        Assert.Equal("", Moles(main, "ALA"))
+        Assert.Equal(2.0, AminoMoles.Sum())
+        Assert.Equal(2 * GlyMr + Water, main.txtMWFromComp.Value, 4)
+    End Sub
+
+    <Fact>
+    Public Sub CysteinesBecomeDisulfidesAsAnsweredAndUnknownLettersAreSkipped()
+        Dim main As frmMain = Compose("CCCGX", Sub(f) f.DialogResult = DialogResult.OK)
+        ' The question offers the largest even number, 2: one disulfide and one free cysteine.
+        Assert.Equal("1", Moles(main, "CYS"))
+        Assert.Equal("1", Moles(main, "CY2"))
+        Assert.Equal(103.1388 + 204.2618 + GlyMr + Water, main.txtMWFromComp.Value, 4)
+        Assert.Equal(120.0, main.txtExtinction1.Value)
+    End Sub
+
+    <Fact>
+    Public Sub ChargeFollowsTheSideChainAndTerminusRules()
+        Dim main As frmMain = Compose("DK")
+        Dim pH As Double = main.txtChargepH.Value
+        Dim asp As Double = -(1 - 1 / (1 + 10 ^ (pH - 3.65)))
+        Dim lys As Double = 1 / (1 + 10 ^ (pH - 10.53))
+        Dim cTerm As Double = -(1 - 1 / (1 + 10 ^ (pH - WorkingSample.Polypeptide.pKaCarboxy)))
+        Dim nTerm As Double = 1 / (1 + 10 ^ (pH - WorkingSample.Polypeptide.pKaAmino))
+        Assert.Equal(asp + lys + cTerm + nTerm, main.txtCharge.Value, 4)
+        ' A blocked C terminus leaves the N terminus's positive charge.
+        main.chkCTermTitrate.Checked = False
+        Assert.Equal(asp + lys + nTerm, main.txtCharge.Value, 4)
+        main.chkNTermTitrate.Checked = False
+        Assert.Equal(asp + lys, main.txtCharge.Value, 4)
+        main.chkCTermTitrate.Checked = True
+        main.chkNTermTitrate.Checked = True
+        Assert.InRange(main.txtpI.Value, 5.0, 8.0)
+        Assert.True(main.chrtTitration.Series(0).Points.Count > 10)
+    End Sub
+
+    <Fact>
+    Public Sub OligomerAndChainsScaleTheMass()
+        Dim main As frmMain = Compose("GGA")
+        Dim monomer As Double = main.txtMWFromComp.Value
+        main.txtPeptideNMer.Text = "3"
+        MainWindow.Raise(main.txtPeptideNMer, "Validated")
+        main.chkPeptideNMer.Checked = True
+        Assert.Equal(3 * monomer, main.txtMWFromComp.Value, 3)
+        main.chkPeptideNMer.Checked = False
+        main.txtChainNumber.Text = "2"
+        MainWindow.Raise(main.txtChainNumber, "Validated")
+        ' A second chain adds a second water for its termini.
+        Assert.Equal(monomer + Water, main.txtMWFromComp.Value, 4)
+    End Sub
+
+    <Fact>
+    Public Sub DenaturantCorrectsVbar()
+        Dim main As frmMain = Compose("GGA")
+        Dim plain As Double = main.txtVbarFromComp.Value
+        main.cmbDenaturants.SelectedIndex = main.cmbDenaturants.Items.IndexOf("8 M urea")
+        main.chkDenature.Checked = True
+        Assert.Equal("8 M urea", CurrentDenaturant.Name)
+        ' v -= (1/RhoMin - v3) (Md [(residues - 1)/2 + aromatics] / M - delta1 g3)
+        Dim mass As Double = 2 * GlyMr + AlaMr + Water
+        Dim expected As Double = plain - (1 / 1.1152 - 0.763) * (60.055 * 1 / mass - WorkingSample.Delta1 * 0.752)
+        Assert.Equal(expected, main.txtVbarFromComp.Value, 5)
+        main.chkDenature.Checked = False
+        Assert.Equal(plain, main.txtVbarFromComp.Value, 6)
+    End Sub
+
+    <Fact>
+    Public Sub VbarFromAStandardValueAtItsTemperature()
+        Dim main As frmMain = Fresh()
+        MainWindow.Answering(Sub(f)
+                                 Dim std As frmStandard = DirectCast(f, frmStandard)
+                                 std.txtValue.Value = 0.74
+                                 std.txtTemp.Value = 4
+                                 std.cmdOK.PerformClick()
+                             End Sub, Sub() MainWindow.Raise(main.chkVbarStandard, "Click"))
+        Assert.Equal(CSample.sampVbarState.sampStandard, CurrentSample.VBarState)
+        Assert.Equal(0.74 + 0.000425 * 16, CurrentSample.VBar20, 6)
+        Assert.Equal(0.74 + 0.000425 * 16, main.txtVbar.Value, 4)
+    End Sub
+
+    <Fact>
+    Public Sub HydrationStates()
+        Dim main As frmMain = Fresh()
+        MainWindow.Raise(main.chkHydrKnown, "Click")
+        Assert.Equal(CSample.sampDelta1State.sampExact, CurrentSample.Delta1State)
+        MainWindow.Type(main.txtHydr, "0.35")
+        Assert.Equal(CSample.sampDelta1State.sampExact, CurrentSample.Delta1State)
+        Assert.Equal(0.35, CurrentSample.Delta1)
+        MainWindow.Raise(main.chkHydrUnknown, "Click")
+        Assert.Equal(CSample.sampDelta1State.sampUnknown, CurrentSample.Delta1State)
+        MainWindow.Raise(main.chkHydrDefault, "Click")
+        Assert.Equal(CSample.sampDelta1State.sampDefault, CurrentSample.Delta1State)
+        Assert.Equal(DefaultDelta1, main.txtHydr.Value)
+    End Sub
+End Class
