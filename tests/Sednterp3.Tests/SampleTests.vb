@@ -168,4 +168,55 @@ Public Class SampleTests
         Assert.Equal(CSample.sampDelta1State.sampDefault, CurrentSample.Delta1State)
         Assert.Equal(DefaultDelta1, main.txtHydr.Value)
     End Sub
+
+    <Fact>
+    Public Sub ConcentrationDependenceStates()
+        Dim main As frmMain = Fresh()
+        MainWindow.Raise(main.chkKsKnown, "Click")
+        MainWindow.Type(main.txtKs, "12")
+        Assert.Equal(CSample.sampKsState.sampKnown, CurrentSample.KsState)
+        Assert.Equal(main.txtKs.Value, CurrentSample.Ks)
+        MainWindow.Raise(main.chkKsUnknown, "Click")
+        Assert.Equal(CSample.sampKsState.sampUnknown, CurrentSample.KsState)
+        Assert.Equal(0.0, main.txtKs.Value)
+        MainWindow.Raise(main.chkKDDefault, "Click")
+        Assert.Equal(CSample.sampKDState.sampDefault, CurrentSample.KdState)
+        Assert.Equal(DefaultkD, main.txtKD.Value)
+    End Sub
+
+    <Fact>
+    Public Sub PastedSequenceAndRefractiveIncrement()
+        Dim main As frmMain = Fresh()
+        MainWindow.Raise(main.chkMWfromComp, "Click")
+        Clipboard.SetText("gga")
+        main.cmdPeptidePaste.PerformClick()
+        Assert.Equal(2 * GlyMr + AlaMr + Water, main.txtMWFromComp.Value, 4)
+        ' dn/dc from the residues' refraction and vbar (the 25 C, 589 nm value and the one at the
+        ' wavelength asked for); fringes = dn/dc x 12000 / wavelength.
+        Assert.InRange(main.txtDnDc.Value, 0.15, 0.21)
+        MainWindow.Type(main.txtDndcLambda, "655")
+        main.cmdRecalcDnDc.PerformClick()
+        Assert.Equal(main.txtDndc2.Value * 12000 / 655, main.txtFringes.Value, 6)
+        main.cmdClear.PerformClick()
+        Assert.Equal(0.0, main.txtMWFromComp.Value)
+    End Sub
+
+    <Fact>
+    Public Sub StoredSampleLoadsWithItsDenaturant()
+        Dim main As frmMain = Compose("GGA")
+        main.cmbDenaturants.SelectedIndex = main.cmbDenaturants.Items.IndexOf("8 M urea")
+        main.chkDenature.Checked = True
+        main.chkReturnMr.Checked = True
+        main.cmdCompositionOk.PerformClick()
+        CurrentSample.SampleName = "GGA in urea"
+        Dim id As Long = SaveSampleRecord(CurrentSample)
+        FillSampleList()
+        main.mnuFileNew.PerformClick()
+        CurrentDenaturant = New DenaturantClass
+        MainWindow.Answering(DialogResult.OK, Sub() main.cmbSampleName.SelectedIndex = Array.IndexOf(SampleListIds, id))
+        Assert.Equal(2 * GlyMr + AlaMr + Water, main.txtMW.Value, 4)
+        Assert.True(main.chkDenature.Checked)
+        Assert.Equal("8 M urea", main.cmbDenaturants.Text)
+        Assert.Equal("8 M urea", CurrentDenaturant.Name)
+    End Sub
 End Class
