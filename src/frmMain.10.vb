@@ -645,7 +645,7 @@ Partial Friend Class frmMain
         SetSampleListToID(CurrentVelExp.SampleID)
         SetSampleIsNotDirty()
         'when the wrong buffer is loaded the selected items stay unchecked
-        If CurrentVelExp.BufferID > 0 And CurrentVelExp.BufferID <> CurrentDiffBuffer.ID Then
+        If CurrentVelExp.BufferID > 0 And CurrentVelExp.BufferID <> CurrentVelBuffer.ID Then
             Dim NotUsedBuffer As CBuffer
             LoadBufferByID((CurrentVelExp.BufferID), 1, NotUsedBuffer)
             ' ApplyBufferToVelExp marks the velocity experiment dirty. So loading an experiment

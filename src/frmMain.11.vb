@@ -217,7 +217,7 @@ Partial Friend Class frmMain
             SetSampleIsNotDirty()
 
             'load the Equilibrium experiment buffer, and apply it if it's a different buffer from the last one
-            If CurrentEqExp.BufferID > 0 And CurrentEqExp.BufferID <> CurrentDiffBuffer.ID Then
+            If CurrentEqExp.BufferID > 0 And CurrentEqExp.BufferID <> CurrentEqBuffer.ID Then
                 Dim id As Long = CurrentEqExp.BufferID
                 ' bufferexists is passed in as 2 and may be changed by LoadBufferByID.
                 Dim bufferexists As Integer = 2

@@ -555,6 +555,8 @@ Partial Friend Class frmMain
             UnitsCell.Value = UnitsCell.Items.Item(0)
             UnitsCell.ReadOnly = False
             grdSolutesAdded.Rows(index).Cells(2) = UnitsCell
+            ' Mono inserts the new cell instead of replacing the old one, which is then removed.
+            If grdSolutesAdded.Rows(index).Cells.Count > grdSolutesAdded.ColumnCount Then grdSolutesAdded.Rows(index).Cells.RemoveAt(3)
         End Using
         Call CheckMissingBufferDataStatus()
         ' When called from LoadSolutesAddedGrid, the row is not focused and no edit is started.

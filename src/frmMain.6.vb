@@ -135,7 +135,7 @@ Partial Friend Class frmMain
                     NewSolute.Concentration = NUMINPUT2.CvDbl(grdSolutesAdded.CurrentRow.Cells(1).FormattedValue)
                     ' The units are taken from the list position, so the combo items must be in
                     ' the same order as the bufConcentrationUnits values.
-                    NewSolute.ConcentrationUnits = Combo.SelectedIndex
+                    NewSolute.ConcentrationUnits = Array.IndexOf({"molar", "mg/mL", "g/mL", "molal", "% by wt", "% by vol"}, CStr(Combo.SelectedItem))
                     WorkingBuffer.ConvertSoluteToMolarity(NewSolute, WorkingBuffer.Solutes)
                     If NewSolute.ConcentrationUnits <> 0 Then
                         grdSolutesAdded.CurrentRow.Cells(1).ToolTipText = "this corresponds to " & Format(NUMINPUT2.Rounded(NewSolute.Molarity, 4), "") & " molar"

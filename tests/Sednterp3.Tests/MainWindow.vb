@@ -52,11 +52,18 @@ Module MainWindow
         c.GetType().GetMethod("On" & name, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic, Nothing, {GetType(EventArgs)}, Nothing).Invoke(c, {EventArgs.Empty})
     End Sub
 
+    ''' <summary>Raises Validating as leaving the box does; Validated follows unless it was cancelled.</summary>
+    Sub Validate(c As Control)
+        Dim e As New ComponentModel.CancelEventArgs
+        c.GetType().GetMethod("OnValidating", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(c, {e})
+        If Not e.Cancel Then Raise(c, "Validated")
+    End Sub
+
     ''' <summary>Types text into a number box and leaves it, as the user does.</summary>
     Sub Type(box As FloatBox, text As String)
         box.Text = text
         Raise(box, "Leave")
-        Raise(box, "Validated")
+        Validate(box)
     End Sub
 
     ''' <summary>Mono's message box keeps its text in a field, not in a label.</summary>
