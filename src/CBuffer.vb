@@ -333,12 +333,11 @@ Friend Class CBuffer
     End Sub
 
     Public Overloads Function GetViscosityAtT(Optional ByVal fT As Double = 20.0) As Double
-
-
+        Return CalculateViscAtT(Visc20, fT)
     End Function
 
     Public Overloads Function GetRhoAtT(Optional ByVal fT As Double = 20.0) As Double
-
+        Return CalculateRhoAtT(Rho20, fT)
     End Function
 
     ''' <summary>

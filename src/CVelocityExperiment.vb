@@ -398,7 +398,7 @@ Friend Class CVelocityExperiment
                 MWState = CurrentSample.MWState
             Else
                 menumDState = expSState.expUnknown
-                mdblS20w = 0
+                mdblD20w = 0
                 Exit Sub
             End If
         End If
@@ -443,7 +443,6 @@ Friend Class CVelocityExperiment
             mdblMb = 0.00001 * mdblS * 8314461815324.0 * (mdblTemperature + 273.15) / mdblD
             menumMbState = expSState.expCalculated
         End If
-        mdblMb = 0.00001 * mdblS * 8314461815324.0 * (mdblTemperature + 273.15) / mdblD
     End Sub
 
 #End Region

@@ -244,7 +244,7 @@ Public Class frmExtrapolate
 
     Private Sub DisplayFitResults()
         If WorkingDilution.IsDiffusion Then
-            txtKs.Value = WorkingDilution.Slope
+            txtKs.Value = WorkingDilution.Slope / WorkingDilution.Intercept
             txtS020w.Value = WorkingDilution.Intercept
             txtS020wSigma.Value = WorkingDilution.SigmaIntercept
             'If we entered raw values, correct the intercept and sigma
@@ -255,7 +255,7 @@ Public Class frmExtrapolate
                 txtS020w.Value *= Viscosity * 293.15 / (0.010015672646030016 * (Temperature + 273.15))
                 txtS020wSigma.Value *= Viscosity * 293.15 / (0.010015672646030016 * (Temperature + 273.15))
             End If
-            txtKsSigma.Value = WorkingDilution.SigmaSlope
+            txtKsSigma.Value = WorkingDilution.SigmaSlope / WorkingDilution.Intercept
             txtRMSD.Value = WorkingDilution.RMSD
         Else
             ' The sedimentation fit is of 1/s against concentration, so the intercept is 1/s0 and

@@ -298,7 +298,7 @@ Partial Friend Class frmMain
                 End If
             Case Else
         End Select
-        If CurrentEqExp.EquilibriumDataState = EqExperimentClass.expEquilDataState.expKnown And CurrentSample.MWState = CSample.sampMWState.sampSoverDVel Then
+        If CurrentEqExp.EquilibriumDataState = EqExperimentClass.expEquilDataState.expKnown And CurrentSample.MWState = CSample.sampMWState.sampSedEq Then
             CurrentSample.MW = txtMWCalc.Value
             If CurrentEqExp.IsDirty Then
                 SetSampleIsDirty()

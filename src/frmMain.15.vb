@@ -594,15 +594,11 @@ NoOpen: 'If open is cancelled, go here
             End If
 
             If frmExtrapolateInput.chkReturnSampleKs.Checked Then
-                CurrentSample.KD = WorkingDilution.Slope
+                CurrentSample.KD = WorkingDilution.Slope / WorkingDilution.Intercept
                 CurrentSample.KdState = CSample.sampKDState.sampEvaluate
                 SetSampleIsDirty()
             End If
 
-            'ok now if the do save is checked in the extrapolation form, fire the save function and then set working dilution to is dirty = false
-            If frmExtrapolate.DoSave Then
-                mnuSaveDDilution.PerformClick()
-            End If
 
         End Using
 
@@ -650,13 +646,13 @@ NoOpen: 'If open is cancelled, go here
             End If
 
             If frmExtrapolateInput.chkReturnSampleKs.Checked Then
-                CurrentSample.KD = WorkingDilution.Slope
+                CurrentSample.KD = WorkingDilution.Slope / WorkingDilution.Intercept
                 CurrentSample.KdState = CSample.sampKDState.sampEvaluate
                 SetSampleIsDirty()
             End If
 
             If frmExtrapolateInput.chkReturnExpKs.Checked Then
-                CurrentDiffExp.kD = WorkingDilution.Slope
+                CurrentDiffExp.kD = WorkingDilution.Slope / WorkingDilution.Intercept
                 CurrentDiffExp.kDstate = CSample.sampKDState.sampEvaluate
                 SetDiffExptIsDirty()
             End If
@@ -674,10 +670,6 @@ NoOpen: 'If open is cancelled, go here
                 SetDiffExptIsDirty()
             End If
 
-            'ok now if the do save is checked in the extrapolation form, fire the save function and then set working dilution to is dirty = false
-            If frmExtrapolate.DoSave Then
-                mnuSaveDDilution.PerformClick()
-            End If
 
         End Using
         'update the screen to show it
@@ -721,7 +713,7 @@ NoOpen: 'If open is cancelled, go here
             End If
 
             If frmExtrapolateInput.chkReturnSampleKs.Checked Then
-                CurrentSample.Ks = WorkingDilution.Slope
+                CurrentSample.Ks = WorkingDilution.Slope / WorkingDilution.Intercept
                 CurrentSample.KsState = CSample.sampKsState.sampEvaluate
                 SetSampleIsDirty()
             End If
@@ -768,13 +760,13 @@ NoOpen: 'If open is cancelled, go here
             End If
 
             If frmExtrapolateInput.chkReturnSampleKs.Checked Then
-                CurrentSample.Ks = WorkingDilution.Slope
+                CurrentSample.Ks = WorkingDilution.Slope / WorkingDilution.Intercept
                 CurrentSample.KsState = CSample.sampKsState.sampEvaluate
                 SetSampleIsDirty()
             End If
 
             If frmExtrapolateInput.chkReturnExpKs.Checked Then
-                CurrentVelExp.Ks = WorkingDilution.Slope
+                CurrentVelExp.Ks = WorkingDilution.Slope / WorkingDilution.Intercept
                 CurrentVelExp.KsState = CSample.sampKsState.sampEvaluate
                 SetVelExptIsDirty()
             End If
@@ -792,10 +784,6 @@ NoOpen: 'If open is cancelled, go here
                 SetVelExptIsDirty()
             End If
 
-            'ok now if the do save is checked in the extrapolation form, fire the save function and then set working dilution to is dirty = false
-            If frmExtrapolate.DoSave Then
-                mnuSaveSDilution.PerformClick()
-            End If
         End Using
         'update the screen to show it
         ApplyVelExptInfo()
@@ -837,13 +825,13 @@ NoOpen: 'If open is cancelled, go here
             End If
 
             If frmExtrapolateInput.chkReturnSampleKs.Checked Then
-                CurrentSample.KD = WorkingDilution.Slope
+                CurrentSample.KD = WorkingDilution.Slope / WorkingDilution.Intercept
                 CurrentSample.KdState = CSample.sampKDState.sampEvaluate
                 SetSampleIsDirty()
             End If
 
             If frmExtrapolateInput.chkReturnExpKs.Checked Then
-                CurrentVelExp.KD = WorkingDilution.Slope
+                CurrentVelExp.KD = WorkingDilution.Slope / WorkingDilution.Intercept
                 CurrentVelExp.KDState = CSample.sampKDState.sampEvaluate
                 SetVelExptIsDirty()
             End If

@@ -152,7 +152,7 @@ Partial Friend Class frmMain
             CurrentVelExp.KD = CurrentSample.KD
             CurrentVelExp.KDState = CurrentSample.KdState
         End If
-        If (CurrentDiffExp.kD = 0 Or CurrentDiffExp.kD = DefaultkD) And CurrentVelExp.SampleID = 0 Then
+        If (CurrentDiffExp.kD = 0 Or CurrentDiffExp.kD = DefaultkD) And CurrentDiffExp.SampleID = 0 Then
             CurrentDiffExp.kD = CurrentSample.KD
             CurrentDiffExp.kDstate = CurrentSample.KdState
         End If
