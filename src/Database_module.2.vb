@@ -65,12 +65,12 @@ Partial Module Database_module
     ''' <summary>
     ''' Each array is parallel to its main form combobox. Entry i is the database id of item i.
     ''' </summary>
-    Friend SampleListIds As Long()
-    Friend BufferListIds As Long()
-    Friend VelExpListIds As Long()
-    Friend DiffExpListIds As Long()
-    Friend EqExpListIds As Long()
-    Friend ResultListIds As Long()
+    Friend SampleListIds As Long() = {}
+    Friend BufferListIds As Long() = {}
+    Friend VelExpListIds As Long() = {}
+    Friend DiffExpListIds As Long() = {}
+    Friend EqExpListIds As Long() = {}
+    Friend ResultListIds As Long() = {}
     Friend DenaturantListIds As Long()
 
     Friend DefaultVBar As Double = 0.73

@@ -353,7 +353,7 @@ Partial Module Database_module
                 Next idx
                 ' I need to remove the sample record that's now trash.
                 If SampleTable.Rows(idx).ItemArray(0) = NewID Then SampleTable.Rows(idx).Delete()
-                idx = WriteTableUpdates(SampleTable, "SampleTable")
+                idx = WriteTableUpdates(SampleTable, "Samples")
                 FillSampleTable()
                 Exit Function
             End If
@@ -392,7 +392,7 @@ Partial Module Database_module
                 Next idx
                 ' I need to remove the sample record that's now trash.
                 If SampleTable.Rows(idx).ItemArray(0) = NewID Then SampleTable.Rows(idx).Delete()
-                idx = WriteTableUpdates(SampleTable, "SampleTable")
+                idx = WriteTableUpdates(SampleTable, "Samples")
                 FillSampleTable()
 
                 ' Before leaving, I need to remove the matching polypeptide records that were written.
@@ -401,7 +401,7 @@ Partial Module Database_module
                     For idx = 0 To PeptideCompositionTable.Rows.Count - 1
                         If Not IsDBNull(PeptideCompositionTable.Rows(idx).ItemArray(0)) Then If PeptideCompositionTable.Rows(idx).ItemArray(0) = NewID Then PeptideCompositionTable.Rows(idx).Delete()
                     Next idx
-                    idx = WriteTableUpdates(PeptideCompositionTable, "PeptideCompositionTable")
+                    idx = WriteTableUpdates(PeptideCompositionTable, "PeptideComposition")
                     FillPeptideCompositionTable()
                 End If
                 Exit Function

@@ -285,7 +285,7 @@ Partial Module Database_module
 Notid:
                 Next i
                 If DilutionSeriesTable.Rows(i).ItemArray(0) = id Then DilutionSeriesTable.Rows(i).Delete()
-                i = WriteTableUpdates(DilutionSeriesTable, "DilutionSeriesTable")
+                i = WriteTableUpdates(DilutionSeriesTable, "DilutionSeries")
                 FillDilutionTables()
                 Exit Function
             End If

@@ -326,9 +326,9 @@ Public Class frmDatabaseEdit
                 e.Row.Cells("HasSpectrum").Value = 0
             Case 2
                 e.Row.Cells("name").Value = ""
-                e.Row.Cells("SoluteRhoID").Value = 0
-                e.Row.Cells("SoluteViscID").Value = 0
-                e.Row.Cells("SoluteRefrIndexID").Value = 0
+                e.Row.Cells("SoluteRhoID").Value = DBNull.Value
+                e.Row.Cells("SoluteViscID").Value = DBNull.Value
+                e.Row.Cells("SoluteRefrIndexID").Value = DBNull.Value
             Case 3  ' Density Data table
                 e.Row.Cells("name").Value = ""
             Case 4  ' Viscosity Data table
@@ -551,7 +551,7 @@ Public Class frmDatabaseEdit
                             ' and refractive index IDs are only checked for non-zero. A missing ID
                             ' or a name mismatch sets a warning without cancelling, so the entered
                             ' value is kept.
-                            Dim DataRows() As DataRow = RhoSeriesTable.Select("SampleId = " & e.FormattedValue)
+                            Dim DataRows() As DataRow = RhoSeriesTable.Select("id = " & e.FormattedValue)
                             If DataRows Is Nothing OrElse DataRows.Length = 0 Then
                                 grdRecordEdit.Rows(e.RowIndex).ErrorText = "No row with that ID # exists in the density data table."
                                 Label4.Text = grdRecordEdit.Rows(e.RowIndex).ErrorText

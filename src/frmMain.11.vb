@@ -274,7 +274,7 @@ Partial Friend Class frmMain
         mblnSettingButtons = True
         ' mblnSettingButtons stops the selection-change handlers from treating this as a user
         ' choice.
-        cmbBufferName.SelectedIndex = i
+        cmbBufferName.SelectedIndex = If(i < cmbBufferName.Items.Count, i, -1)
         mblnSettingButtons = False
         ' Each apply box is checked exactly when the shown buffer is that experiment's buffer.
         ' Setting Checked here raises CheckedChanged but not Click, so no buffer is reapplied.
@@ -313,7 +313,7 @@ Partial Friend Class frmMain
         Next
         'this should be the right index.  Now set the SelectedIndex to that item.
         mblnSettingButtons = True
-        cmbSampleName.SelectedIndex = i
+        cmbSampleName.SelectedIndex = If(i < cmbSampleName.Items.Count, i, -1)
         mblnSettingButtons = False
     End Sub
 
@@ -334,7 +334,7 @@ Partial Friend Class frmMain
         Next
         'this should be the right index.  Now set the SelectedIndex to that item.
         mblnSettingButtons = True
-        cmbResultName.SelectedIndex = i
+        cmbResultName.SelectedIndex = If(i < cmbResultName.Items.Count, i, -1)
         mblnSettingButtons = False
     End Sub
 
@@ -355,7 +355,7 @@ Partial Friend Class frmMain
         Next
         'this should be the right index.  Now set the SelectedIndex to that item.
         mblnSettingButtons = True
-        cmbDiffExpName.SelectedIndex = i
+        cmbDiffExpName.SelectedIndex = If(i < cmbDiffExpName.Items.Count, i, -1)
         mblnSettingButtons = False
     End Sub
 
@@ -376,7 +376,7 @@ Partial Friend Class frmMain
         Next
         'this should be the right index.  Now set the SelectedIndex to that item.
         mblnSettingButtons = True
-        cmbEquilExpName.SelectedIndex = i
+        cmbEquilExpName.SelectedIndex = If(i < cmbEquilExpName.Items.Count, i, -1)
         mblnSettingButtons = False
     End Sub
 
@@ -397,7 +397,7 @@ Partial Friend Class frmMain
         Next
         'this should be the right index.  Now set the SelectedIndex to that item.
         mblnSettingButtons = True
-        cmbVelExpName.SelectedIndex = i
+        cmbVelExpName.SelectedIndex = If(i < cmbVelExpName.Items.Count, i, -1)
         mblnSettingButtons = False
     End Sub
 

@@ -231,7 +231,8 @@ RetryOpen:
                 If DBCon.State = ConnectionState.Open Then DBCon.Close()
                 OpenDB(OpenFileDialog1.FileName)
                 If Not CheckDB() Then
-                    DBCon.Close()
+                    ' The connection goes back to the database in use.
+                    OpenDB(DBPath)
                     ' Answering No ends the whole process through End. Only Yes jumps back to
                     ' RetryOpen.
                     If MsgBox("The file you specified is either not a SEDNTERP3 database, or a version that is too old to work with this version of SEDNTERP, or alternatively this version of SEDNTERP is not new enough to work with this database. Do you want to try again to open a database file (Yes) or just exit the program (Cancel)", vbQuestion + vbCritical + vbYesNo, TheProgram) = vbYes Then GoTo RetryOpen

@@ -457,11 +457,13 @@ Partial Public Class frmSaveToDatabase
         If DDilutionToSave.ID > 0 And cmbDDilutionName.Text = DDilutionToSave.Name Then 'this is an existing record, and it name is not changed
             If MsgBox("Are you sure you want to over-write the stored record for this Diffusion Dilution Series?", MsgBoxStyle.Question + MsgBoxStyle.YesNo) <> MsgBoxResult.Yes Then Exit Sub
             Database_module.UpdateDilutionRecord(DDilutionToSave) 'ID is > 0 so sample is replaced
+            SavedDDilutionID = DDilutionToSave.ID
         Else  'new sample- need to write to database first, or existing sample but a different name
             ' The name is taken from the combo only on this path. An overwrite keeps the name
             ' already held by the object.
             DDilutionToSave.Name = cmbDDilutionName.Text
             RepopulateID = Database_module.SaveDilutionRecord(DDilutionToSave)
+            SavedDDilutionID = RepopulateID
         End If
 
         FillSavedDDilutionList()

@@ -1,4 +1,5 @@
 ''' <summary>The Buffer tab and its composition panel, through the main form's own handlers.</summary>
+<Collection("Main window")>
 Public Class BufferTests
 
     ''' <summary>A new form with the buffer composition panel open.</summary>

@@ -1,4 +1,5 @@
 ''' <summary>The Experimental Data tab and the extrapolation form, through the form's own handlers.</summary>
+<Collection("Main window")>
 Public Class ExperimentTests
 
     Private Const RErg As Double = 83144626.1815324

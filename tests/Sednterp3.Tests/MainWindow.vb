@@ -30,12 +30,15 @@ Module MainWindow
         Dim seen As New HashSet(Of Form)
         Dim t As New Timer With {.Interval = 50}
         AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If f.Modal AndAlso f.Visible AndAlso Not TypeOf f Is frmSplash AndAlso seen.Add(f) Then
-                                       said.Add(String.Join(" ", AllText(f).Concat(StringFields(f))))
-                                       respond(f)
-                                   End If
-                               Next
+                               ' A dialog form that was closed may be shown again (file dialogs are).
+                               seen.RemoveWhere(Function(x) Not x.Visible)
+                               ' Only the newest modal form is answered: a box shown while another form loads
+                               ' comes first.
+                               Dim f As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(x) x.Modal AndAlso x.Visible AndAlso Not TypeOf x Is frmSplash)
+                               If f IsNot Nothing AndAlso seen.Add(f) Then
+                                   said.Add(String.Join(" ", AllText(f).Concat(StringFields(f))))
+                                   respond(f)
+                               End If
                            End Sub
         t.Start()
         Try
@@ -66,6 +69,29 @@ Module MainWindow
         Validate(box)
     End Sub
 
+    ''' <summary>Types a path into Mono's file dialog and presses its Open button.</summary>
+    Sub ChooseFile(dialog As Form, path As String)
+        Dim box As Control = Descendants(dialog).First(Function(c) TypeOf c Is ComboBox AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown)
+        box.Text = path
+        DirectCast(dialog.AcceptButton, Button).PerformClick()
+        ' A path first takes the dialog to its folder; a later press opens the file.
+        For i As Integer = 1 To 20
+            If Not dialog.Visible Then Exit For
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+            DirectCast(dialog.AcceptButton, Button).PerformClick()
+        Next
+    End Sub
+
+    Private Iterator Function Descendants(c As Control) As IEnumerable(Of Control)
+        For Each child As Control In c.Controls
+            Yield child
+            For Each d As Control In Descendants(child)
+                Yield d
+            Next
+        Next
+    End Function
+
     ''' <summary>Mono's message box keeps its text in a field, not in a label.</summary>
     Private Function StringFields(f As Form) As IEnumerable(Of String)
         Return f.GetType().GetFields(Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
@@ -81,3 +107,19 @@ Module MainWindow
         Next
     End Function
 End Module
+
+''' <summary>
+''' The tests that use the main window share it; when they are done, it is left with no unsaved
+''' record, so its closing prompt does not wait for an answer as the test run ends.
+''' </summary>
+<CollectionDefinition("Main window")>
+Public Class MainWindowCollection
+    Implements ICollectionFixture(Of MainWindowCollection.Fixture)
+
+    Public Class Fixture
+        Implements IDisposable
+        Public Sub Dispose() Implements IDisposable.Dispose
+            If MainWindow.DatabasePath IsNot Nothing Then MainWindow.Loaded().mnuFileNew.PerformClick()
+        End Sub
+    End Class
+End Class

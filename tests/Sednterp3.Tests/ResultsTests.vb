@@ -1,4 +1,5 @@
 ''' <summary>The Results tab, entered as the user enters it, with CResult as the form joins them.</summary>
+<Collection("Main window")>
 Public Class ResultsTests
 
     Private Const NA As Double = 6.02214076E+23

@@ -1,4 +1,5 @@
 ''' <summary>The Sample tab and its composition panel, through the main form's own handlers.</summary>
+<Collection("Main window")>
 Public Class SampleTests
 
     ' Shipped residue values (src/sednterp3.sql).

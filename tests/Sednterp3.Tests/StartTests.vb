@@ -1,4 +1,5 @@
 ''' <summary>The program's start: the main form loads from the shipped database.</summary>
+<Collection("Main window")>
 Public Class StartTests
     <Fact>
     Public Sub MainWindowLoadsTheShippedDatabase()

@@ -1,0 +1,225 @@
+Imports System.Data.SQLite
+
+''' <summary>Saving and loading records through the program's own dialogs, the File menu and the editor.</summary>
+<Collection("Main window")>
+Public Class SaveTests
+
+    Private Shared Function Fresh() As frmMain
+        Dim main As frmMain = MainWindow.Loaded()
+        main.tabMain.SelectedIndex = 0
+        main.mnuFileNew.PerformClick()
+        Return main
+    End Function
+
+    ''' <summary>Opens the save dialog with the main window's button and works in it; other boxes get OK.</summary>
+    Private Shared Function InSaveDialog(open As Action, work As Action(Of frmSaveToDatabase), Optional answer As DialogResult = DialogResult.OK) As List(Of String)
+        Dim said As New List(Of String)
+        MainWindow.Answering(Sub(f)
+                                 If TypeOf f Is frmSaveToDatabase Then
+                                     Dim d As frmSaveToDatabase = DirectCast(f, frmSaveToDatabase)
+                                     said.AddRange(MainWindow.Answering(answer, Sub() work(d)))
+                                     d.cmdClose.PerformClick()
+                                 Else
+                                     f.DialogResult = DialogResult.OK
+                                 End If
+                             End Sub, open)
+        Return said
+    End Function
+
+    ''' <summary>What a restart does with the database: the tables and lists are filled from the file again.</summary>
+    Private Shared Sub Reload()
+        OpenDB("")
+        FillSampleDataSet()
+        FillBufferDataSet()
+        FillExperimentDataSet()
+        FillIdSequenceTable()
+        DBCon.Close()
+        FillAllLists()
+    End Sub
+
+    Private Shared Function Scalar(sql As String) As Object
+        Using con As New SQLiteConnection("Data Source=" & MainWindow.DatabasePath), cmd As New SQLiteCommand(sql, con)
+            con.Open()
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub SampleWithItsCompositionSurvivesSaveAndReload()
+        Dim main As frmMain = Fresh()
+        MainWindow.Raise(main.chkMWfromComp, "Click")
+        Clipboard.SetText("GGA")
+        main.cmdPeptidePaste.PerformClick()
+        main.chkReturnMr.Checked = True
+        main.cmdCompositionOk.PerformClick()
+        Dim mass As Double = CurrentSample.MW
+        InSaveDialog(Sub() main.cmdSaveSample.PerformClick(), Sub(d)
+                                                                    d.cmbSampleName.Text = "Saved GGA"
+                                                                    d.cmdSaveSample.PerformClick()
+                                                                End Sub)
+        Assert.Equal(mass, CDbl(Scalar("SELECT MW FROM Samples WHERE Name = 'Saved GGA'")), 6)
+        Assert.Equal(3L, CLng(Scalar("SELECT SUM(Moles) FROM PeptideComposition p JOIN Samples s ON p.SampleId = s.id WHERE s.Name = 'Saved GGA'")))
+        Assert.DoesNotContain("*", main.tabMain.TabPages(0).Text)
+        main.mnuFileNew.PerformClick()
+        Reload()
+        Dim id As Long = CLng(Scalar("SELECT id FROM Samples WHERE Name = 'Saved GGA'"))
+        MainWindow.Answering(DialogResult.OK, Sub() main.cmbSampleName.SelectedIndex = Array.IndexOf(SampleListIds, id))
+        Assert.Equal(mass, main.txtMW.Value, 4)
+        Assert.Equal(3.0, CurrentSample.Polypeptide.CountAA)
+    End Sub
+
+    <Fact>
+    Public Sub OverwriteAfterConfirmationAndRenameAndDelete()
+        Dim main As frmMain = Fresh()
+        MainWindow.Raise(main.chkMWKnown, "Click")
+        MainWindow.Type(main.txtMW, "12345")
+        InSaveDialog(Sub() main.cmdSaveSample.PerformClick(), Sub(d)
+                                                                    d.cmbSampleName.Text = "To change"
+                                                                    d.cmdSaveSample.PerformClick()
+                                                                End Sub)
+        Dim id As Long = CurrentSample.ID
+        Assert.True(id > 0)
+        MainWindow.Type(main.txtMW, "23456")
+        Dim said As List(Of String) = InSaveDialog(Sub() main.cmdSaveSample.PerformClick(), Sub(d) d.cmdSaveSample.PerformClick(), DialogResult.Yes)
+        Assert.Contains(said, Function(s) s.Contains("over-write"))
+        Assert.Equal(23456.0, CDbl(Scalar("SELECT MW FROM Samples WHERE id = " & id)))
+        InSaveDialog(Sub() main.cmdSaveSample.PerformClick(), Sub(d)
+                                                                    d.txtNewRecordName.Text = "Renamed"
+                                                                    d.cmdRename.PerformClick()
+                                                                End Sub)
+        Assert.Equal("Renamed", CStr(Scalar("SELECT Name FROM Samples WHERE id = " & id)))
+        InSaveDialog(Sub() main.cmdSaveSample.PerformClick(), Sub(d) d.cmdDelete.PerformClick(), DialogResult.Yes)
+        Assert.Equal(0L, CLng(Scalar("SELECT Active FROM Samples WHERE id = " & id)))
+        Assert.DoesNotContain(id, SampleListIds)
+    End Sub
+
+    <Fact>
+    Public Sub NewExperimentNeedsADateAndItsDateCanChange()
+        Dim main As frmMain = Fresh()
+        main.tabMain.SelectedIndex = 2
+        main.tabExperimentTypes.SelectedIndex = 0
+        MainWindow.Type(main.txtS, "4.5")
+        ' The first press is refused until a date is set; Cancel takes today's date.
+        Dim said As List(Of String) = InSaveDialog(Sub() main.cmdSaveVelExp.PerformClick(), Sub(d)
+                                                                                                d.tabMain.SelectedIndex = 2
+                                                                                                d.cmbVelExpName.Text = "Run 1"
+                                                                                                d.cmdSaveVel.PerformClick()
+                                                                                            End Sub, DialogResult.Cancel)
+        Assert.Contains(said, Function(s) s.Contains("must set an experiment date"))
+        Dim id As Long = CurrentVelExp.ID
+        Assert.Equal(4.5, CDbl(Scalar("SELECT Sstar FROM VelocExperiment WHERE id = " & id)) * 1.0E+13, 6)
+        InSaveDialog(Sub() main.cmdSaveVelExp.PerformClick(), Sub(d)
+                                                                    d.tabMain.SelectedIndex = 2
+                                                                    d.RevisedDatePicker.Value = New Date(2020, 5, 1)
+                                                                    d.cmdChangeDate.PerformClick()
+                                                                End Sub)
+        Assert.Equal(New Date(2020, 5, 1), CDate(Scalar("SELECT ExperimentDate FROM VelocExperiment WHERE id = " & id)).Date)
+        main.mnuFileNew.PerformClick()
+        Reload()
+        MainWindow.Answering(DialogResult.OK, Sub() main.cmbVelExpName.SelectedIndex = Array.IndexOf(VelExpListIds, id))
+        Assert.Equal(4.5, CurrentVelExp.Sstar * 1.0E+13, 6)
+    End Sub
+
+    <Fact>
+    Public Sub DiffusionDilutionSeriesIdReachesTheSample()
+        Dim main As frmMain = Fresh()
+        main.tabMain.SelectedIndex = 0
+        Dim points As Double(,) = {{1, 6.06}, {2, 6.12}, {4, 6.24}, {8, 6.48}}
+        MainWindow.Answering(Sub(f)
+                                 If TypeOf f Is frmExtrapolate Then
+                                     Dim ex As frmExtrapolate = DirectCast(f, frmExtrapolate)
+                                     For i As Integer = 0 To 3
+                                         Dim row As Integer = ex.grdDataEntry.Rows.Add()
+                                         ex.grdDataEntry.Rows(row).Cells(0).Value = points(i, 0)
+                                         ex.grdDataEntry.Rows(row).Cells(1).Value = points(i, 1)
+                                     Next
+                                     ex.cmdFit.PerformClick()
+                                     ex.chkReturnSampleKs.Checked = True
+                                     ex.cmdSaveDilutionSeries.PerformClick()
+                                 ElseIf TypeOf f Is frmSaveToDatabase Then
+                                     Dim d As frmSaveToDatabase = DirectCast(f, frmSaveToDatabase)
+                                     d.cmbDDilutionName.Text = "D series"
+                                     d.cmdSaveDDilution.PerformClick()
+                                     d.cmdClose.PerformClick()
+                                 Else
+                                     f.DialogResult = DialogResult.OK
+                                 End If
+                             End Sub, Sub() MainWindow.Raise(main.chkEvaluateKD, "Click"))
+        Dim id As Long = CLng(Scalar("SELECT id FROM DilutionSeries WHERE Name = 'D series'"))
+        Assert.Equal(id, CurrentSample.D_DilutionSeriesID)
+        ' D = 6 (1 + 0.01 c): kD = slope / intercept.
+        Assert.Equal(0.01, CurrentSample.KD, 9)
+    End Sub
+
+    <Fact>
+    Public Sub LinkToAnotherSamplesExperimentIsRefused()
+        Dim main As frmMain = Fresh()
+        ' An equilibrium experiment of one sample ...
+        CurrentEqExp.SampleID = 1
+        CurrentEqExp.ExperimentName = "Eq of sample 1"
+        CurrentEqExp.ExpDate = Now
+        Dim eqId As Long = SaveEqExptRecord(CurrentEqExp)
+        FillExperimentLists()
+        ' ... may not be linked to a velocity experiment without that sample.
+        main.tabMain.SelectedIndex = 2
+        MainWindow.Type(main.txtS, "4.5")
+        Dim said As List(Of String) = InSaveDialog(Sub() main.cmdSaveVelExp.PerformClick(),
+                                                   Sub(d)
+                                                       d.tabMain.SelectedIndex = 2
+                                                       d.cmbVelExpName.Text = "Run linked"
+                                                       d.VelExpDatePicker.Value = Today.AddDays(-1)
+                                                       d.chkLinkEqExpt.Checked = True
+                                                       d.cmbLinkEq.SelectedIndex = Array.IndexOf(EqExpListIds, eqId)
+                                                       d.cmdSaveVel.PerformClick()
+                                                   End Sub)
+        Assert.Contains(said, Function(s) s.Contains("different sample"))
+        Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM VelocExperiment WHERE Name = 'Run linked'")))
+    End Sub
+
+    <Fact>
+    Public Sub EditedReferenceValueIsUsedByTheNextCalculation()
+        Dim main As frmMain = Fresh()
+        MainWindow.Answering(Sub(f)
+                                 If TypeOf f Is frmDatabaseEdit Then
+                                     Dim ed As frmDatabaseEdit = DirectCast(f, frmDatabaseEdit)
+                                     MainWindow.Answering(DialogResult.OK, Sub()
+                                                                               For Each row As DataGridViewRow In ed.grdRecordEdit.Rows
+                                                                                   If CStr(row.Cells("name").Value) = "Methionine" Then row.Cells("Mr").Value = 132.5
+                                                                               Next
+                                                                               ed.cmdApply.PerformClick()
+                                                                           End Sub)
+                                     ed.cmdDone.PerformClick()
+                                 Else
+                                     f.DialogResult = DialogResult.OK
+                                 End If
+                             End Sub, Sub() main.mnuUpdateAmino.PerformClick())
+        Assert.Equal(132.5, CDbl(Scalar("SELECT Mr FROM Amino WHERE NameThree = 'MET'")))
+        MainWindow.Raise(main.chkMWfromComp, "Click")
+        Clipboard.SetText("M")
+        main.cmdPeptidePaste.PerformClick()
+        Assert.Equal(132.5 + 18.0153, main.txtMWFromComp.Value, 4)
+        main.cmdCompositionCancel.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub FileOpenRefusesAFileThatIsNotASednterpDatabase()
+        Dim main As frmMain = Fresh()
+        Dim other As String = IO.Path.Combine(IO.Path.GetTempPath(), "not-sednterp-" & Guid.NewGuid().ToString("N") & ".db")
+        Using con As New SQLiteConnection("Data Source=" & other), cmd As New SQLiteCommand("CREATE TABLE Something (x INTEGER)", con)
+            con.Open()
+            cmd.ExecuteNonQuery()
+        End Using
+        ' The file is chosen, refused; "try again" (Yes) reopens the file dialog, which is cancelled.
+        Dim dialogs As Integer = 0
+        Dim said As List(Of String) = MainWindow.Answering(Sub(f)
+                                                               If f.GetType().FullName.Contains("CommonDialog") Then
+                                                                   dialogs += 1
+                                                                   If dialogs = 1 Then MainWindow.ChooseFile(f, other) Else f.DialogResult = DialogResult.Cancel
+                                                               Else
+                                                                   f.DialogResult = DialogResult.Yes
+                                                               End If
+                                                           End Sub, Sub() main.mnuOpenDatabase.PerformClick())
+        Assert.Contains(said, Function(s) s.Contains("not a SEDNTERP3 database"))
+        Assert.Equal(MainWindow.DatabasePath, DBPath)
+    End Sub
+End Class
