@@ -155,4 +155,34 @@ Public Class BufferTests
         Assert.Equal("NaCl", main.grdSolutesAdded.Rows(0).Cells(0).Value)
         Assert.Equal(0.9982 + Rho(0.15, 4.0566, -0.606) + (CurrentBuffer.RhoTwater(20) - 0.9982), main.txtRho.Value, 5)
     End Sub
+
+    <Fact>
+    Public Sub BufferAppliedToTheExperimentsAtTheirTemperatures()
+        Dim main As frmMain = OpenComposition()
+        AddSolute(main, "NaCl", "0.15")
+        main.chkUseViscosity.Checked = True
+        main.cmdBufferOk.PerformClick()
+        CurrentVelExp.Temperature = 25
+        CurrentDiffExp.Temperature = 4
+        MainWindow.Raise(main.chkApplyBufToVel, "Click")
+        MainWindow.Raise(main.chkApplyBufToDiff, "Click")
+        ' The buffer's 20 C values scaled with water's density and viscosity to each temperature.
+        Assert.Equal(CurrentBuffer.Rho20 * CurrentBuffer.RhoTwater(25) / CurrentBuffer.RhoTwater(20), CurrentVelExp.Rho, 8)
+        Assert.Equal(CurrentBuffer.Visc20 * CurrentBuffer.ViscTWater(25) / CurrentBuffer.ViscTWater(20), CurrentVelExp.Viscosity, 9)
+        Assert.Equal(CurrentBuffer.Visc20 * CurrentBuffer.ViscTWater(4) / CurrentBuffer.ViscTWater(20), CurrentDiffExp.Viscosity, 9)
+        Assert.True(main.chkApplyBufToVel.Checked)
+    End Sub
+
+    <Fact>
+    Public Sub PercentByWeightIsSolvedWithTheDensity()
+        Dim main As frmMain = OpenComposition()
+        Dim row As Integer = AddSolute(main, "Sucrose", "20")
+        SetUnits(main, row, "% by wt")
+        ' 20 g per 100 g of solution: molarity = 10 x 20 x rho / MW, with rho at that molarity.
+        Dim m As Double = WorkingBuffer.Solutes(1).Molarity
+        Dim density As Double = 0.9982 + Rho(m, 13.2359, -1.9985)
+        Assert.Equal(10 * 20 * density / 342.3, m, 3)
+        ' The CRC tables give 1.0810 g/mL for 20 % sucrose at 20 C.
+        Assert.Equal(1.081, density, 3)
+    End Sub
 End Class
