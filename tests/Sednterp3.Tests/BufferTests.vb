@@ -126,12 +126,7 @@ Public Class BufferTests
         Dim main As frmMain = MainWindow.Loaded()
         main.mnuFileNew.PerformClick()
         main.tabMain.SelectedIndex = 1
-        MainWindow.Answering(Sub(f)
-                                 Dim std As frmStandard = DirectCast(f, frmStandard)
-                                 std.txtValue.Value = 1.005
-                                 std.txtTemp.Value = 25
-                                 std.cmdOK.PerformClick()
-                             End Sub, Sub() MainWindow.Raise(main.chkRhoStandard, "Click"))
+        MainWindow.EnterStandard(main.chkRhoStandard, 1.005, 25)
         Assert.Equal(CBuffer.bufRhoState.bufStandard, CurrentBuffer.RhoState)
         ' The value at 25 C goes to 20 C with the solvent's density ratio.
         Dim rho20 As Double = 1.005 * CurrentBuffer.RhoTwater(20) / CurrentBuffer.RhoTwater(25)

@@ -16,6 +16,24 @@ Module MainWindow
         Return mMain
     End Function
 
+    ''' <summary>A new data entry form, as File > New gives it.</summary>
+    Function Fresh() As frmMain
+        Dim main As frmMain = Loaded()
+        main.tabMain.SelectedIndex = 0
+        main.mnuFileNew.PerformClick()
+        Return main
+    End Function
+
+    ''' <summary>Presses a "standard value" button and types the value and its temperature in the dialog.</summary>
+    Sub EnterStandard(button As Control, value As Double, temperature As Double)
+        Answering(Sub(f)
+                      Dim std As frmStandard = DirectCast(f, frmStandard)
+                      std.txtValue.Value = value
+                      std.txtTemp.Value = temperature
+                      std.cmdOK.PerformClick()
+                  End Sub, Sub() Raise(button, "Click"))
+    End Sub
+
     ''' <summary>
     ''' Runs the action; each modal box it opens is answered with the given result. Returns the texts
     ''' of the boxes, so a test can check what the program told the user.

@@ -5,17 +5,9 @@ Public Class SampleTests
     ' Shipped residue values (src/sednterp3.sql).
     Private Const GlyMr As Double = 57.0519, AlaMr As Double = 71.0788, Water As Double = 18.0153
 
-    ''' <summary>A new data entry form, as File > New gives it.</summary>
-    Private Shared Function Fresh() As frmMain
-        Dim main As frmMain = MainWindow.Loaded()
-        main.tabMain.SelectedIndex = 0
-        main.mnuFileNew.PerformClick()
-        Return main
-    End Function
-
     ''' <summary>Opens the composition panel and enters a sequence through the sequence dialog.</summary>
     Private Shared Function Compose(sequence As String, Optional respond As Action(Of Form) = Nothing) As frmMain
-        Dim main As frmMain = Fresh()
+        Dim main As frmMain = MainWindow.Fresh()
         MainWindow.Raise(main.chkMWfromComp, "Click")
         MainWindow.Answering(Sub(f)
                                  If TypeOf f Is frmSeq Then
@@ -37,7 +29,7 @@ Public Class SampleTests
 
     <Fact>
     Public Sub TypedMolarMass()
-        Dim main As frmMain = Fresh()
+        Dim main As frmMain = MainWindow.Fresh()
         MainWindow.Raise(main.chkMWKnown, "Click")
         MainWindow.Type(main.txtMW, "66000")
         Assert.Equal(66000.0, CurrentSample.MW)
@@ -143,13 +135,8 @@ Public Class SampleTests
 
     <Fact>
     Public Sub VbarFromAStandardValueAtItsTemperature()
-        Dim main As frmMain = Fresh()
-        MainWindow.Answering(Sub(f)
-                                 Dim std As frmStandard = DirectCast(f, frmStandard)
-                                 std.txtValue.Value = 0.74
-                                 std.txtTemp.Value = 4
-                                 std.cmdOK.PerformClick()
-                             End Sub, Sub() MainWindow.Raise(main.chkVbarStandard, "Click"))
+        Dim main As frmMain = MainWindow.Fresh()
+        MainWindow.EnterStandard(main.chkVbarStandard, 0.74, 4)
         Assert.Equal(CSample.sampVbarState.sampStandard, CurrentSample.VBarState)
         Assert.Equal(0.74 + 0.000425 * 16, CurrentSample.VBar20, 6)
         Assert.Equal(0.74 + 0.000425 * 16, main.txtVbar.Value, 4)
@@ -157,7 +144,7 @@ Public Class SampleTests
 
     <Fact>
     Public Sub HydrationStates()
-        Dim main As frmMain = Fresh()
+        Dim main As frmMain = MainWindow.Fresh()
         MainWindow.Raise(main.chkHydrKnown, "Click")
         Assert.Equal(CSample.sampDelta1State.sampExact, CurrentSample.Delta1State)
         MainWindow.Type(main.txtHydr, "0.35")
@@ -172,7 +159,7 @@ Public Class SampleTests
 
     <Fact>
     Public Sub ConcentrationDependenceStates()
-        Dim main As frmMain = Fresh()
+        Dim main As frmMain = MainWindow.Fresh()
         MainWindow.Raise(main.chkKsKnown, "Click")
         MainWindow.Type(main.txtKs, "12")
         Assert.Equal(CSample.sampKsState.sampKnown, CurrentSample.KsState)
@@ -187,7 +174,7 @@ Public Class SampleTests
 
     <Fact>
     Public Sub PastedSequenceAndRefractiveIncrement()
-        Dim main As frmMain = Fresh()
+        Dim main As frmMain = MainWindow.Fresh()
         MainWindow.Raise(main.chkMWfromComp, "Click")
         Clipboard.SetText("gga")
         main.cmdPeptidePaste.PerformClick()

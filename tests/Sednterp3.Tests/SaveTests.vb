@@ -4,13 +4,6 @@ Imports System.Data.SQLite
 <Collection("Main window")>
 Public Class SaveTests
 
-    Private Shared Function Fresh() As frmMain
-        Dim main As frmMain = MainWindow.Loaded()
-        main.tabMain.SelectedIndex = 0
-        main.mnuFileNew.PerformClick()
-        Return main
-    End Function
-
     ''' <summary>Opens the save dialog with the main window's button and works in it; other boxes get OK.</summary>
     Private Shared Function InSaveDialog(open As Action, work As Action(Of frmSaveToDatabase), Optional answer As DialogResult = DialogResult.OK) As List(Of String)
         Dim said As New List(Of String)
@@ -46,7 +39,7 @@ Public Class SaveTests
 
     <Fact>
     Public Sub SampleWithItsCompositionSurvivesSaveAndReload()
-        Dim main As frmMain = Fresh()
+        Dim main As frmMain = MainWindow.Fresh()
         MainWindow.Raise(main.chkMWfromComp, "Click")
         Clipboard.SetText("GGA")
         main.cmdPeptidePaste.PerformClick()
@@ -70,7 +63,7 @@ Public Class SaveTests
 
     <Fact>
     Public Sub OverwriteAfterConfirmationAndRenameAndDelete()
-        Dim main As frmMain = Fresh()
+        Dim main As frmMain = MainWindow.Fresh()
         MainWindow.Raise(main.chkMWKnown, "Click")
         MainWindow.Type(main.txtMW, "12345")
         InSaveDialog(Sub() main.cmdSaveSample.PerformClick(), Sub(d)
@@ -95,7 +88,7 @@ Public Class SaveTests
 
     <Fact>
     Public Sub NewExperimentNeedsADateAndItsDateCanChange()
-        Dim main As frmMain = Fresh()
+        Dim main As frmMain = MainWindow.Fresh()
         main.tabMain.SelectedIndex = 2
         main.tabExperimentTypes.SelectedIndex = 0
         MainWindow.Type(main.txtS, "4.5")
@@ -122,7 +115,7 @@ Public Class SaveTests
 
     <Fact>
     Public Sub DiffusionDilutionSeriesIdReachesTheSample()
-        Dim main As frmMain = Fresh()
+        Dim main As frmMain = MainWindow.Fresh()
         main.tabMain.SelectedIndex = 0
         Dim points As Double(,) = {{1, 6.06}, {2, 6.12}, {4, 6.24}, {8, 6.48}}
         MainWindow.Answering(Sub(f)
@@ -153,7 +146,7 @@ Public Class SaveTests
 
     <Fact>
     Public Sub LinkToAnotherSamplesExperimentIsRefused()
-        Dim main As frmMain = Fresh()
+        Dim main As frmMain = MainWindow.Fresh()
         ' An equilibrium experiment of one sample ...
         CurrentEqExp.SampleID = 1
         CurrentEqExp.ExperimentName = "Eq of sample 1"
@@ -178,7 +171,7 @@ Public Class SaveTests
 
     <Fact>
     Public Sub EditedReferenceValueIsUsedByTheNextCalculation()
-        Dim main As frmMain = Fresh()
+        Dim main As frmMain = MainWindow.Fresh()
         MainWindow.Answering(Sub(f)
                                  If TypeOf f Is frmDatabaseEdit Then
                                      Dim ed As frmDatabaseEdit = DirectCast(f, frmDatabaseEdit)
@@ -203,7 +196,7 @@ Public Class SaveTests
 
     <Fact>
     Public Sub FileOpenRefusesAFileThatIsNotASednterpDatabase()
-        Dim main As frmMain = Fresh()
+        Dim main As frmMain = MainWindow.Fresh()
         Dim other As String = IO.Path.Combine(IO.Path.GetTempPath(), "not-sednterp-" & Guid.NewGuid().ToString("N") & ".db")
         Using con As New SQLiteConnection("Data Source=" & other), cmd As New SQLiteCommand("CREATE TABLE Something (x INTEGER)", con)
             con.Open()
