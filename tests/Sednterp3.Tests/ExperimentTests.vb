@@ -126,4 +126,31 @@ Public Class ExperimentTests
             End Sub, Sub() MainWindow.Raise(main.chkEvaluateKD1, "Click"))
         Assert.Contains(said, Function(s) s.Contains("at least 3 data points"))
     End Sub
+
+    <Fact>
+    Public Sub StoredExperimentLoadsWithItsSampleAndBufferAndResorts()
+        Dim main As frmMain = Page(0)
+        CurrentSample.SampleName = "Sample of run A"
+        CurrentSample.MW = 50000
+        CurrentSample.MWState = CSample.sampMWState.sampExact
+        Dim sampleId As Long = SaveSampleRecord(CurrentSample)
+        CurrentBuffer.BufferName = "Buffer of run A"
+        Dim bufferId As Long = SaveBufferRecord(CurrentBuffer)
+        Dim early As New CVelocityExperiment With {.ExperimentName = "Z run", .ExpDate = New Date(2001, 1, 1), .Sstar = 4.0E-13, .Temperature = 20, .SampleID = CInt(sampleId), .BufferID = CInt(bufferId)}
+        Dim late As New CVelocityExperiment With {.ExperimentName = "A run", .ExpDate = New Date(2002, 1, 1), .Sstar = 3.0E-13, .Temperature = 20}
+        Dim earlyId As Long = SaveVelExptRecord(early)
+        SaveVelExptRecord(late)
+        FillSampleList()
+        FillBufferList()
+        main.mnuFileNew.PerformClick()
+        ' Sorted by name (the sort box's second choice), "Z run" comes last.
+        main.cmbVelExpSort.SelectedIndex = 1
+        Assert.Equal(earlyId, VelExpListIds(VelExpListIds.Length - 1))
+        MainWindow.Answering(DialogResult.OK, Sub() main.cmbVelExpName.SelectedIndex = Array.IndexOf(VelExpListIds, earlyId))
+        Assert.Equal(4.0, CurrentVelExp.Sstar * 1.0E+13, 6)
+        Assert.Equal(sampleId, CLng(CurrentSample.ID))
+        Assert.Equal(50000.0, CurrentSample.MW)
+        Assert.Equal(bufferId, CLng(CurrentBuffer.ID))
+        Assert.Equal("Buffer of run A", CurrentBuffer.BufferName)
+    End Sub
 End Class
