@@ -180,4 +180,34 @@ Public Class BufferTests
         ' The CRC tables give 1.0810 g/mL for 20 % sucrose at 20 C.
         Assert.Equal(1.081, density, 3)
     End Sub
+
+    <Fact>
+    Public Sub ViscosityAndRefractiveIndexTypedDefaultAndAtAWavelength()
+        Dim main As frmMain = MainWindow.Fresh()
+        main.tabMain.SelectedIndex = 1
+        MainWindow.Raise(main.chkViscExact, "Click")
+        MainWindow.Type(main.txtVisc, "1.1")
+        Assert.Equal(CBuffer.bufRhoState.bufExact, CurrentBuffer.ViscosityState)
+        Assert.Equal(0.011, CurrentBuffer.ViscosityIn, 9)
+        MainWindow.Raise(main.chkViscDefault, "Click")
+        Assert.Equal(DefaultVisc, CurrentBuffer.ViscosityIn)
+        ' The index follows the wavelength asked for, and dn/dc takes the same wavelength.
+        MainWindow.Type(main.txtLambda, "632.8")
+        Assert.Equal(CurrentBuffer.CalculateRIAtT(CurrentBuffer.RI20, main.txtSolventTemperature.Value, 632.8), main.txtRefractiveIndex.Value, 8)
+        Assert.True(main.txtRefractiveIndex.Value < DefaultRI)
+        Assert.Equal(632.8, main.txtDndcLambda.Value)
+        MainWindow.Type(main.txtpH, "8.5")
+        Assert.Equal(8.5, CurrentBuffer.pH)
+    End Sub
+
+    <Fact>
+    Public Sub RemovedSoluteNoLongerCounts()
+        Dim main As frmMain = OpenComposition()
+        AddSolute(main, "NaCl", "0.15")
+        AddSolute(main, "Glycerol", "1")
+        main.grdSolutesAdded.CurrentCell = main.grdSolutesAdded.Rows(1).Cells(0)
+        main.cmdRemoveSolute.PerformClick()
+        Assert.Equal(1, WorkingBuffer.Solutes.Count)
+        Assert.Equal(WorkingBuffer.RhoTwater(20) + Rho(0.15, 4.0566, -0.606), CDbl(main.lblDensity.Text), 5)
+    End Sub
 End Class

@@ -33,6 +33,10 @@ Public Class ExperimentTests
         MainWindow.Type(main.txtVelD, "6")
         Assert.Equal(4.5E-13 * RErg * 298.15 / (6.0E-07 * (1 - 0.73 * rho)), main.txtMfromVel.Value, 0)
         Assert.Equal(4.5E-13 * RErg * 298.15 / 6.0E-07, main.txtMbFromVel.Value, 0)
+        ' The sample may take its molar mass from this experiment.
+        MainWindow.Raise(main.chkMassFromVel, "Click")
+        Assert.Equal(CSample.sampMWState.sampSoverDVel, CurrentSample.MWState)
+        Assert.Equal(main.txtMfromVel.Value, CurrentSample.MW)
         ' With a known ks the value is extrapolated to zero concentration: s0 = s / (1 - ks c).
         MainWindow.Type(main.txtVelKs, "10")
         MainWindow.Type(main.txtVelC, "2")
