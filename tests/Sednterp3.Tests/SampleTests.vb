@@ -207,4 +207,84 @@ Public Class SampleTests
         Assert.Equal("8 M urea", main.cmbDenaturants.Text)
         Assert.Equal("8 M urea", CurrentDenaturant.Name)
     End Sub
+
+    ''' <summary>Types a count into the composition grid's row for the residue.</summary>
+    Private Shared Sub EnterMoles(main As frmMain, code As String, moles As String)
+        Dim grid As DataGridView = main.grdAmino
+        For Each row As DataGridViewRow In grid.Rows
+            If CStr(row.Cells(0).FormattedValue) = code Then
+                grid.CurrentCell = row.Cells(2)
+                grid.BeginEdit(True)
+                grid.EditingControl.Text = moles
+                grid.EndEdit()
+                Exit Sub
+            End If
+        Next
+        Throw New ArgumentException(code)
+    End Sub
+
+    <Fact>
+    Public Sub GridEntriesInEitherCodeAndLowPHHydration()
+        Dim main As frmMain = MainWindow.Fresh()
+        MainWindow.Raise(main.chkMWfromComp, "Click")
+        main.opt1LetterCodes.Checked = True
+        MainWindow.Raise(main.opt1LetterCodes, "Click")
+        EnterMoles(main, "ASP", "2") ' rows in one-letter order now
+        main.opt3LetterCodes.Checked = True
+        MainWindow.Raise(main.opt3LetterCodes, "Click")
+        EnterMoles(main, "GLY", "1")
+        main.cmdCompute.PerformClick()
+        Assert.Equal("2", Moles(main, "ASP"))
+        Dim residues As Double = 2 * 115.0886 + GlyMr
+        Assert.Equal(residues + Water, main.txtMWFromComp.Value, 4)
+        ' Aspartate holds 6 waters when charged and 2 near pH 4.
+        Assert.Equal((2 * 6 + 1) * Water / residues, main.txtDelta1FromComp.Value, 4)
+        main.chkLowpHHydration.Checked = True
+        Assert.Equal((2 * 2 + 1) * Water / residues, main.txtDelta1FromComp.Value, 4)
+        main.chkLowpHHydration.Checked = False
+    End Sub
+
+    <Fact>
+    Public Sub ExtinctionSpectrumOfTheComposition()
+        MainWindow.Loaded()
+        ' A residue spectrum, as the editor stores one: evenly spaced (nm, extinction) rows.
+        Using con As New Data.SQLite.SQLiteConnection("Data Source=" & MainWindow.DatabasePath)
+            con.Open()
+            For nm As Integer = 250 To 320 Step 10
+                Using cmd As New Data.SQLite.SQLiteCommand("INSERT INTO Extinction (name, nm, extinction) VALUES ('Tryptophan', @nm, @e)", con)
+                    cmd.Parameters.AddWithValue("@nm", nm)
+                    cmd.Parameters.AddWithValue("@e", 10 * nm)
+                    cmd.ExecuteNonQuery()
+                End Using
+            Next
+            Using cmd As New Data.SQLite.SQLiteCommand("UPDATE Amino SET HasSpectrum = 1 WHERE namethree = 'TRP'", con)
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+        ' What a restart reads.
+        OpenDB("")
+        FillSampleDataSet()
+        DBCon.Close()
+        InitComponentArrays()
+        Try
+            Dim main As frmMain = Compose("WW")
+            ' Two tryptophans: twice the residue's spectrum, and its 280 nm value.
+            Dim points = main.chrtAbsSpectrum.Series(0).Points
+            Assert.Equal(8, points.Count)
+            Assert.Equal(250.0, points(0).XValue)
+            Assert.Equal(2 * 10 * 300.0, points(5).YValues(0), 6)
+            Assert.Equal(2 * 5690.0, main.txtExtinction1.Value)
+            Assert.Equal(2 * 5690.0 / main.txtMWFromComp.Value, main.txtAbsorptivity1.Value, 6)
+            Assert.True(main.chrtTitration.Series(0).Points.Count > 0)
+        Finally
+            Using con As New Data.SQLite.SQLiteConnection("Data Source=" & MainWindow.DatabasePath), cmd As New Data.SQLite.SQLiteCommand("UPDATE Amino SET HasSpectrum = 0 WHERE namethree = 'TRP'", con)
+                con.Open()
+                cmd.ExecuteNonQuery()
+            End Using
+            OpenDB("")
+            FillSampleDataSet()
+            DBCon.Close()
+            InitComponentArrays()
+        End Try
+    End Sub
 End Class
