@@ -215,4 +215,45 @@ Public Class SaveTests
         Assert.Contains(said, Function(s) s.Contains("not a SEDNTERP3 database"))
         Assert.Equal(MainWindow.DatabasePath, DBPath)
     End Sub
+
+    <Fact>
+    Public Sub EveryOtherRecordKindSavedThroughTheDialog()
+        Dim main As frmMain = MainWindow.Fresh()
+        main.tabMain.SelectedIndex = 1
+        MainWindow.Type(main.txtpH, "7.5")
+        InSaveDialog(Sub() main.cmdSaveBuffer.PerformClick(), Sub(d)
+                                                                    d.tabMain.SelectedIndex = 1
+                                                                    d.cmbBufferName.Text = "Dialog buffer"
+                                                                    d.cmdSaveBuffer.PerformClick()
+                                                                End Sub)
+        Assert.Equal(7.5, CDbl(Scalar("SELECT pH FROM Buffers WHERE Name = 'Dialog buffer'")))
+        main.tabMain.SelectedIndex = 2
+        main.tabExperimentTypes.SelectedIndex = 1
+        MainWindow.Type(main.txtRPM, "20000")
+        InSaveDialog(Sub() main.cmdSaveEqExp.PerformClick(), Sub(d)
+                                                                   d.tabMain.SelectedIndex = 3
+                                                                   d.cmbEqExpName.Text = "Dialog eq"
+                                                                   d.EqExpDatePicker.Value = New Date(2019, 3, 4)
+                                                                   d.cmdSaveEq.PerformClick()
+                                                               End Sub)
+        Assert.Equal(20000.0, CDbl(Scalar("SELECT RPM FROM EquilExperiment WHERE Name = 'Dialog eq'")))
+        Assert.Equal(New Date(2019, 3, 4), CDate(Scalar("SELECT ExperimentDate FROM EquilExperiment WHERE Name = 'Dialog eq'")).Date)
+        main.tabExperimentTypes.SelectedIndex = 2
+        main.optMeasuredD.Checked = True
+        MainWindow.Type(main.txtDiffD, "6")
+        InSaveDialog(Sub() main.cmdSaveDiffExp.PerformClick(), Sub(d)
+                                                                     d.tabMain.SelectedIndex = 4
+                                                                     d.cmbDiffExpName.Text = "Dialog diff"
+                                                                     d.DiffExpDatePicker.Value = New Date(2019, 3, 5)
+                                                                     d.cmdSaveDiff.PerformClick()
+                                                                 End Sub)
+        Assert.Equal(6.0, CDbl(Scalar("SELECT Dstar FROM DiffExperiment WHERE Name = 'Dialog diff'")) * 10000000.0, 6)
+        InSaveDialog(Sub() main.cmdSaveResult.PerformClick(), Sub(d)
+                                                                    d.tabMain.SelectedIndex = 5
+                                                                    d.cmbResultName.Text = "Dialog result"
+                                                                    d.cmdSaveResult.PerformClick()
+                                                                End Sub)
+        Dim resultId As Long = CLng(Scalar("SELECT id FROM Results WHERE Name = 'Dialog result'"))
+        Assert.Equal(resultId, CLng(CurrentResults.ID))
+    End Sub
 End Class
