@@ -24,6 +24,25 @@ Module MainWindow
         Return main
     End Function
 
+    ''' <summary>Opens the composition panel and pastes a sequence from the clipboard, as the user does.</summary>
+    Sub PasteSequence(main As frmMain, sequence As String)
+        Raise(main.chkMWfromComp, "Click")
+        Clipboard.SetText(sequence)
+        main.cmdPeptidePaste.PerformClick()
+    End Sub
+
+    ''' <summary>What a restart does with the database: the tables, lists and components are read from the file again.</summary>
+    Sub ReadDatabaseAgain()
+        OpenDB("")
+        FillSampleDataSet()
+        FillBufferDataSet()
+        FillExperimentDataSet()
+        FillIdSequenceTable()
+        DBCon.Close()
+        FillAllLists()
+        InitComponentArrays()
+    End Sub
+
     ''' <summary>Presses a "standard value" button and types the value and its temperature in the dialog.</summary>
     Sub EnterStandard(button As Control, value As Double, temperature As Double)
         Answering(Sub(f)

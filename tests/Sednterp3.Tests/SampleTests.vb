@@ -175,9 +175,7 @@ Public Class SampleTests
     <Fact>
     Public Sub PastedSequenceAndRefractiveIncrement()
         Dim main As frmMain = MainWindow.Fresh()
-        MainWindow.Raise(main.chkMWfromComp, "Click")
-        Clipboard.SetText("gga")
-        main.cmdPeptidePaste.PerformClick()
+        MainWindow.PasteSequence(main, "gga")
         Assert.Equal(2 * GlyMr + AlaMr + Water, main.txtMWFromComp.Value, 4)
         ' dn/dc from the residues' refraction and vbar (the 25 C, 589 nm value and the one at the
         ' wavelength asked for); fringes = dn/dc x 12000 / wavelength.
@@ -261,11 +259,7 @@ Public Class SampleTests
                 cmd.ExecuteNonQuery()
             End Using
         End Using
-        ' What a restart reads.
-        OpenDB("")
-        FillSampleDataSet()
-        DBCon.Close()
-        InitComponentArrays()
+        MainWindow.ReadDatabaseAgain()
         Try
             Dim main As frmMain = Compose("WW")
             ' Two tryptophans: twice the residue's spectrum, and its 280 nm value.
@@ -281,10 +275,7 @@ Public Class SampleTests
                 con.Open()
                 cmd.ExecuteNonQuery()
             End Using
-            OpenDB("")
-            FillSampleDataSet()
-            DBCon.Close()
-            InitComponentArrays()
+            MainWindow.ReadDatabaseAgain()
         End Try
     End Sub
 End Class

@@ -19,17 +19,6 @@ Public Class SaveTests
         Return said
     End Function
 
-    ''' <summary>What a restart does with the database: the tables and lists are filled from the file again.</summary>
-    Private Shared Sub Reload()
-        OpenDB("")
-        FillSampleDataSet()
-        FillBufferDataSet()
-        FillExperimentDataSet()
-        FillIdSequenceTable()
-        DBCon.Close()
-        FillAllLists()
-    End Sub
-
     Private Shared Function Scalar(sql As String) As Object
         Using con As New SQLiteConnection("Data Source=" & MainWindow.DatabasePath), cmd As New SQLiteCommand(sql, con)
             con.Open()
@@ -40,9 +29,7 @@ Public Class SaveTests
     <Fact>
     Public Sub SampleWithItsCompositionSurvivesSaveAndReload()
         Dim main As frmMain = MainWindow.Fresh()
-        MainWindow.Raise(main.chkMWfromComp, "Click")
-        Clipboard.SetText("GGA")
-        main.cmdPeptidePaste.PerformClick()
+        MainWindow.PasteSequence(main, "GGA")
         main.chkReturnMr.Checked = True
         main.cmdCompositionOk.PerformClick()
         Dim mass As Double = CurrentSample.MW
@@ -54,7 +41,7 @@ Public Class SaveTests
         Assert.Equal(3L, CLng(Scalar("SELECT SUM(Moles) FROM PeptideComposition p JOIN Samples s ON p.SampleId = s.id WHERE s.Name = 'Saved GGA'")))
         Assert.DoesNotContain("*", main.tabMain.TabPages(0).Text)
         main.mnuFileNew.PerformClick()
-        Reload()
+        MainWindow.ReadDatabaseAgain()
         Dim id As Long = CLng(Scalar("SELECT id FROM Samples WHERE Name = 'Saved GGA'"))
         MainWindow.Answering(DialogResult.OK, Sub() main.cmbSampleName.SelectedIndex = Array.IndexOf(SampleListIds, id))
         Assert.Equal(mass, main.txtMW.Value, 4)
@@ -108,7 +95,7 @@ Public Class SaveTests
                                                                 End Sub)
         Assert.Equal(New Date(2020, 5, 1), CDate(Scalar("SELECT ExperimentDate FROM VelocExperiment WHERE id = " & id)).Date)
         main.mnuFileNew.PerformClick()
-        Reload()
+        MainWindow.ReadDatabaseAgain()
         MainWindow.Answering(DialogResult.OK, Sub() main.cmbVelExpName.SelectedIndex = Array.IndexOf(VelExpListIds, id))
         Assert.Equal(4.5, CurrentVelExp.Sstar * 1.0E+13, 6)
     End Sub
@@ -187,9 +174,7 @@ Public Class SaveTests
                                  End If
                              End Sub, Sub() main.mnuUpdateAmino.PerformClick())
         Assert.Equal(132.5, CDbl(Scalar("SELECT Mr FROM Amino WHERE NameThree = 'MET'")))
-        MainWindow.Raise(main.chkMWfromComp, "Click")
-        Clipboard.SetText("M")
-        main.cmdPeptidePaste.PerformClick()
+        MainWindow.PasteSequence(main, "M")
         Assert.Equal(132.5 + 18.0153, main.txtMWFromComp.Value, 4)
         main.cmdCompositionCancel.PerformClick()
     End Sub
