@@ -235,6 +235,7 @@ Partial Module Database_module
         Dim NewTable As New DataTable ' This holds the new or modified version
         Dim DBSelect As String
         Dim errs() As DataRow
+        Dim WasOpen As Boolean
 
         NewTable = table.GetChanges() ' Get a new table with all the edits in it.  Don't want to accept at this point, in case of a database error.
         ' Nothing pending counts as success, and the database is not opened.
@@ -247,6 +248,7 @@ Partial Module Database_module
             DBSelect = "SELECT * FROM " & tablename
             ' WriteTableUpdates always closes DBCon in the Finally block, so code that uses DBCon
             ' afterwards must open it again.
+            WasOpen = DBCon.State = ConnectionState.Open
             Call OpenDB("")
             Using DBAdapter As New SQLiteDataAdapter(DBSelect, DBCon)
                 Using CB = New SQLiteCommandBuilder(DBAdapter)
@@ -271,7 +273,8 @@ Partial Module Database_module
             ' again.
             Exit Function
         Finally
-            DBCon.Close()
+            ' A connection the caller opened (the import, with its transactions) stays open.
+            If Not WasOpen Then DBCon.Close()
         End Try
 
         Application.DoEvents() 'we have time here to look for changes.  Just for fun

@@ -166,7 +166,7 @@ Partial Public Class frmDbImport
                     ' if the record has already been imported, then skip it, otherwise import it
                     If IsDBNull(currentrow("Imported")) Then currentrow("Imported") = False
 
-                    If chkIgnore.Checked And currentrow("Imported") = True Then ' check to see if indicated as already imported
+                    If chkIgnore.Checked And currentrow("Imported") <> 0 Then ' check to see if indicated as already imported
                         rtbLog.AppendTextLine("Amino acid '" & currentrow("namethree") & "' has already been imported and therefore will be skipped.")
                     Else ' see if it already exists in the current database
                         found = False 'tracks whether or not the amino acid of interest already exists in the current database
@@ -296,7 +296,7 @@ Partial Public Class frmDbImport
                         ' if the record has already been imported, then skip it, otherwise import it
                         If IsDBNull(currentrow("Imported")) Then currentrow("Imported") = False
 
-                        If chkIgnore.Checked And currentrow("Imported") = True Then ' check to see if indicated as already imported
+                        If chkIgnore.Checked And currentrow("Imported") <> 0 Then ' check to see if indicated as already imported
                             rtbLog.AppendTextLine("Conjugate '" & currentrow("name") & "' has already been imported and therefore will be skipped.")
                         Else
                             found = False 'tracks whether or not the name of interest already exists in the current database
@@ -401,7 +401,7 @@ Partial Public Class frmDbImport
                     ' if the record has already been imported, then skip it, otherwise import it
                     If IsDBNull(currentrow("Imported")) Then currentrow("Imported") = False
 
-                    If chkIgnore.Checked And currentrow("Imported") = True Then ' check to see if indicated as already imported
+                    If chkIgnore.Checked And currentrow("Imported") <> 0 Then ' check to see if indicated as already imported
                         rtbLog.AppendTextLine("Denaturant '" & currentrow("name") & "' has already been imported and therefore will be skipped.")
                     Else
                         found = False 'tracks whether or not the denaturant name of interest already exists in the current database
@@ -511,7 +511,7 @@ Partial Public Class frmDbImport
                     ' if the record has already been imported, then skip it, otherwise import it
                     If IsDBNull(currentrow("Imported")) Then currentrow("Imported") = False
 
-                    If chkIgnore.Checked And currentrow("Imported") = True Then ' check to see if indicated as already imported
+                    If chkIgnore.Checked And currentrow("Imported") <> 0 Then ' check to see if indicated as already imported
                         If Not ExtinctionExists Then
                             rtbLog.AppendTextLine("At least some extinction values for compound '" & currentrow("name") & "' have already been imported; those imported extinction records will be skipped.")
                             ExtinctionExists = True
@@ -653,7 +653,7 @@ SkipOldExtinctionEntry:
                     ' if the record has already been imported, then skip it, otherwise import it
                     If IsDBNull(currentrow("Imported")) Then currentrow("Imported") = False
 
-                    If chkIgnore.Checked And currentrow("Imported") = True Then ' check to see if indicated as already imported
+                    If chkIgnore.Checked And currentrow("Imported") <> 0 Then ' check to see if indicated as already imported
                         rtbLog.AppendTextLine("Solute " & currentrow("name") & "'s density data has already been imported and therefore will be skipped.")
                     Else
                         found = False 'tracks whether or not the solute name of interest already exists in the current database
@@ -765,7 +765,7 @@ SkipOldExtinctionEntry:
                     ' if the record has already been imported, then skip it, otherwise import it
                     If IsDBNull(currentrow("Imported")) Then currentrow("Imported") = False
 
-                    If chkIgnore.Checked And currentrow("Imported") = True Then ' check to see if indicated as already imported
+                    If chkIgnore.Checked And currentrow("Imported") <> 0 Then ' check to see if indicated as already imported
                         rtbLog.AppendTextLine("Solute " & currentrow("name") & "'s viscosity data has already been imported and therefore will be skipped.")
                     Else
                         found = False 'tracks whether or not the solute name of interest already exists in the current database
@@ -902,6 +902,7 @@ SkipOldExtinctionEntry:
 
                     newrow = SolutesTable.NewRow
                     newrow("name") = arrTmpSoluteNames(i)
+                    newrow("id") = GetHighestID("Solutes") + 1 + i
                     If rhoid > 0 Then newrow("SoluteRhoID") = rhoid
                     If viscid > 0 Then newrow("SoluteViscID") = viscid
 
@@ -1081,7 +1082,7 @@ SkipOldExtinctionEntry:
                     ' if the record has already been imported, then skip it, otherwise import it
                     If IsDBNull(currentrow("Imported")) Then currentrow("Imported") = False
 
-                    If chkIgnore.Checked And currentrow("Imported") = True Then ' check to see if indicated as already imported
+                    If chkIgnore.Checked And currentrow("Imported") <> 0 Then ' check to see if indicated as already imported
                         rtbLog.AppendTextLine("Sample '" & currentrow("NAME") & "' has already been imported and therefore will be skipped.")
                         'record that the sample has already been imported so that we don't try to import its peptide composition data
                         ReDim Preserve arrSamples(arrSamplescounter)
@@ -1279,7 +1280,7 @@ SkipOldExtinctionEntry:
                         ' row is passed over without touching its flag. Rows of a skipped
                         ' sample are flagged, so later runs with chkIgnore pass over them
                         ' silently.
-                        If chkIgnore.Checked And currentrow("Imported") = True Then ' check to see if indicated as already imported
+                        If chkIgnore.Checked And currentrow("Imported") <> 0 Then ' check to see if indicated as already imported
                             If Not skipthissample And Not ExtinctionExists Then
                                 rtbLog.AppendTextLine("The amino acid composition for Sample '" & currentrow("samplename") & "' has already been imported and therefore will be skipped.")
                                 ExtinctionExists = True 'keep from printing out the same information for every amino acid in the sample
@@ -1398,7 +1399,7 @@ SkipOldExtinctionEntry:
                     ' check whether this row has already been imported
                     If IsDBNull(currentrow("Imported")) Then currentrow("Imported") = False
 
-                    If chkIgnore.Checked And currentrow("Imported") = True Then ' check to see if indicated as already imported
+                    If chkIgnore.Checked And currentrow("Imported") <> 0 Then ' check to see if indicated as already imported
                         If Not skipthissample And Not ExtinctionExists Then
                             rtbLog.AppendTextLine("The conjugate composition for Sample '" & currentrow("samplename") & "' has already been imported and therefore will be skipped.")
                             ExtinctionExists = True 'keep from printing out the same information for every conjugate in the sample
@@ -1498,7 +1499,7 @@ SkipOldExtinctionEntry:
                     ' if the record has already been imported, then skip it, otherwise import it
                     If IsDBNull(currentrow("Imported")) Then currentrow("Imported") = False
 
-                    If chkIgnore.Checked And currentrow("Imported") = True Then ' check to see if indicated as already imported
+                    If chkIgnore.Checked And currentrow("Imported") <> 0 Then ' check to see if indicated as already imported
                         rtbLog.AppendTextLine("Buffer '" & currentrow("NAME") & "' has already been imported and therefore will be skipped.")
                         'record that the buffer has already been imported so that we don't try to import its solute composition data
                         ReDim Preserve arrBuffers(arrBufferscounter)
@@ -1679,7 +1680,7 @@ SkipOldExtinctionEntry:
                             ' check whether this row has already been imported
                             If IsDBNull(currentrow("Imported")) Then currentrow("Imported") = False
 
-                            If chkIgnore.Checked And currentrow("Imported") = True Then ' check to see if indicated as already imported
+                            If chkIgnore.Checked And currentrow("Imported") <> 0 Then ' check to see if indicated as already imported
                                 If Not skipthisbuffer And Not ExtinctionExists Then
                                     rtbLog.AppendTextLine("The buffer composition for buffer '" & currentrow("buffername") & "' has already been imported and therefore will be skipped.")
                                     ExtinctionExists = True 'keep from printing out the same information for every component in the buffer
@@ -1793,7 +1794,7 @@ SkipOldExtinctionEntry:
                     ' if the record has already been imported, then skip it, otherwise import it
                     If IsDBNull(currentrow("Imported")) Then currentrow("Imported") = False
 
-                    If chkIgnore.Checked And currentrow("Imported") = True Then ' check to see if indicated as already imported
+                    If chkIgnore.Checked And currentrow("Imported") <> 0 Then ' check to see if indicated as already imported
                         rtbLog.AppendTextLine("Experiment '" & currentrow("NAME") & "' has already been imported and therefore will be skipped.")
                     Else
                         blnUseVelsstar = False
@@ -2195,7 +2196,7 @@ SkipOldExtinctionEntry:
                     ' if the record has already been imported, then skip it, otherwise import it
                     If IsDBNull(currentrow("Imported")) Then currentrow("Imported") = False
 
-                    If chkIgnore.Checked And currentrow("Imported") = True Then ' check to see if indicated as already imported
+                    If chkIgnore.Checked And currentrow("Imported") <> 0 Then ' check to see if indicated as already imported
                         ' With chkIgnore, a result flagged earlier is skipped without any
                         ' lookup.
                         rtbLog.AppendTextLine("Result '" & currentrow("NAME") & "' has already been imported and therefore will be skipped.")

@@ -133,7 +133,7 @@ Partial Public Class frmDbImport
         End If
     End Sub
 
-    Private Sub cmdDone_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDone.Click
+    Private Sub cmdDone_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDone.Click, cmdQuit.Click
         Me.Close()
     End Sub
 
@@ -170,6 +170,19 @@ Partial Public Class frmDbImport
             Static bMsgDisplayed As Boolean
             If Not bMsgDisplayed Then
                 MsgBox("Note that importing these old default values may not be a good idea, because results calculated using this version may be slightly different than those calculated with version 1 and 2, due to the use of more accurate formulae for the properties of water, changes to the International Practical Temperature Scale, and changes to the recommended values for the fundamental constants (yes even such basic quantities do change slightly over 25 years!). Thus, for example, if you have set the default buffer viscosity to match your favorite buffer, the value calculated by versions 1 or 2 will differ by 0.04% from ones calculated by this version, because the recommended value for the viscosity of water at 20C was revised downward by 0.04%.", MsgBoxStyle.Information, TheProgram)
+                bMsgDisplayed = True
+            End If
+        End If
+    End Sub
+
+    Private Sub chkImportLinks_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles chkImportSamples.CheckedChanged, chkImportBuffers.CheckedChanged, chkImportExperiments.CheckedChanged
+        ' Imported experiments link to their samples and buffers, and results to their samples
+        ' and experiments, by name; a record left out can be linked only to a current one of the
+        ' same name.
+        If Not CType(sender, CheckBox).Checked And (chkImportExperiments.Checked Or chkImportResults.Checked) Then
+            Static bMsgDisplayed As Boolean
+            If Not bMsgDisplayed Then
+                MsgBox("Note that imported experiments are linked to their samples and buffers, and imported results to their samples and experiments, by name. Records that are not imported can be linked only to current records of the same name, and the import log notes each link that cannot be made.", MsgBoxStyle.Information, TheProgram)
                 bMsgDisplayed = True
             End If
         End If

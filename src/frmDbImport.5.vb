@@ -142,7 +142,7 @@ Partial Public Class frmDbImport
                     If IsDBNull(OldRow("Imported")) Then OldRow("Imported") = False
                     ' VB And evaluates both operands, which is one more reason the null had to be
                     ' replaced first.
-                    If chkIgnore.Checked = True And OldRow("Imported") = True Then
+                    If chkIgnore.Checked = True And OldRow("Imported") <> 0 Then
                         rtbLog.AppendTextLine("Amino acid '" & OldRow("namethree") & "' has already been imported and therefore will be skipped.")
                         GoTo NextAmino
                     End If
@@ -246,7 +246,7 @@ NextAmino:
                     End If
 
                     If IsDBNull(OldRow("Imported")) Then OldRow("Imported") = False
-                    If chkIgnore.Checked = True And OldRow("Imported") = True Then
+                    If chkIgnore.Checked = True And OldRow("Imported") <> 0 Then
                         rtbLog.AppendTextLine("Conjugate '" & OldRow("name") & "' has already been imported and therefore will be skipped.")
                         GoTo NextConjugateRecord
                     End If
@@ -322,7 +322,7 @@ NextConjugateRecord:
                 k = 0
                 For Each OldRow In DenatureOld.Rows
                     If IsDBNull(OldRow("Imported")) Then OldRow("Imported") = False
-                    If chkIgnore.Checked = True And OldRow("Imported") = True Then
+                    If chkIgnore.Checked = True And OldRow("Imported") <> 0 Then
                         rtbLog.AppendTextLine("Denaturant '" & OldRow("name") & "' has already been imported and therefore will be skipped.")
                         GoTo NextDenaturant
                     End If
@@ -403,7 +403,7 @@ NextDenaturant:
                         ExtinctionIgnored = False
                     End If
                     If IsDBNull(OldRow("Imported")) Then OldRow("Imported") = False
-                    If chkIgnore.Checked = True And OldRow("Imported") = True Then
+                    If chkIgnore.Checked = True And OldRow("Imported") <> 0 Then
                         If ExtinctionIgnored = False Then
                             rtbLog.AppendTextLine("At least some extinction values for compound '" & OldRow("name") & "' have already been imported; those imported extinction records will be skipped.")
                             ExtinctionIgnored = True
@@ -508,7 +508,7 @@ NextExt:
                 k = 0
                 For Each OldRow In RhoOld.Rows
                     If IsDBNull(OldRow("Imported")) Then OldRow("Imported") = False
-                    If chkIgnore.Checked = True And OldRow("Imported") = True Then
+                    If chkIgnore.Checked = True And OldRow("Imported") <> 0 Then
                         rtbLog.AppendTextLine("Solute " & OldRow("name") & "'s density data has already been imported and therefore will be skipped.")
                         GoTo NextRho
                     End If
@@ -589,7 +589,7 @@ NextRho:
                 k = 0
                 For Each OldRow In ViscOld.Rows
                     If IsDBNull(OldRow("Imported")) Then OldRow("Imported") = False
-                    If chkIgnore.Checked = True And OldRow("Imported") = True Then
+                    If chkIgnore.Checked = True And OldRow("Imported") <> 0 Then
                         rtbLog.AppendTextLine("Solute " & OldRow("name") & "'s viscosity data has already been imported and therefore will be skipped.")
                         GoTo NextVisc
                     End If
@@ -695,6 +695,7 @@ NextVisc:
 
                     Dim NewRow As DataRow = SolutesTable.NewRow
                     NewRow("name") = SoluteNames(i)
+                    NewRow("id") = GetHighestID("Solutes") + 1 + i
                     ' An id of 0 means no series with that name was found, and the link column is
                     ' left unset.
                     If RhoSeriesID > 0 Then NewRow("SoluteRhoID") = RhoSeriesID
@@ -846,7 +847,7 @@ NewLiquidDensity:
                 k = 0
                 For Each OldRow In SampleOld.Rows
                     If IsDBNull(OldRow("Imported")) Then OldRow("Imported") = False
-                    If chkIgnore.Checked = True And OldRow("Imported") = True Then
+                    If chkIgnore.Checked = True And OldRow("Imported") <> 0 Then
                         rtbLog.AppendTextLine("Sample '" & OldRow("NAME") & "' has already been imported and therefore will be skipped.")
                         ReDim Preserve ImportedSampleNames(Nsamples)
                         ImportedSampleNames(Nsamples) = OldRow("NAME")
@@ -1163,7 +1164,7 @@ NextSample:
                         End If
 
                         If IsDBNull(OldRow("Imported")) Then OldRow("Imported") = False
-                        If chkIgnore.Checked = True And OldRow("Imported") = True Then
+                        If chkIgnore.Checked = True And OldRow("Imported") <> 0 Then
                             If AminoOldCompKey = False And importAminoComp = False Then
                                 rtbLog.AppendTextLine("The amino acid composition for Sample '" & CurrentSampleName & "' has already been imported and therefore will be skipped.")
                                 importAminoComp = True
@@ -1301,7 +1302,7 @@ NextCompositionRecord:
                         End If
 
                         If IsDBNull(OldRow("Imported")) Then OldRow("Imported") = False
-                        If chkIgnore.Checked = True And OldRow("Imported") = True Then
+                        If chkIgnore.Checked = True And OldRow("Imported") <> 0 Then
                             If AminoOldCompKey = False And importAminoComp = False Then
                                 rtbLog.AppendTextLine("The conjugate composition for Sample '" & CurrentSampleName & "' has already been imported and therefore will be skipped.")
                                 importAminoComp = True
@@ -1372,7 +1373,7 @@ NextConjugateComposition:
                 k = 0
                 For Each OldRow In BufferOld.Rows
                     If IsDBNull(OldRow("Imported")) Then OldRow("Imported") = False
-                    If chkIgnore.Checked = True And OldRow("Imported") = True Then
+                    If chkIgnore.Checked = True And OldRow("Imported") <> 0 Then
                         rtbLog.AppendTextLine("Buffer '" & OldRow("NAME") & "' has already been imported and therefore will be skipped.")
                         ReDim Preserve ImportedBufferNames(Nbuffers)
                         ImportedBufferNames(Nbuffers) = OldRow("NAME")
@@ -1552,7 +1553,7 @@ NextBuffer:
                         End If
                         ' This follows the same skip and flag rules as the amino acid composition.
                         If IsDBNull(OldRow("Imported")) Then OldRow("Imported") = False
-                        If chkIgnore.Checked = True And OldRow("Imported") = True Then
+                        If chkIgnore.Checked = True And OldRow("Imported") <> 0 Then
                             If AminoOldCompKey = False And importAminoComp = False Then
                                 rtbLog.AppendTextLine("The buffer composition for buffer '" & BufferName & "' has already been imported and therefore will be skipped.")
                                 importAminoComp = True
@@ -1655,7 +1656,7 @@ NextBufferComposition:
                     ' velocity import. Example: modified at 10:00 with k = 3 gives 10:07.
                     ModifiedDate = CDate(OldRow("modified")).AddMinutes(2 * k + 1)
                     If IsDBNull(OldRow("Imported")) Then OldRow("Imported") = False
-                    If chkIgnore.Checked = True And OldRow("Imported") = True Then
+                    If chkIgnore.Checked = True And OldRow("Imported") <> 0 Then
                         rtbLog.AppendTextLine("Experiment '" & OldRow("NAME") & "' has already been imported and therefore will be skipped.")
                         GoTo NextExperimentRecord
                     End If
@@ -2059,7 +2060,7 @@ NextExperimentRecord:
                 k = 0
                 For Each OldRow In ResultOld.Rows
                     If IsDBNull(OldRow("Imported")) Then OldRow("Imported") = False
-                    If chkIgnore.Checked = True And OldRow("Imported") = True Then
+                    If chkIgnore.Checked = True And OldRow("Imported") <> 0 Then
                         rtbLog.AppendTextLine("Result '" & OldRow("NAME") & "' has already been imported and therefore will be skipped.")
                         GoTo NextResult
                     End If
@@ -2212,9 +2213,9 @@ NextExperimentRecord:
                                 ' matched and mgml is positive. The ks correction is applied only
                                 ' when that sample has a ks value. Example: 4.013 with mgml 1.0
                                 ' and ks 0.01 becomes 4.013 / 1.01 ≈ 3.973.
-                                If ConversionSampleStringKey > -1 And OldRow("mgml") > 0 Then
+                                If ConversionSampleStringKey > -1 And VelExptOld.Rows(OldVelexptPrimaryKeyRecord)("mgml") > 0 Then
                                     If Not IsDBNull(SampleTable.Rows(ConversionSampleStringKey)("ks")) Then
-                                        S20wvalue = S20wvalue / (1 + OldRow("mgml") * SampleTable.Rows(ConversionSampleStringKey)("ks"))
+                                        S20wvalue = S20wvalue / (1 + VelExptOld.Rows(OldVelexptPrimaryKeyRecord)("mgml") * SampleTable.Rows(ConversionSampleStringKey)("ks"))
                                     End If
                                     NewRow("S20w") = S20wvalue
                                 End If
@@ -2312,12 +2313,14 @@ NextResult:
                 DefaultsTable.Rows(0)("viscosity") = DefaultsOld.Rows(0)("viscosity")
                 DefaultVisc = DefaultsOld.Rows(0)("viscosity")
                 rtbLog.AppendBoldTextLine("Imported default buffer viscosity = " & 100 * DefaultsOld.Rows(0)("viscosity").ToString & " cp.")
-                DefaultsTable.Rows(0)("temperature") = DefaultsOld.Rows(0)("temperature")
+                DefaultsTable.Rows(0)("EquilibriumTemperature") = DefaultsOld.Rows(0)("temperature")
                 DefaultEqTemp = DefaultsOld.Rows(0)("temperature")
                 ' The old single temperature becomes the equilibrium and diffusion default. The
                 ' velocity default is always set to 20.
                 DefaultDiffTemp = DefaultEqTemp
                 DefaultVelTemp = 20.0
+                DefaultsTable.Rows(0)("DiffusionTemperature") = DefaultDiffTemp
+                DefaultsTable.Rows(0)("VelocityTemperature") = DefaultVelTemp
                 rtbLog.AppendBoldTextLine("Imported old default experiment temperature = " & DefaultsOld.Rows(0)("temperature").ToString & " C. This will be used as the default temperature for equilibrium and diffusion experiments. The default temperature for velocity experiments will be set as 20C.")
                 DefaultsTable.Rows(0)("pH") = DefaultsOld.Rows(0)("pH")
                 DefaultpH = DefaultsOld.Rows(0)("pH")

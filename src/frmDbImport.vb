@@ -74,18 +74,6 @@ Partial Public Class frmDbImport
 
     Private Const LogIndent As Integer = 20
 
-    ''' <summary>
-    ''' Ansi matches the "A" entry point, so strings are passed as single-byte characters. Long is
-    ''' 64-bit in VB.NET while the Win32 function works with a 32-bit int.
-    ''' </summary>
-    Public Declare Ansi Function GetPrivateProfileInt Lib "kernel32" Alias "GetPrivateProfileIntA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal nDefault As Long, ByVal lpFileName As String) As Long
-
-    ''' <summary>
-    ''' Per the Win32 API, nSize counts characters, so it must not exceed the length of the string
-    ''' passed as lpReturnedString, or the API writes past the buffer.
-    ''' </summary>
-    Public Declare Ansi Function GetPrivateProfileString Lib "kernel32" Alias "GetPrivateProfileStringA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByVal lpReturnedString As String, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
-
     Public Sub New()
         InitializeComponent()
     End Sub

@@ -45,6 +45,7 @@ Partial Friend Class frmMain
     Private Sub mnuImportV1Database_Click(sender As Object, e As EventArgs) Handles mnuImportV1Database.Click
         ' The shared import dialog is reset before each use: cleared log, start disabled, first
         ' tab.
+        If frmImport Is Nothing Then frmImport = New frmDbImport
         frmImport.IsVersion2 = False
         frmImport.rtbLog.Clear()
         frmImport.cmdStart.Enabled = False
@@ -60,6 +61,7 @@ Partial Friend Class frmMain
     ''' Same reset as the version 1 import, with IsVersion2 set.
     ''' </summary>
     Private Sub mnuImportV2Database_Click(sender As Object, e As EventArgs) Handles mnuImportV2Database.Click
+        If frmImport Is Nothing Then frmImport = New frmDbImport
         frmImport.IsVersion2 = True
         frmImport.rtbLog.Clear()
         frmImport.cmdStart.Enabled = False

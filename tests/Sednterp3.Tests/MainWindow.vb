@@ -120,6 +120,17 @@ Module MainWindow
         Next
     End Sub
 
+    ''' <summary>
+    ''' Picks a folder in Mono's folder browser and presses OK. Its tree did not select a folder
+    ''' under /tmp when given the path, so the path is put where a click in the tree puts it.
+    ''' </summary>
+    Sub ChooseFolder(dialog As Form, path As String)
+        Dim flags As Reflection.BindingFlags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+        Dim browser As Object = dialog.GetType().GetField("owner", flags).GetValue(dialog)
+        GetType(FolderBrowserDialog).GetField("selectedPath", flags).SetValue(browser, path)
+        DirectCast(dialog.AcceptButton, Button).PerformClick()
+    End Sub
+
     Private Iterator Function Descendants(c As Control) As IEnumerable(Of Control)
         For Each child As Control In c.Controls
             Yield child
