@@ -28,8 +28,8 @@ Public Class RichTextBoxPrinter
 
 	'Declare the SendMessage API so that we can send a message directly to 
 	'the underlying Win32 classes, bypassing the .NET event model.
-	<Runtime.InteropServices.DllImport("user32.dll", CharSet:=Runtime.InteropServices.CharSet.Auto, SetLastError:=True)> _
 	Private Shared Function SendMessage(ByVal hWnd As IntPtr, ByVal msg As Integer, ByVal wp As IntPtr, ByVal lp As IntPtr) As IntPtr
+		Return User32.SendMessage(hWnd, msg, wp, lp)
 	End Function
 
 	''' <summary>The structure represents a range of text in a rich edit control.</summary>

@@ -1,0 +1,31 @@
+' Stand-in for user32's SendMessage with EM_FORMATRANGE, which RichTextBoxPrinter sends and Mono
+' can't: it lays the box's text out from the range's start in the FORMATRANGE rectangle (twips, as
+' the printer sets them), draws it on the page's device context when wp is not zero, and returns
+' the index of the first character that did not fit. The text is drawn in the box's font, without
+' the runs' own fonts.
+Imports System.Runtime.InteropServices
+
+Module User32
+    Private Const EM_FORMATRANGE As Integer = &H400 + 57
+    Private Const Hundredth2Twips As Single = 14
+
+    Public Function SendMessage(ByVal hWnd As IntPtr, ByVal msg As Integer, ByVal wp As IntPtr, ByVal lp As IntPtr) As IntPtr
+        If msg <> EM_FORMATRANGE Then Return IntPtr.Zero
+        Dim box As RichTextBox = DirectCast(Control.FromHandle(hWnd), RichTextBox)
+        ' FORMATRANGE: hdc, hdcTarget, rc and rcPage (left, top, right, bottom), then cpMin, cpMax.
+        Dim rc As Integer = 2 * IntPtr.Size
+        Dim area As RectangleF = RectangleF.FromLTRB(Marshal.ReadInt32(lp, rc) / Hundredth2Twips, Marshal.ReadInt32(lp, rc + 4) / Hundredth2Twips,
+                                                     Marshal.ReadInt32(lp, rc + 8) / Hundredth2Twips, Marshal.ReadInt32(lp, rc + 12) / Hundredth2Twips)
+        Dim cpMin As Integer = Marshal.ReadInt32(lp, rc + 32)
+        Dim cpMax As Integer = Marshal.ReadInt32(lp, rc + 36)
+        If cpMax < 0 OrElse cpMax > box.TextLength Then cpMax = box.TextLength
+        Dim text As String = box.Text.Substring(cpMin, cpMax - cpMin)
+        Dim fitted, lines As Integer
+        Using page As Graphics = Graphics.FromHdc(Marshal.ReadIntPtr(lp))
+            page.PageUnit = GraphicsUnit.Display
+            page.MeasureString(text, box.Font, area.Size, StringFormat.GenericDefault, fitted, lines)
+            If wp <> IntPtr.Zero Then page.DrawString(text.Substring(0, fitted), box.Font, Brushes.Black, area, StringFormat.GenericDefault)
+        End Using
+        Return New IntPtr(cpMin + fitted)
+    End Function
+End Module
