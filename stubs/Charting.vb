@@ -445,13 +445,52 @@ Namespace Global.System.Windows.Forms.DataVisualization.Charting
 
         Public Sub SaveImage(stream As Stream, format As ImageFormat)
             Using bmp As Bitmap = DrawToImage()
-                bmp.Save(stream, format)
+                If format.Guid = ImageFormat.Emf.Guid Then WriteEmf(bmp, stream) Else bmp.Save(stream, format)
             End Using
         End Sub
         Public Sub SaveImage(fileName As String, format As ChartImageFormat)
-            Using bmp As Bitmap = DrawToImage()
-                bmp.Save(fileName, ToImageFormat(format))
+            Using file As New FileStream(fileName, FileMode.Create)
+                SaveImage(file, ToImageFormat(format))
             End Using
+        End Sub
+
+        ' libgdiplus has no EMF encoder (it wrote PNG bytes for Emf), so the enhanced metafile is
+        ' written here: a header, the drawing as one StretchDIBits record (a 32-bit bottom-up DIB,
+        ' SRCCOPY), and the end record, at 96 dpi.
+        Private Shared Sub WriteEmf(bmp As Bitmap, stream As Stream)
+            Dim w As Integer = bmp.Width, h As Integer = bmp.Height
+            Dim bits As Integer = w * h * 4
+            Dim w2 As New BinaryWriter(stream)
+            Dim rect As Action(Of Integer, Integer, Integer, Integer) = Sub(l, t, r, b)
+                                                                            w2.Write(l) : w2.Write(t) : w2.Write(r) : w2.Write(b)
+                                                                        End Sub
+            ' EMR_HEADER: bounds in pixels, frame in 0.01 mm, " EMF", version, size, 3 records,
+            ' 1 handle, no description or palette, a 1920 x 1080 reference device of 508 x 286 mm.
+            w2.Write(1) : w2.Write(108)
+            rect(0, 0, w - 1, h - 1)
+            rect(0, 0, CInt((w - 1) * 2540 / 96), CInt((h - 1) * 2540 / 96))
+            w2.Write(&H464D4520) : w2.Write(&H10000) : w2.Write(108 + 120 + bits + 20) : w2.Write(3)
+            w2.Write(CShort(1)) : w2.Write(CShort(0)) : w2.Write(0) : w2.Write(0) : w2.Write(0)
+            w2.Write(1920) : w2.Write(1080) : w2.Write(508) : w2.Write(286)
+            w2.Write(0) : w2.Write(0) : w2.Write(0) : w2.Write(508000) : w2.Write(285750)
+            ' EMR_STRETCHDIBITS, its BITMAPINFOHEADER and the rows from the bottom up.
+            w2.Write(81) : w2.Write(120 + bits)
+            rect(0, 0, w - 1, h - 1)
+            w2.Write(0) : w2.Write(0) : w2.Write(0) : w2.Write(0) : w2.Write(w) : w2.Write(h)
+            w2.Write(80) : w2.Write(40) : w2.Write(120) : w2.Write(bits) : w2.Write(0) : w2.Write(&HCC0020)
+            w2.Write(w) : w2.Write(h)
+            w2.Write(40) : w2.Write(w) : w2.Write(h) : w2.Write(CShort(1)) : w2.Write(CShort(32))
+            w2.Write(0) : w2.Write(bits) : w2.Write(3780) : w2.Write(3780) : w2.Write(0) : w2.Write(0)
+            Dim data As BitmapData = bmp.LockBits(New Rectangle(0, 0, w, h), ImageLockMode.ReadOnly, PixelFormat.Format32bppArgb)
+            Dim row(w * 4 - 1) As Byte
+            For y As Integer = h - 1 To 0 Step -1
+                Runtime.InteropServices.Marshal.Copy(data.Scan0 + y * data.Stride, row, 0, row.Length)
+                w2.Write(row)
+            Next
+            bmp.UnlockBits(data)
+            ' EMR_EOF
+            w2.Write(14) : w2.Write(20) : w2.Write(0) : w2.Write(16) : w2.Write(20)
+            w2.Flush()
         End Sub
 
         Private Shared Function ToImageFormat(format As ChartImageFormat) As ImageFormat

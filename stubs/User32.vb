@@ -21,11 +21,25 @@ Module User32
         If cpMax < 0 OrElse cpMax > box.TextLength Then cpMax = box.TextLength
         Dim text As String = box.Text.Substring(cpMin, cpMax - cpMin)
         Dim fitted, lines As Integer
-        Using page As Graphics = Graphics.FromHdc(Marshal.ReadIntPtr(lp))
-            page.PageUnit = GraphicsUnit.Display
-            page.MeasureString(text, box.Font, area.Size, StringFormat.GenericDefault, fitted, lines)
-            If wp <> IntPtr.Zero Then page.DrawString(text.Substring(0, fitted), box.Font, Brushes.Black, area, StringFormat.GenericDefault)
-        End Using
+        Dim page As Graphics = Graphics.FromHdc(Marshal.ReadIntPtr(lp))
+        ' For a printer's HDC libgdiplus hands back the page's own Graphics, still busy (GetHdc
+        ' refuses), on which it draws text at 100/72 of the size it measures and clips at the
+        ' rectangle as given; there the page is laid out at 72/100 and drawn unclipped, so the
+        ' text fills the rectangle. A print preview page is a separate Graphics of its own.
+        Dim onPrinter As Boolean = False
+        Try
+            page.ReleaseHdc(page.GetHdc())
+        Catch ex As MemberAccessException
+            onPrinter = True
+        End Try
+        Dim k As Single = If(onPrinter, 72 / 100.0F, 1)
+        Dim format As New StringFormat(StringFormat.GenericDefault)
+        format.FormatFlags = format.FormatFlags Or StringFormatFlags.NoClip
+        page.MeasureString(text, box.Font, New SizeF(area.Width * k, area.Height * k), format, fitted, lines)
+        If wp <> IntPtr.Zero Then page.DrawString(text.Substring(0, fitted), box.Font, Brushes.Black, New RectangleF(area.X * k, area.Y * k, area.Width * k, area.Height * k), format)
+        ' The printer page's Graphics is the printing code's to end, so it is neither disposed nor
+        ' finalized here.
+        If onPrinter Then GC.SuppressFinalize(page) Else page.Dispose()
         Return New IntPtr(cpMin + fitted)
     End Function
 End Module

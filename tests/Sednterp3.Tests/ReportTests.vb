@@ -26,4 +26,59 @@ Public Class ReportTests
         Next
     End Sub
 
+    <Fact>
+    Public Sub ReportIsCopiedToTheClipboardAsRtf()
+        Dim main As frmMain = Fresh()
+        PasteSequence(main, "MKVLAAGIV")
+        main.cmdCopyReport.PerformClick()
+        Dim rtf As String = CStr(Clipboard.GetData(DataFormats.Rtf))
+        Assert.StartsWith("{\rtf", rtf)
+        Assert.Contains("Molar mass (Da) = " & main.txtMWFromComp.Text, rtf)
+    End Sub
+
+    <Fact>
+    Public Sub SequenceDialogCopiesAndPastesThroughTheClipboard()
+        Dim main As frmMain = Fresh()
+        Raise(main.chkMWfromComp, "Click")
+        Dim copied As String = Nothing, pasted As String = Nothing, said As New List(Of String)
+        Answering(Sub(f)
+                      Dim seq As frmSeq = DirectCast(f, frmSeq)
+                      ' An empty clipboard is refused; pasted text keeps only the residue letters.
+                      Clipboard.Clear()
+                      said.AddRange(Answering(DialogResult.OK, Sub() seq.cmdCopyFrom.PerformClick()))
+                      Clipboard.SetText("mkv 10 lae" & vbCrLf)
+                      seq.cmdCopyFrom.PerformClick()
+                      pasted = seq.txtSeq.Text
+                      seq.cmdCopy.PerformClick()
+                      copied = Clipboard.GetText()
+                      seq.cmdOk.PerformClick()
+                  End Sub, Sub() main.cmdPeptideEdit.PerformClick())
+        Assert.Contains(said, Function(text) text.Contains("Clipboard is empty!"))
+        Assert.StartsWith("MKVLAE", pasted)
+        Assert.Equal("MKVLAE", copied)
+        Assert.Equal("MKVLAE", WorkingSample.Polypeptide.Sequence.Trim())
+    End Sub
+
+    <Fact>
+    Public Sub ImportLogPrintsItsSelectionAndCopiesIt()
+        Dim main As frmMain = Fresh()
+        Dim preview As New PreviewPrintController
+        Dim copied As String = Nothing
+        Answering(Sub(f)
+                      Dim import As frmDbImport = DirectCast(f, frmDbImport)
+                      import.rtbLog.AppendTextLine("First line of the log")
+                      import.rtbLog.AppendTextLine("Second line of the log")
+                      import.rtbLog.Select(0, 5)
+                      import.docLogPrintDoc.PrintController = preview
+                      import.tabMain.SelectedIndex = 1
+                      Answering(DialogResult.OK, Sub() import.cmdPrint.PerformClick())
+                      import.cmdCopy.PerformClick()
+                      copied = CStr(Clipboard.GetData(DataFormats.Rtf))
+                      import.cmdDone.PerformClick()
+                  End Sub, Sub() main.mnuImportV2Database.PerformClick())
+        Assert.Single(preview.GetPreviewPageInfo())
+        Assert.Contains("First", copied)
+        Assert.DoesNotContain("Second", copied)
+    End Sub
+
 End Class

@@ -158,4 +158,44 @@ Public Class ResultsTests
         Assert.Equal(CResult.rsltDelta1State.rsltExact, CurrentResults.Delta1State)
         Assert.Equal(0.4, main.txtHydration.Value, 6)
     End Sub
+    <Fact>
+    Public Sub ChartMenuCopiesTheDataSavesPngAndEmfPrintsAndShowsPointValues()
+        Dim main As frmMain = Enter()
+        Go(main)
+        Dim chart As MyMSChart = main.chrtAxialRatio
+        Dim points = chart.Series(0).Points
+        chart.mnuCopyData.PerformClick()
+        Dim lines As String() = Clipboard.GetText().Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
+        Assert.Equal(points.Count, lines.Length)
+        Assert.Equal(points(0).XValue.ToString & vbTab & points(0).YValues(0).ToString, lines(0))
+
+        Dim png As String = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".png")
+        Answering(Sub(f) ChooseFile(f, png), Sub() chart.mnuSavePNG.PerformClick())
+        Using image As New Drawing.Bitmap(png)
+            Assert.Equal(chart.Size, image.Size)
+        End Using
+
+        ' The enhanced metafile holds the chart at its size.
+        Dim emf As String = IO.Path.ChangeExtension(png, ".emf")
+        Answering(Sub(f) ChooseFile(f, emf), Sub() chart.mnuSaveMetafile.PerformClick())
+        Using metafile As New Drawing.Imaging.Metafile(emf)
+            Assert.Equal(Drawing.Imaging.MetafileType.Emf, metafile.GetMetafileHeader().Type)
+            Assert.Equal(New Drawing.Rectangle(Drawing.Point.Empty, chart.Size), metafile.GetMetafileHeader().Bounds)
+        End Using
+
+        ' Page setup, then the print dialog; the page is drawn as print preview draws it.
+        Dim preview As New Drawing.Printing.PreviewPrintController
+        chart.Printing.PrintDocument.PrintController = preview
+        Answering(DialogResult.OK, Sub() chart.mnuPrint.PerformClick())
+        Assert.Single(preview.GetPreviewPageInfo())
+
+        ' Hovering over a point gives its x and y in the chart's formats.
+        Dim tip As String = Nothing
+        AddHandler chart.GetToolTipText, Sub(sender, e) If e.HitTestResult.PointIndex >= 0 Then tip = e.Text
+        Dim hit = Enumerable.Range(0, chart.Width * chart.Height).Select(Function(i) New Drawing.Point(i Mod chart.Width, i \ chart.Width)).First(Function(p) chart.HitTest(p.X, p.Y).PointIndex >= 0)
+        chart.GetType().GetMethod("OnMouseMove", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(chart, {New MouseEventArgs(MouseButtons.None, 0, hit.X, hit.Y, 0)})
+        Dim point = points(chart.HitTest(hit.X, hit.Y).PointIndex)
+        Assert.Equal(Format(point.XValue, chart.ToolTipXFormatString) & ", " & Format(point.YValues(0), chart.ToolTipYFormatString), tip)
+    End Sub
+
 End Class
