@@ -695,6 +695,9 @@ Public Class frmDatabaseEdit
 
         ' Add-row mode is turned off before writing.
         grdRecordEdit.AllowUserToAddRows = False
+        ' The grid's current row is still being edited (the defaults' only row can't be left), so
+        ' its edit is ended first, or the table would not count it as changed.
+        BindingContext(CurrentTable).EndCurrentEdit()
         WriteTableUpdates(CurrentTable, CurrentTable.TableName)
 
         ' Now update the relevant physical property tables (the ListBoxes and boundboxes):

@@ -100,15 +100,15 @@ Public Class SaveTests
         Assert.Equal(4.5, CurrentVelExp.Sstar * 1.0E+13, 6)
     End Sub
 
-    <Fact>
-    Public Sub DiffusionDilutionSeriesIdReachesTheSample()
-        Dim main As frmMain = MainWindow.Fresh()
-        main.tabMain.SelectedIndex = 0
-        Dim points As Double(,) = {{1, 6.06}, {2, 6.12}, {4, 6.24}, {8, 6.48}}
+    ''' <summary>
+    ''' Presses an "Evaluate" button, enters the points in the extrapolation form, fits them, returns the
+    ''' slope over intercept to the sample and saves the series under the name in the save dialog.
+    ''' </summary>
+    Private Shared Sub FitAndSaveDilution(button As Control, points As Double(,), save As Action(Of frmSaveToDatabase))
         MainWindow.Answering(Sub(f)
                                  If TypeOf f Is frmExtrapolate Then
                                      Dim ex As frmExtrapolate = DirectCast(f, frmExtrapolate)
-                                     For i As Integer = 0 To 3
+                                     For i As Integer = 0 To points.GetUpperBound(0)
                                          Dim row As Integer = ex.grdDataEntry.Rows.Add()
                                          ex.grdDataEntry.Rows(row).Cells(0).Value = points(i, 0)
                                          ex.grdDataEntry.Rows(row).Cells(1).Value = points(i, 1)
@@ -117,18 +117,42 @@ Public Class SaveTests
                                      ex.chkReturnSampleKs.Checked = True
                                      ex.cmdSaveDilutionSeries.PerformClick()
                                  ElseIf TypeOf f Is frmSaveToDatabase Then
-                                     Dim d As frmSaveToDatabase = DirectCast(f, frmSaveToDatabase)
-                                     d.cmbDDilutionName.Text = "D series"
-                                     d.cmdSaveDDilution.PerformClick()
-                                     d.cmdClose.PerformClick()
+                                     save(DirectCast(f, frmSaveToDatabase))
+                                     DirectCast(f, frmSaveToDatabase).cmdClose.PerformClick()
                                  Else
                                      f.DialogResult = DialogResult.OK
                                  End If
-                             End Sub, Sub() MainWindow.Raise(main.chkEvaluateKD, "Click"))
+                             End Sub, Sub() MainWindow.Raise(button, "Click"))
+    End Sub
+
+    <Fact>
+    Public Sub DiffusionDilutionSeriesIdReachesTheSample()
+        Dim main As frmMain = MainWindow.Fresh()
+        main.tabMain.SelectedIndex = 0
+        FitAndSaveDilution(main.chkEvaluateKD, {{1, 6.06}, {2, 6.12}, {4, 6.24}, {8, 6.48}}, Sub(d)
+                                                                                                 d.cmbDDilutionName.Text = "D series"
+                                                                                                 d.cmdSaveDDilution.PerformClick()
+                                                                                             End Sub)
         Dim id As Long = CLng(Scalar("SELECT id FROM DilutionSeries WHERE Name = 'D series'"))
         Assert.Equal(id, CurrentSample.D_DilutionSeriesID)
         ' D = 6 (1 + 0.01 c): kD = slope / intercept.
         Assert.Equal(0.01, CurrentSample.KD, 9)
+    End Sub
+
+    <Fact>
+    Public Sub SedimentationDilutionSeriesIsSavedWithItsPointsAndFit()
+        Dim main As frmMain = MainWindow.Fresh()
+        main.tabMain.SelectedIndex = 0
+        FitAndSaveDilution(main.chkEvaluateKs, {{1, 4.4}, {2, 4.3}, {4, 4.1}, {8, 3.7}}, Sub(d)
+                                                                                              d.cmbSDilutionName.Text = "s series"
+                                                                                              d.cmdSaveSDilution.PerformClick()
+                                                                                          End Sub)
+        Dim id As Long = CLng(Scalar("SELECT id FROM DilutionSeries WHERE Name = 's series'"))
+        Assert.Equal(id, CurrentSample.s_DilutionSeriesID)
+        Assert.Equal(0L, CLng(Scalar("SELECT IsDiffusion FROM DilutionSeries WHERE id = " & id)))
+        Assert.Equal(4L, CLng(Scalar("SELECT COUNT(*) FROM DilutionValues WHERE SeriesId = " & id)))
+        ' The sample's ks is the stored fit's slope over its intercept.
+        Assert.Equal(CDbl(Scalar("SELECT Slope / Intercept FROM DilutionSeries WHERE id = " & id)), CurrentSample.Ks, 9)
     End Sub
 
     <Fact>
@@ -177,6 +201,32 @@ Public Class SaveTests
         MainWindow.PasteSequence(main, "M")
         Assert.Equal(132.5 + 18.0153, main.txtMWFromComp.Value, 4)
         main.cmdCompositionCancel.PerformClick()
+    End Sub
+
+    <Fact>
+    Public Sub AlteredProgramDefaultIsStoredAndUsed()
+        Dim main As frmMain = MainWindow.Fresh()
+        Dim pH As Double = DefaultpH
+        Try
+            MainWindow.Answering(Sub(f)
+                                     Dim ed As frmDatabaseEdit = DirectCast(f, frmDatabaseEdit)
+                                     MainWindow.Answering(DialogResult.OK, Sub()
+                                                                               ' Typed into the pH cell of the single row.
+                                                                               ed.grdRecordEdit.CurrentCell = ed.grdRecordEdit.Rows(0).Cells("pH")
+                                                                               ed.grdRecordEdit.BeginEdit(True)
+                                                                               ed.grdRecordEdit.EditingControl.Text = "6.5"
+                                                                               ed.grdRecordEdit.EndEdit()
+                                                                               ed.cmdApply.PerformClick()
+                                                                           End Sub)
+                                     ed.cmdDone.PerformClick()
+                                 End Sub, Sub() main.mnuSaveDefaults.PerformClick())
+            Assert.Equal(6.5, CDbl(Scalar("SELECT pH FROM Defaults")))
+            Assert.Equal(6.5, DefaultpH)
+        Finally
+            DefaultsTable.Rows(0)("pH") = pH
+            WriteTableUpdates(DefaultsTable, "Defaults")
+            LoadDefaults()
+        End Try
     End Sub
 
     <Fact>
