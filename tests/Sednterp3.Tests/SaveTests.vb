@@ -204,6 +204,34 @@ Public Class SaveTests
     End Sub
 
     <Fact>
+    Public Sub DeactivatedSoluteIsRetiredAndUndoKeepsAnother()
+        Dim main As frmMain = MainWindow.Fresh()
+        Dim pick As Action(Of frmDatabaseEdit, String) = Sub(ed, name)
+                                                            For Each row As DataGridViewRow In ed.grdRecordEdit.Rows
+                                                                If CStr(row.Cells("name").Value) = name Then ed.grdRecordEdit.CurrentCell = row.Cells("name")
+                                                            Next
+                                                        End Sub
+        Try
+            MainWindow.Answering(Sub(f)
+                                     Dim ed As frmDatabaseEdit = DirectCast(f, frmDatabaseEdit)
+                                     pick(ed, "Sucrose")
+                                     ed.cmdDeactivate.PerformClick()
+                                     ed.cmdUndo.PerformClick()
+                                     pick(ed, "Glycerol")
+                                     ed.cmdDeactivate.PerformClick()
+                                     MainWindow.Answering(DialogResult.OK, Sub() ed.cmdApply.PerformClick())
+                                     ed.cmdDone.PerformClick()
+                                 End Sub, Sub() main.mnuUpdateSolutes.PerformClick())
+            Assert.Equal(0L, CLng(Scalar("SELECT active FROM Solutes WHERE name = 'Glycerol'")))
+            Assert.Equal(1L, CLng(Scalar("SELECT active FROM Solutes WHERE name = 'Sucrose'")))
+            Assert.Empty(SolutesTable.Select("name = 'Glycerol'"))
+        Finally
+            Scalar("UPDATE Solutes SET active = 1")
+            MainWindow.ReadDatabaseAgain()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AlteredProgramDefaultIsStoredAndUsed()
         Dim main As frmMain = MainWindow.Fresh()
         Dim pH As Double = DefaultpH
