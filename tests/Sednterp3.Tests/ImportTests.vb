@@ -211,4 +211,20 @@ Public Class ImportTests
         Assert.True(run.Item2.Any(Function(text) text.Contains("Did not find the file phyconst.mdb in the folder " & folder)), String.Join("|", run.Item2))
     End Sub
 
+    <Fact>
+    Public Sub QuitReturnsToTheMainWindowWithoutImporting()
+        Dim main As frmMain = Fresh()
+        Dim closed, closedByQuit As Boolean, log As String = Nothing
+        Answering(Sub(f)
+                      Dim import As frmDbImport = DirectCast(f, frmDbImport)
+                      AddHandler import.FormClosing, Sub() closed = True
+                      import.cmdQuit.PerformClick()
+                      closedByQuit = closed
+                      log = import.rtbLog.Text
+                      If Not closed Then import.Close()
+                  End Sub, Sub() main.mnuImportV1Database.PerformClick())
+        Assert.True(closedByQuit)
+        Assert.Equal("", log)
+    End Sub
+
 End Class
