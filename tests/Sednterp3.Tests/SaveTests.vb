@@ -33,6 +33,7 @@ Public Class SaveTests
         main.chkReturnMr.Checked = True
         main.cmdCompositionOk.PerformClick()
         Dim mass As Double = CurrentSample.MW
+        Assert.EndsWith("*", main.tabMain.TabPages(0).Text)
         InSaveDialog(Sub() main.cmdSaveSample.PerformClick(), Sub(d)
                                                                     d.cmbSampleName.Text = "Saved GGA"
                                                                     d.cmdSaveSample.PerformClick()
