@@ -9,7 +9,6 @@ Imports System.Data.SQLite
 Namespace Global.System.Data.OleDb
 
     Public Class OleDbConnection
-        Implements IDisposable
 
         Friend ReadOnly Inner As New SQLiteConnection
         Private mConnectionString As String = ""
@@ -45,10 +44,6 @@ Namespace Global.System.Data.OleDb
         Public Function BeginTransaction() As OleDbTransaction
             Return New OleDbTransaction(Inner.BeginTransaction())
         End Function
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            Inner.Dispose()
-        End Sub
     End Class
 
     Public Class OleDbTransaction
@@ -79,7 +74,6 @@ Namespace Global.System.Data.OleDb
     End Class
 
     Public Class OleDbCommand
-        Implements IDisposable
 
         Public Property Connection As OleDbConnection
         Public Property Transaction As OleDbTransaction
@@ -97,9 +91,6 @@ Namespace Global.System.Data.OleDb
                 Return command.ExecuteNonQuery()
             End Using
         End Function
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-        End Sub
     End Class
 
     Public Class OleDbDataAdapter
