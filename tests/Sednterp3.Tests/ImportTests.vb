@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Data.SQLite
 Imports Xunit
 
 ''' <summary>
@@ -65,30 +64,9 @@ Public Class ImportTests
         "CREATE TABLE defaults (id INTEGER PRIMARY KEY, VBar REAL, density REAL, viscosity REAL, temperature REAL, pH REAL, sk REAL);" &
         "INSERT INTO defaults VALUES (1, 0.73, 1.0, 0.0101, 5, 7.2, 0.008);"
 
-    Private Shared Sub MakeOldDatabase(path As String, sql As String)
-        Using con As New SQLiteConnection("Data Source=" & path)
-            con.Open()
-            Using cmd As New SQLiteCommand(sql, con)
-                cmd.ExecuteNonQuery()
-            End Using
-        End Using
-    End Sub
-
     Private Shared Function Number(sql As String) As Double
-        Using con As New SQLiteConnection("Data Source=" & MainWindow.DatabasePath)
-            con.Open()
-            Using cmd As New SQLiteCommand(sql, con)
-                Return CDbl(cmd.ExecuteScalar())
-            End Using
-        End Using
+        Return CDbl(Scalar(sql))
     End Function
-
-    ''' <summary>The other tests expect the shipped defaults, which the import replaced.</summary>
-    Private Shared Sub RestoreDefaults(values As Object())
-        DefaultsTable.Rows(0).ItemArray = values
-        WriteTableUpdates(DefaultsTable, "Defaults")
-        LoadDefaults()
-    End Sub
 
     ''' <summary>
     ''' Opens the import dialog from the menu, picks the source with the dialog's own browse button,
@@ -131,8 +109,8 @@ Public Class ImportTests
     Public Sub Version1DatabaseIsImportedAndASecondRunSkipsIt()
         Dim main As frmMain = Fresh()
         Dim folder As String = Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "sednterp1-" & Guid.NewGuid().ToString("N"))).FullName
-        MakeOldDatabase(Path.Combine(folder, "phyconst.mdb"), Version1Reference)
-        MakeOldDatabase(Path.Combine(folder, "sednterp.mdb"), Version1User)
+        TestDatabase.Execute(Path.Combine(folder, "phyconst.mdb"), Version1Reference)
+        TestDatabase.Execute(Path.Combine(folder, "sednterp.mdb"), Version1User)
         Dim ini As String = Path.Combine(folder, "sednterp.ini")
         File.WriteAllText(ini, "[default]" & vbLf & "vbar=0.72" & vbLf & "t=4" & vbLf & "sk=0.01" & vbLf & "[options]" & vbLf & "TellerMethod=True" & vbLf & "formscalingpercent=100" & vbLf)
         Dim defaults As Object() = DefaultsTable.Rows(0).ItemArray
@@ -165,7 +143,7 @@ Public Class ImportTests
     Public Sub Version2DatabaseIsImportedAndASecondRunSkipsIt()
         Dim main As frmMain = Fresh()
         Dim source As String = Path.Combine(Path.GetTempPath(), "sednterp2-" & Guid.NewGuid().ToString("N") & ".db")
-        MakeOldDatabase(source, Version2)
+        TestDatabase.Execute(source, Version2)
         Dim defaults As Object() = DefaultsTable.Rows(0).ItemArray
         Try
             ' First without the experiments: the result's s20,w then comes from the old experiment

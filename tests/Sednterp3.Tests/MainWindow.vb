@@ -43,6 +43,13 @@ Module MainWindow
         InitComponentArrays()
     End Sub
 
+    ''' <summary>Puts back the defaults row a test changed (the other tests expect the shipped one) and reloads it.</summary>
+    Sub RestoreDefaults(values As Object())
+        DefaultsTable.Rows(0).ItemArray = values
+        WriteTableUpdates(DefaultsTable, "Defaults")
+        LoadDefaults()
+    End Sub
+
     ''' <summary>Presses a "standard value" button and types the value and its temperature in the dialog.</summary>
     Sub EnterStandard(button As Control, value As Double, temperature As Double)
         Answering(Sub(f)

@@ -1,4 +1,3 @@
-Imports System.Data.SQLite
 
 ''' <summary>Saving and loading records through the program's own dialogs, the File menu and the editor.</summary>
 <Collection("Main window")>
@@ -17,13 +16,6 @@ Public Class SaveTests
                                  End If
                              End Sub, open)
         Return said
-    End Function
-
-    Private Shared Function Scalar(sql As String) As Object
-        Using con As New SQLiteConnection("Data Source=" & MainWindow.DatabasePath), cmd As New SQLiteCommand(sql, con)
-            con.Open()
-            Return cmd.ExecuteScalar()
-        End Using
     End Function
 
     <Fact>
@@ -235,7 +227,7 @@ Public Class SaveTests
     <Fact>
     Public Sub AlteredProgramDefaultIsStoredAndUsed()
         Dim main As frmMain = MainWindow.Fresh()
-        Dim pH As Double = DefaultpH
+        Dim defaults As Object() = DefaultsTable.Rows(0).ItemArray
         Try
             MainWindow.Answering(Sub(f)
                                      Dim ed As frmDatabaseEdit = DirectCast(f, frmDatabaseEdit)
@@ -252,9 +244,7 @@ Public Class SaveTests
             Assert.Equal(6.5, CDbl(Scalar("SELECT pH FROM Defaults")))
             Assert.Equal(6.5, DefaultpH)
         Finally
-            DefaultsTable.Rows(0)("pH") = pH
-            WriteTableUpdates(DefaultsTable, "Defaults")
-            LoadDefaults()
+            MainWindow.RestoreDefaults(defaults)
         End Try
     End Sub
 
@@ -262,10 +252,7 @@ Public Class SaveTests
     Public Sub FileOpenRefusesAFileThatIsNotASednterpDatabase()
         Dim main As frmMain = MainWindow.Fresh()
         Dim other As String = IO.Path.Combine(IO.Path.GetTempPath(), "not-sednterp-" & Guid.NewGuid().ToString("N") & ".db")
-        Using con As New SQLiteConnection("Data Source=" & other), cmd As New SQLiteCommand("CREATE TABLE Something (x INTEGER)", con)
-            con.Open()
-            cmd.ExecuteNonQuery()
-        End Using
+        TestDatabase.Execute(other, "CREATE TABLE Something (x INTEGER)")
         ' The file is chosen, refused; "try again" (Yes) reopens the file dialog, which is cancelled.
         Dim dialogs As Integer = 0
         Dim said As List(Of String) = MainWindow.Answering(Sub(f)

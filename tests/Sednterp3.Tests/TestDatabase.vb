@@ -11,12 +11,23 @@ Module TestDatabase
             dir = Path.GetDirectoryName(dir.TrimEnd(Path.DirectorySeparatorChar))
         Loop
         Dim dbPath As String = Path.Combine(Path.GetTempPath(), "sednterp3-test-" & Guid.NewGuid().ToString("N") & ".db")
-        Using con As New SQLiteConnection("Data Source=" & dbPath)
-            con.Open()
-            Using cmd As New SQLiteCommand(File.ReadAllText(Path.Combine(dir, "src", "sednterp3.sql")), con)
-                cmd.ExecuteNonQuery()
-            End Using
-        End Using
+        Execute(dbPath, File.ReadAllText(Path.Combine(dir, "src", "sednterp3.sql")))
         Return dbPath
+    End Function
+
+    ''' <summary>Runs SQL text on the SQLite file at dbPath, making the file if there is none.</summary>
+    Sub Execute(dbPath As String, sql As String)
+        Using con As New SQLiteConnection("Data Source=" & dbPath), cmd As New SQLiteCommand(sql, con)
+            con.Open()
+            cmd.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    ''' <summary>The first value a query gives on the database the main window uses.</summary>
+    Function Scalar(sql As String) As Object
+        Using con As New SQLiteConnection("Data Source=" & MainWindow.DatabasePath), cmd As New SQLiteCommand(sql, con)
+            con.Open()
+            Return cmd.ExecuteScalar()
+        End Using
     End Function
 End Module
