@@ -166,7 +166,10 @@ Public Class MyRichTextBox
 
     <Description("Append bold text and start new line with normal text")>
     Public Sub AppendBoldTextLine(ByVal text As String)
-        AppendRTFCodes("\b " & text & "\b0\par")
+        ' Mono's RichTextBox starts no new line for an inserted \par, so the line ends as
+        ' AppendTextLine's do.
+        AppendRTFCodes("\b " & text & "\b0 ")
+        Me.AppendText(crlf)
     End Sub
 
     <Description("Append bold text and return to normal text")>

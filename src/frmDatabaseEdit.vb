@@ -268,34 +268,40 @@ Public Class frmDatabaseEdit
     End Sub
 
     ''' <summary>
-    ''' This turns on the grid's new-row placeholder and moves the cursor to its column 1. The
-    ''' extinction prompts set the name, start wavelength and interval that DefaultValuesNeeded uses
-    ''' for every row added afterwards.
+    ''' Each click adds one row in code, gives it the values of DefaultValuesNeeded and moves the
+    ''' cursor to its column 1. The notes and the extinction prompts come with the first row not yet
+    ''' applied; the extinction prompts set the name, start wavelength and interval that
+    ''' DefaultValuesNeeded uses for every row added afterwards.
     ''' </summary>
     Private Sub cmdAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAdd.Click
 
-        grdRecordEdit.AllowUserToAddRows = True
-
-        If CurrentTable.TableName = "Solutes" Then
+        ' Mono's grid never raises DefaultValuesNeeded and can't commit its new-row placeholder, so
+        ' AllowUserToAddRows stays off and the row is added to the table in code instead.
+        Dim Binding As BindingManagerBase = BindingContext(CurrentTable)
+        Binding.EndCurrentEdit()
+        Dim FirstNewRow As Boolean = IsNothing(CurrentTable.GetChanges(DataRowState.Added))
+        If FirstNewRow And CurrentTable.TableName = "Solutes" Then
             MsgBox("Note that when you want to add a new Solute, you should first add the corresponding records in the density, viscosity, and/or refractive index tables, so that you will know the ID column values for those density, viscosity, or refractive increment records, which need to be entered into the SoluteRhoID, SoluteViscID, and SoluteRefrIndexID columns of the new Solute row to connect the solute table record to the correct density, viscosity, and/or refractive index table record.", MsgBoxStyle.Information, TheProgram)
         End If
 
-        If CurrentTable.TableName = "Extinction" Then
+        If FirstNewRow And CurrentTable.TableName = "Extinction" Then
             MsgBox("Adding new compounds to the extinction table requires entering many new rows (the normal range is 250-320 nm with 2 nm spacing, which requires 36 rows). To make that easier, you will next be asked to input the name of the compound, the starting (lowest) wavelength, and the wavelength difference (interval) between your data points, so the program can pre-fill values into new rows for you.", MsgBoxStyle.Information, TheProgram)
             NewExtinctionName = InputBox("What is the name of the compound (which much match the name of an amino acid or conjugate). Note also that the extinction graphs cover only wavelengths for which ALL the compounds in this table have data, and only wavelength >= 250 nm. If you add compounds where the wavelength spacing differs from the default 2 nm, the graph will use the minimum spacing present in the database, and the data in the tables will be interpolated where needed.")
             NextWL = CvDbl(InputBox("What is the starting (lowest) wavelength, in nm (normally 250)?", , "250"))
             WLInterval = CvDbl(InputBox("What is the wavelength spacing, in nm (normally 2)?", , "2"))
         End If
-
-        ' With AllowUserToAddRows on, the last grid row is the new-row placeholder.
+        ' Set first, as adding the first row of an empty table enters it.
+        IsNewRow = True
+        ' The row joins the table with its key set, as the handler sets it again.
+        Dim NewRow As DataRow = CurrentTable.NewRow()
+        NewRow("id") = NextID
+        CurrentTable.Rows.Add(NewRow)
+        grdRecordEdit_DefaultValuesNeeded(grdRecordEdit, New DataGridViewRowEventArgs(grdRecordEdit.Rows(grdRecordEdit.Rows.Count - 1)))
+        Binding.EndCurrentEdit()
+        ' The new row is the last grid row.
         grdRecordEdit.CurrentCell = grdRecordEdit.Rows(grdRecordEdit.Rows.Count - 1).Cells(1)
 
         Label4.Text = "In the new row, columns where a text entry is required show as blank; columns where a numeric entry is required initially contain a zero; columns where no entry is absolutely required show as (null)."
-
-        IsNewRow = True
-        ' Add stays disabled until another table is chosen, although new rows can still be
-        ' appended while add-row mode is on.
-        cmdAdd.Enabled = False
 
     End Sub
 
@@ -708,10 +714,15 @@ Public Class frmDatabaseEdit
                 FillSampleDataSet()
             Case 2 ' solute database
                 FillBufferDataSet()
+                InitComponentArrays()
+                frmMain.LoadSolutesGrid()
             Case 3, 4, 5 ' solute data db
                 FillBufferDataSet()
+                InitComponentArrays()
+                frmMain.LoadSolutesGrid()
             Case 6 ' denaturant index database
                 FillSampleDataSet()
+                FillDenaturantList()
             Case 7 ' extinction table
                 FillSampleDataSet()
             Case 8 ' defaults table

@@ -41,6 +41,7 @@ Module MainWindow
         DBCon.Close()
         FillAllLists()
         InitComponentArrays()
+        Loaded().LoadSolutesGrid()
     End Sub
 
     ''' <summary>Puts back the defaults row a test changed (the other tests expect the shipped one) and reloads it.</summary>

@@ -81,4 +81,21 @@ Public Class ReportTests
         Assert.DoesNotContain("Second", copied)
     End Sub
 
+    <Fact>
+    Public Sub BoldLineOfTheImportLogStandsOnItsOwnLine()
+        Dim main As frmMain = Fresh()
+        Dim lines As String() = Nothing
+        Answering(Sub(f)
+                      Dim import As frmDbImport = DirectCast(f, frmDbImport)
+                      import.tabMain.SelectedIndex = 1
+                      import.rtbLog.AppendTextLine("Plain line")
+                      import.rtbLog.AppendBoldTextLine("Bold line")
+                      import.rtbLog.AppendBoldTextLine("Next bold line")
+                      import.rtbLog.AppendTextLine("Last line")
+                      lines = import.rtbLog.Lines
+                      import.cmdDone.PerformClick()
+                  End Sub, Sub() main.mnuImportV2Database.PerformClick())
+        Assert.Equal({"Plain line", "Bold line", "Next bold line", "Last line"}, lines.Take(4))
+    End Sub
+
 End Class

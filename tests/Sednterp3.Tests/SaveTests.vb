@@ -225,6 +225,28 @@ Public Class SaveTests
     End Sub
 
     <Fact>
+    Public Sub RowAddedInTheEditorIsStoredWithItsDefaultsAndListed()
+        Dim main As frmMain = MainWindow.Fresh()
+        Dim id As Long = CLng(Scalar("SELECT seq FROM sqlite_sequence WHERE name = 'Denaturant'")) + 1
+        Try
+            MainWindow.Answering(Sub(f)
+                                     Dim ed As frmDatabaseEdit = DirectCast(f, frmDatabaseEdit)
+                                     ed.cmdAdd.PerformClick()
+                                     ed.grdRecordEdit.BeginEdit(True)
+                                     ed.grdRecordEdit.EditingControl.Text = "Formamide"
+                                     ed.grdRecordEdit.EndEdit()
+                                     MainWindow.Answering(DialogResult.OK, Sub() ed.cmdApply.PerformClick())
+                                     ed.cmdDone.PerformClick()
+                                 End Sub, Sub() main.mnuUpdateDenaturants.PerformClick())
+            Assert.Equal("Formamide 1 50.0", CStr(Scalar("SELECT name || ' ' || active || ' ' || Md FROM Denaturant WHERE id = " & id)))
+            Assert.Contains("Formamide", main.cmbDenaturants.Items.Cast(Of String)())
+        Finally
+            Scalar("DELETE FROM Denaturant WHERE name = 'Formamide'")
+            MainWindow.ReadDatabaseAgain()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AlteredProgramDefaultIsStoredAndUsed()
         Dim main As frmMain = MainWindow.Fresh()
         Dim defaults As Object() = DefaultsTable.Rows(0).ItemArray
