@@ -16,18 +16,8 @@ Public Class MyMSChart
     Public Declare Function CloseEnhMetaFile Lib "gdi32" _
         (ByVal hDC As IntPtr) As IntPtr
 
-    Public Declare Function DeleteEnhMetaFile Lib "gdi32" _
-        (ByVal hDC As IntPtr) As IntPtr
-
-    Public Declare Function CopyEnhMetaFile Lib "gdi32" Alias "CopyEnhMetaFileA" _
-        (ByVal hMF As IntPtr, ByVal lpFileName As String) As IntPtr
-
     'Clipboard Operations Related APIs
-    Public Declare Function OpenClipboard Lib "user32" (ByVal hwnd As IntPtr) As IntPtr
-    Public Declare Function CloseClipboard Lib "user32" () As IntPtr
-    Public Declare Function SetClipboardData Lib "user32" (ByVal wFormat As IntPtr, ByVal hMem As IntPtr) As IntPtr
     Public Declare Function GetClipboardData Lib "user32" (ByVal wFormat As Long) As IntPtr
-    Public Declare Function EmptyClipboard Lib "user32" () As IntPtr
 
     Private strToolTipXFormat As String = "#0.00"
     Private strToolTipYFormat As String = "#,##0.00"

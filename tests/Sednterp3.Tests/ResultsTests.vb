@@ -159,11 +159,16 @@ Public Class ResultsTests
         Assert.Equal(0.4, main.txtHydration.Value, 6)
     End Sub
     <Fact>
-    Public Sub ChartMenuCopiesTheDataSavesPngAndEmfPrintsAndShowsPointValues()
+    Public Sub ChartMenuCopiesMetafileAndDataSavesPngAndEmfPrintsAndShowsPointValues()
         Dim main As frmMain = Enter()
         Go(main)
         Dim chart As MyMSChart = main.chrtAxialRatio
         Dim points = chart.Series(0).Points
+        ' The clipboard holds the copied metafile's handle, as on Windows, and takes the data after it.
+        chart.mnuCopyMetafile.PerformClick()
+        Using metafile As New Drawing.Imaging.Metafile(CType(Clipboard.GetData(DataFormats.EnhancedMetafile), IntPtr), False)
+            Assert.Equal(New Drawing.Rectangle(Drawing.Point.Empty, chart.Size), metafile.GetMetafileHeader().Bounds)
+        End Using
         chart.mnuCopyData.PerformClick()
         Dim lines As String() = Clipboard.GetText().Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
         Assert.Equal(points.Count, lines.Length)
