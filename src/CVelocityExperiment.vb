@@ -402,7 +402,7 @@ Friend Class CVelocityExperiment
                 Exit Sub
             End If
         End If
-        mdblD20w = 0.00001 * mdblS20w * 8314461815324.0 * (mdblTemperature + 273.15) / (mdblMW * (1 - (mdblVbar + 0.000425 * (20 - mdblTemperature)) * 0.9982126161705054))
+        mdblD20w = 0.00001 * mdblS20w * 8314461815324.0 * 293.15 / (mdblMW * (1 - (mdblVbar + 0.000425 * (20 - mdblTemperature)) * 0.9982126161705054))
         ' If S20w was already extrapolated to zero concentration, the result counts as D020w.
         ' Otherwise it counts as D20w only.
         If menumS020wState = expS020wState.expFromKs Or menumS020wState = expS020wState.expUser Or menumS020wState = expS020wState.expFromFit Then
@@ -421,7 +421,7 @@ Friend Class CVelocityExperiment
         If mdblS = 0 Or mdblD = 0 Or menumSState = expSState.expUnknown Or menumDState = expSState.expUnknown Then
             menumMWState = CSample.sampMWState.sampUnknown
         ElseIf menumS020wState <> expS020wState.expUnknown And menumD020wState <> expD020wState.expUnknown Then
-            mdblMW = 0.00001 * mdblS20w * 8314461815324.0 * (mdblTemperature + 273.15) / (mdblD20w * (1 - mdblVbar * mdblRho)) 'S20w in 10^-13 sec, D20w in 10^-13 cm^2/sec
+            mdblMW = 0.00001 * mdblS20w * 8314461815324.0 * 293.15 / (mdblD20w * (1 - (mdblVbar + 0.000425 * (20 - mdblTemperature)) * 0.9982126161705054)) 'S20w in 10^-13 sec, D20w in 10^-13 cm^2/sec
             menumMWState = CSample.sampMWState.sampSoverDVel
         Else
             mdblMW = 0.00001 * mdblS * 8314461815324.0 * (mdblTemperature + 273.15) / (mdblD * (1 - mdblVbar * mdblRho))
@@ -437,7 +437,7 @@ Friend Class CVelocityExperiment
         If mdblS = 0 Or mdblD = 0 Or menumSState = expSState.expUnknown Or menumDState = expSState.expUnknown Then
             menumMbState = expSState.expUnknown
         ElseIf menumS020wState <> expS020wState.expUnknown And menumD020wState <> expD020wState.expUnknown Then
-            mdblMb = 0.00001 * mdblS20w * 8314461815324.0 * (mdblTemperature + 273.15) / mdblD20w 'S20w in 10^-13 sec, D20w in 10^-13 cm^2/sec
+            mdblMb = 0.00001 * mdblS20w * 8314461815324.0 * 293.15 / mdblD20w 'S20w in 10^-13 sec, D20w in 10^-13 cm^2/sec
             menumMbState = expSState.expCalculated
         Else
             mdblMb = 0.00001 * mdblS * 8314461815324.0 * (mdblTemperature + 273.15) / mdblD

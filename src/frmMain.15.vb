@@ -48,6 +48,8 @@ Partial Class frmMain
             Case CResult.rsltfState.rsltFrom_D_from_Vel
                 aVBar20 = CurrentSample.CalcVBar20FromT(CurrentVelExp.Vbar, CurrentVelExp.Temperature)
         End Select
+        ' As in ApplyResultsInfo, the Teller method replaces it with its fixed value.
+        If CurrentResults.RState = CResult.rsltRState.rsltTeller Then aVBar20 = 0.7654
 
         GraphAxialRatioVsHydration(txtFoverF0.Value, aVBar20)
 

@@ -81,7 +81,7 @@ Partial Friend Class frmMain
         rtbReport.AppendTextLine(" = " & Me.txtTotalAA.Text)
         If WorkingSample.IsOligomer Then
             ' i is the residue count for the whole sample, so 150 per monomer with NMer 4 gives
-            ' 600. It is the divisor for the mean residue weight and the % by number below.
+            ' 600. It is the divisor for the mean residue weight below.
             i = CvDbl(Me.txtTotalAA.Text) * WorkingSample.NMer
         Else
             i = CvDbl(Me.txtTotalAA.Text)
@@ -107,7 +107,7 @@ Partial Friend Class frmMain
         DisplayArray(0, 1) = "     "
         DisplayArray(0, 2) = " Moles "
         DisplayArray(0, 3) = " pKa "
-        ' j is reused here as the row index. From here on only i carries the N-mer factor.
+        ' j is reused here as the row index.
         For j = 0 To Amino3LetterCodeView.Count - 1
             DisplayArray(j + 1, 0) = Amino3LetterCodeView(j).Row.Item("Namethree").ToString
             DisplayArray(j + 1, 1) = Amino3LetterCodeView(j).Row.Item("Nameone").ToString
@@ -162,6 +162,8 @@ Partial Friend Class frmMain
         ' Rows overlap: Charged includes Acidic, Basic and HIS, so neither percentage column sums
         ' to 100. % by weight is relative to TotalWt, which also holds residues outside every
         ' class. Example: ChargedWt 2000 of TotalWt 16000 gives 12.50.
+        ' The counts are per monomer, so the % by number divides by the residues per monomer.
+        i = CvDbl(Me.txtTotalAA.Text)
         ReDim DisplayArray(5, 3)
         DisplayArray(0, 1) = "Number"
         DisplayArray(0, 2) = "% by number"

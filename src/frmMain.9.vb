@@ -492,6 +492,7 @@ Partial Friend Class frmMain
         CurrentResults.Delta1State = CResult.rsltDelta1State.rsltDefault
         ShowDelta1State(CSample.sampDelta1State.sampDefault)
         Me.txtHydr.Value = DefaultDelta1
+        CurrentSample.Delta1 = DefaultDelta1
         SetSampleIsDirty()
 
     End Sub
@@ -515,6 +516,7 @@ Partial Friend Class frmMain
         ShowDelta1State(CSample.sampDelta1State.sampUnknown)
         ' An unknown hydration is shown as zero.
         Me.txtHydr.Value = 0.0#
+        CurrentSample.Delta1 = 0.0#
         SetSampleIsDirty()
 
     End Sub
@@ -538,6 +540,7 @@ Partial Friend Class frmMain
         CurrentSample.KsState = CSample.sampKsState.sampUnknown
         ShowKsState(CSample.sampKsState.sampUnknown)
         Me.txtKs.Value = 0.0#
+        CurrentSample.Ks = 0.0#
         SetSampleIsDirty()
     End Sub
 	
@@ -559,6 +562,7 @@ Partial Friend Class frmMain
         CurrentSample.KsState = CSample.sampKsState.sampDefault
         ShowKsState(CSample.sampKsState.sampDefault)
         Me.txtKs.Value = DefaultkS
+        CurrentSample.Ks = DefaultkS
         SetSampleIsDirty()
 
     End Sub
@@ -571,6 +575,7 @@ Partial Friend Class frmMain
         CurrentSample.KdState = CSample.sampKDState.sampUnknown
         ShowKDState(CSample.sampKDState.sampUnknown)
         Me.txtKD.Value = 0.0#
+        CurrentSample.KD = 0.0#
         SetSampleIsDirty()
 
     End Sub
@@ -589,6 +594,7 @@ Partial Friend Class frmMain
         CurrentSample.KdState = CSample.sampKDState.sampDefault
         ShowKDState(CSample.sampKDState.sampDefault)
         Me.txtKD.Value = DefaultkD
+        CurrentSample.KD = DefaultkD
         SetSampleIsDirty()
     End Sub
 	

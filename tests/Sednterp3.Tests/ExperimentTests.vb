@@ -41,6 +41,10 @@ Public Class ExperimentTests
         MainWindow.Type(main.txtVelKs, "10")
         MainWindow.Type(main.txtVelC, "2")
         Assert.Equal(s / (1 - 0.01 * 2) * 1.0E+13, main.txtS20wFromVel.Value * 1.0E+13, 6)
+        ' From s0,20w and D0,20w, M and Mb are those of water at 20 °C, with vbar at 20 °C.
+        Dim s0 As Double = main.txtS20wFromVel.Value, d0 As Double = main.txtD20wFromVel.Value
+        Assert.Equal(s0 * RErg * 293.15 / (d0 * (1 - (0.73 + 0.000425 * (20 - 25)) * Rho20Water)), main.txtMfromVel.Value, 0)
+        Assert.Equal(s0 * RErg * 293.15 / d0, main.txtMbFromVel.Value, 0)
     End Sub
 
     <Fact>

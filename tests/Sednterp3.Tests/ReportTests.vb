@@ -30,10 +30,16 @@ Public Class ReportTests
     Public Sub ReportIsCopiedToTheClipboardAsRtf()
         Dim main As frmMain = Fresh()
         PasteSequence(main, "MKVLAAGIV")
+        ' As a dimer: the counts are per monomer, and so is the % by number (one K of nine).
+        main.txtPeptideNMer.Text = "2"
+        Raise(main.txtPeptideNMer, "Validated")
+        main.chkPeptideNMer.Checked = True
         main.cmdCopyReport.PerformClick()
         Dim rtf As String = CStr(Clipboard.GetData(DataFormats.Rtf))
         Assert.StartsWith("{\rtf", rtf)
         Assert.Contains("Molar mass (Da) = " & main.txtMWFromComp.Text, rtf)
+        Assert.Contains(Format(100 / 9, "#0.00"), rtf)
+        main.chkPeptideNMer.Checked = False
     End Sub
 
     <Fact>

@@ -138,6 +138,13 @@ Public Class ResultsTests
         Assert.Equal(main.chrtShape.Parent.Width, main.chrtShape.Width)
         MainWindow.Raise(main.chrtShape, "Click")
         Assert.Equal(normal, main.chrtShape.Size)
+        ' Under the Teller method the enlarged axial-ratio chart keeps the tab's curve.
+        main.chkTellerMethod.Checked = True
+        Dim curve As Double() = main.chrtAxialRatio.Series(0).Points.Select(Function(p) p.YValues(0)).ToArray()
+        MainWindow.Raise(main.chrtAxialRatio, "Click")
+        Assert.Equal(curve, main.chrtAxialRatio.Series(0).Points.Select(Function(p) p.YValues(0)).ToArray())
+        MainWindow.Raise(main.chrtAxialRatio, "Click")
+        main.chkVbarMethod.Checked = True
     End Sub
 
     <Fact>

@@ -152,9 +152,11 @@ Public Class SampleTests
         Assert.Equal(0.35, CurrentSample.Delta1)
         MainWindow.Raise(main.chkHydrUnknown, "Click")
         Assert.Equal(CSample.sampDelta1State.sampUnknown, CurrentSample.Delta1State)
+        Assert.Equal(0.0, CurrentSample.Delta1)
         MainWindow.Raise(main.chkHydrDefault, "Click")
         Assert.Equal(CSample.sampDelta1State.sampDefault, CurrentSample.Delta1State)
         Assert.Equal(DefaultDelta1, main.txtHydr.Value)
+        Assert.Equal(DefaultDelta1, CurrentSample.Delta1)
     End Sub
 
     <Fact>
@@ -167,9 +169,16 @@ Public Class SampleTests
         MainWindow.Raise(main.chkKsUnknown, "Click")
         Assert.Equal(CSample.sampKsState.sampUnknown, CurrentSample.KsState)
         Assert.Equal(0.0, main.txtKs.Value)
+        Assert.Equal(0.0, CurrentSample.Ks)
+        MainWindow.Raise(main.chkKsDefault, "Click")
+        Assert.Equal(DefaultkS, CurrentSample.Ks)
+        MainWindow.Type(main.txtKD, "12")
         MainWindow.Raise(main.chkKDDefault, "Click")
         Assert.Equal(CSample.sampKDState.sampDefault, CurrentSample.KdState)
         Assert.Equal(DefaultkD, main.txtKD.Value)
+        Assert.Equal(DefaultkD, CurrentSample.KD)
+        MainWindow.Raise(main.chkKDUnknown, "Click")
+        Assert.Equal(0.0, CurrentSample.KD)
     End Sub
 
     <Fact>
