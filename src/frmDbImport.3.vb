@@ -706,6 +706,7 @@ SkipOldExtinctionEntry:
                             CurrentTableRow("f") = currentrow("f")
                             CurrentTableRow("Cmax") = currentrow("Cmax")
                             CurrentTableRow("ErrorMax") = currentrow("ErrorMax")
+                            CurrentTableRow("Source") = ""
                             CurrentTableRow("active") = 1
                             CurrentTableRow("modified") = Now()
 
@@ -828,6 +829,7 @@ SkipOldExtinctionEntry:
                             CurrentTableRow("e") = currentrow("e")
                             CurrentTableRow("Cmax") = currentrow("Cmax")
                             CurrentTableRow("ErrorMax") = currentrow("ErrorMax")
+                            CurrentTableRow("Source") = ""
                             CurrentTableRow("active") = 1
                             CurrentTableRow("modified") = Now()
 
@@ -2243,7 +2245,8 @@ SkipOldExtinctionEntry:
                                 Next i
                             End If
 
-                            Dim VelExptID, EqExptID As Long
+                            ' Set to 0 for each result, as a local in a loop keeps the previous row's value.
+                            Dim VelExptID As Long = 0, EqExptID As Long = 0
                             Dim VelRow As Integer
                             Dim ExperimentName As String
 

@@ -554,6 +554,7 @@ NextExt:
                             NewRow("f") = OldRow("f")
                             NewRow("Cmax") = OldRow("Cmax")
                             NewRow("ErrorMax") = OldRow("ErrorMax")
+                            NewRow("Source") = ""
                             NewRow("active") = 1
                             NewRow("modified") = Now()
                             NewRow("ID") = NewID
@@ -642,6 +643,7 @@ NextRho:
                             NewRow("e") = OldRow("e")
                             NewRow("Cmax") = OldRow("Cmax")
                             NewRow("ErrorMax") = OldRow("ErrorMax")
+                            NewRow("Source") = ""
                             NewRow("active") = 1
                             NewRow("modified") = Now()
                             NewRow("ID") = NewID

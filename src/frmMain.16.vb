@@ -54,6 +54,9 @@ Partial Friend Class frmMain
 
         ' Lists are refilled after the dialog closes, whether or not anything was imported.
         FillAllLists()
+        ' Imported solutes join the buffer's solute list, as at a restart.
+        InitComponentArrays()
+        LoadSolutesGrid()
 
     End Sub
 
@@ -69,6 +72,8 @@ Partial Friend Class frmMain
         frmImport.ShowDialog()
 
         FillAllLists()
+        InitComponentArrays()
+        LoadSolutesGrid()
 
     End Sub
 

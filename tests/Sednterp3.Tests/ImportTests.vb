@@ -35,7 +35,7 @@ Public Class ImportTests
         "CREATE TABLE Experiment (ID INTEGER PRIMARY KEY, name TEXT, date DATETIME, samplename TEXT, buffername TEXT, arpm INTEGER, asigma INTEGER, asstar INTEGER, asstart INTEGER, avbar INTEGER, arho INTEGER, avis INTEGER, rho REAL, rpm REAL, sigma REAL, sstar REAL, sstart REAL, Tc REAL, vbar REAL, vis REAL, mgml REAL);" &
         "INSERT INTO Experiment VALUES (1, 'Both runs', '1995-03-01 00:00:00', 'Old collagen', 'Old MgCl2 buffer', 1, 1, 1, 0, 0, 0, 0, 1.006, 20000, 1.5, 2.5, 20, 20, 0.71, 0.0102, 1.0);" &
         "CREATE TABLE Results (ID INTEGER PRIMARY KEY, NAME TEXT, samplename TEXT, buffername TEXT, ExperimentName TEXT, R REAL, aR INTEGER, Ro REAL, Rp REAL, Fo REAL, Fp REAL, s20w REAL, shapechoice INTEGER);" &
-        "INSERT INTO Results VALUES (1, 'Old result', 'Old collagen', 'Old MgCl2 buffer', 'Both runs', 0, 0, 1.6e-7, 1.7e-7, 3e-8, 3.2e-8, 2.6, 0);"
+        "INSERT INTO Results VALUES (1, 'Old result', 'Old collagen', 'Old MgCl2 buffer', 'Both runs', 0, 0, 1.6e-7, 1.7e-7, 3e-8, 3.2e-8, 2.6, 0), (2, 'Result of no run', 'Old collagen', 'Old MgCl2 buffer', '', 0, 0, 1.6e-7, 1.7e-7, 3e-8, 3.2e-8, 0, 0);"
 
     Private Const Version2 As String =
         "CREATE TABLE Amino (id INTEGER PRIMARY KEY, name TEXT, namethree TEXT, nameone TEXT, Mr REAL, vbar REAL, Hiph7 REAL, Hiph4 REAL, extinction REAL, charge INTEGER, pKa REAL, active INTEGER);" &
@@ -127,8 +127,13 @@ Public Class ImportTests
             Assert.Equal(1.0, Number("SELECT COUNT(*) FROM VelocExperiment WHERE name = 'Both runs (velocity)'"))
             Assert.Equal(1.0, Number("SELECT COUNT(*) FROM EquilExperiment WHERE name = 'Both runs (equilibrium)' AND veloc_expt_id IS NOT NULL"))
             Assert.Equal(1.0, Number("SELECT COUNT(*) FROM Results r JOIN VelocExperiment v ON r.veloc_expt_id = v.id WHERE r.name = 'Old result'"))
+            Assert.Equal(1.0, Number("SELECT veloc_expt_id IS NULL AND equil_expt_id IS NULL FROM Results WHERE name = 'Result of no run'"))
             Assert.Equal(4.0, Number("SELECT EquilibriumTemperature FROM Defaults"))
             Assert.Contains(main.cmbSampleName.Items.Cast(Of Object), Function(o) o.ToString().EndsWith("Old collagen"))
+            ' The imported run loads in the same session, with the new solute in its buffer.
+            Dim runId As Long = CLng(Number("SELECT id FROM VelocExperiment WHERE name = 'Both runs (velocity)'"))
+            Answering(DialogResult.OK, Sub() main.cmbVelExpName.SelectedIndex = Array.IndexOf(VelExpListIds, runId))
+            Assert.Equal("Old MgCl2 buffer", CurrentBuffer.BufferName)
 
             Dim samples As Double = Number("SELECT COUNT(*) FROM Samples")
             Dim again = RunImport(main.mnuImportV1Database, folder, ini, Sub(import) import.chkIgnore.Checked = True)
