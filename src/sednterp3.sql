@@ -170,25 +170,25 @@ INSERT INTO Denaturant (Name, RhoMin, v3, g3, Md, Carbo, Modified) VALUES
 -- Fitted to the CRC Handbook of Chemistry and Physics, "Concentrative properties of aqueous
 -- solutions", 20 C; the urea and guanidine hydrochloride indices to Pace (1986), Methods Enzymol.
 INSERT INTO RhoSeries (Name, a, b, c, d, e, f, Cmax, ErrorMax, Source, Modified) VALUES
- ('NaCl density', 0.9982, 0, 4.0566, -0.606, 0, 0, 5.3, 0.0004, 'CRC Handbook, concentrative properties of aqueous solutions, 20 C', '2022-06-05 00:00:00'),
- ('KCl density', 0.9982, 0, 4.649, -0.7227, 0, 0, 4.0, 0.0004, 'CRC Handbook, concentrative properties of aqueous solutions, 20 C', '2022-06-05 00:00:00'),
- ('Sucrose density', 0.9982, 0, 13.2359, -1.9985, 0, 0, 2.26, 0.0002, 'CRC Handbook, concentrative properties of aqueous solutions, 20 C', '2022-06-05 00:00:00'),
- ('Glycerol density', 0.9982, 0, 2.1789, -0.1353, 0, 0, 6.1, 0.0002, 'CRC Handbook, concentrative properties of aqueous solutions, 20 C', '2022-06-05 00:00:00'),
- ('Urea density', 0.9982, 0, 1.6537, -0.1257, 0, 0, 8.0, 0.0003, 'CRC Handbook, concentrative properties of aqueous solutions, 20 C', '2022-06-05 00:00:00'),
- ('Guanidine hydrochloride density', 0.9982, 0, 2.453, -0.10, 0, 0, 7.0, 0.001, 'Kawahara and Tanford (1966) J Biol Chem 241:3228', '2022-06-05 00:00:00');
+ ('NaCl', 0.9982, 0, 4.0566, -0.606, 0, 0, 5.3, 0.0004, 'CRC Handbook, concentrative properties of aqueous solutions, 20 C', '2022-06-05 00:00:00'),
+ ('KCl', 0.9982, 0, 4.649, -0.7227, 0, 0, 4.0, 0.0004, 'CRC Handbook, concentrative properties of aqueous solutions, 20 C', '2022-06-05 00:00:00'),
+ ('Sucrose', 0.9982, 0, 13.2359, -1.9985, 0, 0, 2.26, 0.0002, 'CRC Handbook, concentrative properties of aqueous solutions, 20 C', '2022-06-05 00:00:00'),
+ ('Glycerol', 0.9982, 0, 2.1789, -0.1353, 0, 0, 6.1, 0.0002, 'CRC Handbook, concentrative properties of aqueous solutions, 20 C', '2022-06-05 00:00:00'),
+ ('Urea', 0.9982, 0, 1.6537, -0.1257, 0, 0, 8.0, 0.0003, 'CRC Handbook, concentrative properties of aqueous solutions, 20 C', '2022-06-05 00:00:00'),
+ ('Guanidine hydrochloride', 0.9982, 0, 2.453, -0.10, 0, 0, 7.0, 0.001, 'Kawahara and Tanford (1966) J Biol Chem 241:3228', '2022-06-05 00:00:00');
 INSERT INTO ViscSeries (Name, a, b, c, d, e, Cmax, ErrorMax, Source, Modified) VALUES
- ('NaCl viscosity', 1, 6.2, 7.93, 11.6, 0, 5.3, 0.02, 'CRC Handbook, concentrative properties of aqueous solutions, 20 C', '2022-06-05 00:00:00'),
- ('KCl viscosity', 1, 5.2, -2.0, 1.0, 0, 4.0, 0.01, 'CRC Handbook, concentrative properties of aqueous solutions, 20 C', '2022-06-05 00:00:00'),
- ('Sucrose viscosity', 1, 0, 79.8863, 951.7919, 2216.7972, 1.0, 0.005, 'CRC Handbook, concentrative properties of aqueous solutions, 20 C', '2022-06-05 00:00:00'),
- ('Glycerol viscosity', 1, 0, 33.0765, -47.4247, 208.9783, 6.1, 0.03, 'CRC Handbook, concentrative properties of aqueous solutions, 20 C', '2022-06-05 00:00:00'),
- ('Urea viscosity', 1, 0, 4.0, 4.4, 0, 8.0, 0.03, 'Kawahara and Tanford (1966) J Biol Chem 241:3228', '2022-06-05 00:00:00'),
- ('Guanidine hydrochloride viscosity', 1, 0, 5.0, 7.8, 0, 7.0, 0.03, 'Kawahara and Tanford (1966) J Biol Chem 241:3228', '2022-06-05 00:00:00');
+ ('NaCl', 1, 6.2, 7.93, 11.6, 0, 5.3, 0.02, 'CRC Handbook, concentrative properties of aqueous solutions, 20 C', '2022-06-05 00:00:00'),
+ ('KCl', 1, 5.2, -2.0, 1.0, 0, 4.0, 0.01, 'CRC Handbook, concentrative properties of aqueous solutions, 20 C', '2022-06-05 00:00:00'),
+ ('Sucrose', 1, 0, 79.8863, 951.7919, 2216.7972, 1.0, 0.005, 'CRC Handbook, concentrative properties of aqueous solutions, 20 C', '2022-06-05 00:00:00'),
+ ('Glycerol', 1, 0, 33.0765, -47.4247, 208.9783, 6.1, 0.03, 'CRC Handbook, concentrative properties of aqueous solutions, 20 C', '2022-06-05 00:00:00'),
+ ('Urea', 1, 0, 4.0, 4.4, 0, 8.0, 0.03, 'Kawahara and Tanford (1966) J Biol Chem 241:3228', '2022-06-05 00:00:00'),
+ ('Guanidine hydrochloride', 1, 0, 5.0, 7.8, 0, 7.0, 0.03, 'Kawahara and Tanford (1966) J Biol Chem 241:3228', '2022-06-05 00:00:00');
 INSERT INTO RISeries (Name, a, b, c, d, e, f, Cmax, ErrorMax, Source, Modified) VALUES
- ('NaCl refractive index', 1.333, 0, 0.958, -0.12, 0, 0, 5.3, 0.0002, 'CRC Handbook, concentrative properties of aqueous solutions, 20 C', '2022-06-05 00:00:00'),
- ('Sucrose refractive index', 1.333, 0, 4.9076, -0.3708, 0, 0, 2.26, 0.0002, 'CRC Handbook, concentrative properties of aqueous solutions, 20 C', '2022-06-05 00:00:00'),
- ('Glycerol refractive index', 1.333, 0, 1.0866, -0.0349, 0, 0, 6.1, 0.0002, 'CRC Handbook, concentrative properties of aqueous solutions, 20 C', '2022-06-05 00:00:00'),
- ('Urea refractive index', 1.333, 0, 0.8524, -0.0277, 0, 0, 8.5, 0.0002, 'Pace (1986) Methods Enzymol 131:266', '2022-06-05 00:00:00'),
- ('Guanidine hydrochloride refractive index', 1.333, 0, 1.7265, -0.1019, 0, 0, 7.3, 0.0002, 'Pace (1986) Methods Enzymol 131:266', '2022-06-05 00:00:00');
+ ('NaCl', 1.333, 0, 0.958, -0.12, 0, 0, 5.3, 0.0002, 'CRC Handbook, concentrative properties of aqueous solutions, 20 C', '2022-06-05 00:00:00'),
+ ('Sucrose', 1.333, 0, 4.9076, -0.3708, 0, 0, 2.26, 0.0002, 'CRC Handbook, concentrative properties of aqueous solutions, 20 C', '2022-06-05 00:00:00'),
+ ('Glycerol', 1.333, 0, 1.0866, -0.0349, 0, 0, 6.1, 0.0002, 'CRC Handbook, concentrative properties of aqueous solutions, 20 C', '2022-06-05 00:00:00'),
+ ('Urea', 1.333, 0, 0.8524, -0.0277, 0, 0, 8.5, 0.0002, 'Pace (1986) Methods Enzymol 131:266', '2022-06-05 00:00:00'),
+ ('Guanidine hydrochloride', 1.333, 0, 1.7265, -0.1019, 0, 0, 7.3, 0.0002, 'Pace (1986) Methods Enzymol 131:266', '2022-06-05 00:00:00');
 
 INSERT INTO Solutes (Name, SoluteRhoID, SoluteViscID, SoluteRefrIndexID, SoluteMW, SoluteLiquidDensity, Modified) VALUES
  ('NaCl', 1, 1, 1, 58.443, NULL, '2022-06-05 00:00:00'),

@@ -18,7 +18,7 @@ Public Class ImportTests
         "CREATE TABLE extinction (ID INTEGER PRIMARY KEY, name TEXT, nm REAL, ext REAL);" &
         "INSERT INTO extinction VALUES (1, 'HYP', 240, 10), (2, 'HYP', 280, 20);" &
         "CREATE TABLE rhoseries (ID INTEGER PRIMARY KEY, name TEXT, a REAL, b REAL, c REAL, d REAL, e REAL, f REAL, Cmax REAL, ErrorMax REAL);" &
-        "INSERT INTO rhoseries VALUES (1, 'MgCl2', 0.99823, 0.0767, 0, 0, 0, 0, 2, 0.001);" &
+        "INSERT INTO rhoseries VALUES (1, 'MgCl2', 0.99823, 0.0767, 0, 0, 0, 0, 2, 0.001), (2, 'NaCl', 0.9982, 0, 4.0, -0.6, 0, 0, 5, 0.001);" &
         "CREATE TABLE viscseries (ID INTEGER PRIMARY KEY, name TEXT, a REAL, b REAL, c REAL, d REAL, e REAL, Cmax REAL, ErrorMax REAL);"
 
     Private Const Version1User As String =
@@ -122,6 +122,8 @@ Public Class ImportTests
             ' The new solute got an id, and the old buffer's composition points at it.
             Dim soluteId As Double = Number("SELECT id FROM Solutes WHERE name = 'MgCl2'")
             Assert.Equal(1.0, Number("SELECT COUNT(*) FROM BufferComposition WHERE SoluteID = " & soluteId))
+            ' The old NaCl series is the shipped solute's, not a second NaCl.
+            Assert.Equal(1.0, Number("SELECT COUNT(*) FROM Solutes WHERE name = 'NaCl'"))
             Assert.Equal(2.0, Number("SELECT COUNT(*) FROM PeptideComposition p JOIN Samples s ON p.SampleID = s.id WHERE s.name = 'Old collagen'"))
             ' The old experiment holding both results became two experiments, named in the split dialog.
             Assert.Equal(1.0, Number("SELECT COUNT(*) FROM VelocExperiment WHERE name = 'Both runs (velocity)'"))
