@@ -472,8 +472,8 @@ Partial Module Database_module
         SolutesTable = BufferDataSet.Tables("Solutes")
         ' define primary key
         Dim primarykeys(0) As DataColumn
-        primarykeys(0) = BufferTable.Columns(0)
-        BufferTable.PrimaryKey = primarykeys
+        primarykeys(0) = SolutesTable.Columns(0)
+        SolutesTable.PrimaryKey = primarykeys
         sqlstring = "SELECT * FROM RhoSeries WHERE active = 1"
         Using mydataadapter As New SQLiteDataAdapter(sqlstring, DBCon)
             mydataadapter.Fill(BufferDataSet, "RhoSeries")

@@ -105,9 +105,9 @@ Public Class frmDatabaseEdit
             DBDataAdapter5.Fill(ComboDataSet, "Solutes")
         End Using
         SolutesTable = ComboDataSet.Tables("Solutes")
-        KeyColumns(0) = BufferTable.Columns(0)
+        KeyColumns(0) = SolutesTable.Columns(0)
 
-        BufferTable.PrimaryKey = KeyColumns
+        SolutesTable.PrimaryKey = KeyColumns
 
         ' The SQL that will be used to condition the Rho Series DB query:
         SQLForCommand = "SELECT * FROM RhoSeries WHERE active = 1"

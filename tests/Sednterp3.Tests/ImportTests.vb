@@ -136,6 +136,7 @@ Public Class ImportTests
             Dim runId As Long = CLng(Number("SELECT id FROM VelocExperiment WHERE name = 'Both runs (velocity)'"))
             Answering(DialogResult.OK, Sub() main.cmbVelExpName.SelectedIndex = Array.IndexOf(VelExpListIds, runId))
             Assert.Equal("Old MgCl2 buffer", CurrentBuffer.BufferName)
+            Assert.Single(main.grdSolutesAvailable.Rows.Cast(Of DataGridViewRow)(), Function(r) CStr(r.Cells(0).Value) = "MgCl2")
 
             Dim samples As Double = Number("SELECT COUNT(*) FROM Samples")
             Dim again = RunImport(main.mnuImportV1Database, folder, ini, Sub(import) import.chkIgnore.Checked = True)
