@@ -712,11 +712,7 @@ Public Class frmDatabaseEdit
                 FillSampleDataSet()
             Case 1 ' conjugates database
                 FillSampleDataSet()
-            Case 2 ' solute database
-                FillBufferDataSet()
-                InitComponentArrays()
-                frmMain.LoadSolutesGrid()
-            Case 3, 4, 5 ' solute data db
+            Case 2, 3, 4, 5 ' solute database and solute data db
                 FillBufferDataSet()
                 InitComponentArrays()
                 frmMain.LoadSolutesGrid()
