@@ -32,6 +32,10 @@ Public Class frmDatabaseEdit
     ''' activation-button update once.
     ''' </summary>
     Dim IsNewRow As Boolean
+    ''' <summary>
+    ''' Set when the cursor enters a cell, until the edit that entering starts.
+    ''' </summary>
+    Dim CellEntered As Boolean
 
     Dim AminoTable As New DataTable
     Dim ConjugatesTable As New DataTable
@@ -369,6 +373,20 @@ Public Class frmDatabaseEdit
 
     End Sub
 
+    Private Sub grdRecordEdit_CellEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grdRecordEdit.CellEnter
+        CellEntered = True
+    End Sub
+
+    ''' <summary>
+    ''' Mono's grid edits a null cell as empty text and commits every edit, and empty text can't be
+    ''' parsed into a number, so a null cell entered or clicked in edit mode could not be left. A
+    ''' null cell is edited only once a key is typed in it.
+    ''' </summary>
+    Private Sub grdRecordEdit_CellBeginEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellCancelEventArgs) Handles grdRecordEdit.CellBeginEdit
+        e.Cancel = IsDBNull(grdRecordEdit.CurrentCell.Value) AndAlso (CellEntered OrElse MouseButtons <> MouseButtons.None)
+        CellEntered = False
+    End Sub
+
     ''' <summary>
     ''' The columns are addressed by position, so these indexes must follow the column order
     ''' returned by SELECT *. Setting e.Cancel keeps the user in the cell until the value passes. A
@@ -570,13 +588,14 @@ Public Class frmDatabaseEdit
                             End If
                         End If
                     Case 3      ' Visc table ID
-                        If CvDbl(e.FormattedValue) = 0 Then
+                        ' An empty or null ID is not numeric and passes.
+                        If IsNumeric(e.FormattedValue) AndAlso CvDbl(e.FormattedValue) = 0 Then
                             grdRecordEdit.Rows(e.RowIndex).ErrorText = "The viscosity data table ID must be non-zero (or null)."
                             Label4.Text = grdRecordEdit.Rows(e.RowIndex).ErrorText
                             e.Cancel = True
                         End If
                     Case 4      ' RI table ID
-                        If CvDbl(e.FormattedValue) = 0 Then
+                        If IsNumeric(e.FormattedValue) AndAlso CvDbl(e.FormattedValue) = 0 Then
                             grdRecordEdit.Rows(e.RowIndex).ErrorText = "The refractive index data table ID must be non-zero (or null)"
                             Label4.Text = grdRecordEdit.Rows(e.RowIndex).ErrorText
                             e.Cancel = True
@@ -635,6 +654,10 @@ Public Class frmDatabaseEdit
     ''' </summary>
     Private Sub cmdUndo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdUndo.Click
 
+        ' Under Mono the grid kept editing a cell of a removed row, so the edit is cancelled and
+        ' the cell let go first.
+        grdRecordEdit.CancelEdit()
+        grdRecordEdit.CurrentCell = Nothing
         CurrentTable.RejectChanges()
         grdRecordEdit.AllowUserToAddRows = False
 
@@ -699,8 +722,12 @@ Public Class frmDatabaseEdit
 
         End If
 
-        ' Add-row mode is turned off before writing.
+        ' Add-row mode is turned off before writing. Mono's Apply button doesn't take the focus
+        ' from the grid, so the cell being edited is committed here, or the user kept in it as its
+        ' check asks, and let go, as the write replaces the rows under it.
         grdRecordEdit.AllowUserToAddRows = False
+        If Not grdRecordEdit.EndEdit() Then Exit Sub
+        grdRecordEdit.CurrentCell = Nothing
         ' The grid's current row is still being edited (the defaults' only row can't be left), so
         ' its edit is ended first, or the table would not count it as changed.
         BindingContext(CurrentTable).EndCurrentEdit()

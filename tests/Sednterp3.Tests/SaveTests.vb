@@ -228,17 +228,30 @@ Public Class SaveTests
     Public Sub RowAddedInTheEditorIsStoredWithItsDefaultsAndListed()
         Dim main As frmMain = MainWindow.Fresh()
         Dim id As Long = CLng(Scalar("SELECT seq FROM sqlite_sequence WHERE name = 'Denaturant'")) + 1
+        Dim solutes As Integer
         Try
             MainWindow.Answering(Sub(f)
                                      Dim ed As frmDatabaseEdit = DirectCast(f, frmDatabaseEdit)
+                                     ' Each time the cursor is left in the new row's empty v3 cell.
+                                     Dim typeIn As Action(Of String, String) = Sub(column, text)
+                                                                                   ed.grdRecordEdit.CurrentCell = ed.grdRecordEdit.Rows(ed.grdRecordEdit.Rows.Count - 1).Cells(column)
+                                                                                   ed.grdRecordEdit.BeginEdit(True)
+                                                                                   ed.grdRecordEdit.EditingControl.Text = text
+                                                                                   ed.grdRecordEdit.CurrentCell = ed.grdRecordEdit.Rows(ed.grdRecordEdit.Rows.Count - 1).Cells("v3")
+                                                                               End Sub
                                      ed.cmdAdd.PerformClick()
-                                     ed.grdRecordEdit.BeginEdit(True)
-                                     ed.grdRecordEdit.EditingControl.Text = "Formamide"
-                                     ed.grdRecordEdit.EndEdit()
+                                     typeIn("name", "Formamide")
+                                     ed.cmdUndo.PerformClick()
+                                     ed.cmdAdd.PerformClick()
+                                     typeIn("name", "Formamide")
+                                     typeIn("g3", "0.9")
                                      MainWindow.Answering(DialogResult.OK, Sub() ed.cmdApply.PerformClick())
+                                     ed.cmbTableChoice.SelectedIndex = 2
+                                     solutes = ed.grdRecordEdit.Rows.Count
                                      ed.cmdDone.PerformClick()
                                  End Sub, Sub() main.mnuUpdateDenaturants.PerformClick())
-            Assert.Equal("Formamide 1 50.0", CStr(Scalar("SELECT name || ' ' || active || ' ' || Md FROM Denaturant WHERE id = " & id)))
+            Assert.Equal("Formamide 1 50.0 0.9 null", CStr(Scalar("SELECT name || ' ' || active || ' ' || Md || ' ' || g3 || ' ' || ifnull(v3, 'null') FROM Denaturant WHERE id = " & id)))
+            Assert.Equal(CLng(Scalar("SELECT COUNT(*) FROM Solutes WHERE active = 1")), CLng(solutes))
             Assert.Contains("Formamide", main.cmbDenaturants.Items.Cast(Of String)())
         Finally
             Scalar("DELETE FROM Denaturant WHERE name = 'Formamide'")
