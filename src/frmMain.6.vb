@@ -16,8 +16,10 @@ Partial Friend Class frmMain
         If grdSolutesAdded.CurrentCell Is Nothing Or mblnSettingButtons Then Exit Sub
         If e.ColumnIndex = 1 Then
             Dim NewSolute As New CSolute
-            ' An empty entry passes this test and goes on to the sign check.
-            If IsNumeric(e.FormattedValue) Or e.FormattedValue = "" Then
+            ' An empty entry passes this test and goes on to the sign check. Mono hands this event the
+            ' value already parsed to the cell's type, a Double for a loaded buffer's row, which
+            ' can't be compared with "", so OrElse tests it only when it is not numeric.
+            If IsNumeric(e.FormattedValue) OrElse e.FormattedValue = "" Then
                     If NUMINPUT2.CvDbl(e.FormattedValue) >= 0 Then
                         NewSolute = ReturnSoluteByName(grdSolutesAdded.Rows(e.RowIndex).Cells(0).FormattedValue)
                         NewSolute.Concentration = NUMINPUT2.CvDbl(e.FormattedValue)

@@ -146,6 +146,7 @@ Partial Friend Class frmMain
     End Sub
     Private Sub SetupBufferCompositionPanel()
         WorkingBuffer = CurrentBuffer
+        Me.txtNewBufpH.Value = CurrentBuffer.pH
         If CurrentBuffer.RhoState = CBuffer.bufRhoState.bufComposition Then
             Me.chkUseDensity.Checked = True
         Else

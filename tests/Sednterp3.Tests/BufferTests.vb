@@ -139,16 +139,23 @@ Public Class BufferTests
     Public Sub StoredBufferFillsTheTabAndItsComposition()
         Dim main As frmMain = OpenComposition()
         AddSolute(main, "NaCl", "0.15")
+        MainWindow.Type(main.txtNewBufpH, "8")
         main.cmdBufferOk.PerformClick()
         CurrentBuffer.BufferName = "Saline"
         Dim id As Long = SaveBufferRecord(CurrentBuffer)
         FillBufferList()
         main.mnuFileNew.PerformClick()
+        MainWindow.Type(main.txtNewBufpH, "7")
         MainWindow.Answering(DialogResult.OK, Sub() main.cmbBufferName.SelectedIndex = Array.IndexOf(BufferListIds, id))
         Assert.Equal("Saline", CurrentBuffer.BufferName)
         Assert.Equal(1, main.grdSolutesAdded.Rows.Count)
         Assert.Equal("NaCl", main.grdSolutesAdded.Rows(0).Cells(0).Value)
         Assert.Equal(0.9982 + Rho(0.15, 4.0566, -0.606) + (CurrentBuffer.RhoTwater(20) - 0.9982), main.txtRho.Value, 5)
+        ' The panel shows the loaded buffer's pH, and its retyped concentration is recomputed.
+        MainWindow.Raise(main.chkRhoFromComp, "Click")
+        Assert.Equal(8.0, main.txtNewBufpH.Value)
+        Assert.Empty(MainWindow.Answering(DialogResult.OK, Sub() SetConcentration(main, 0, "0.3")))
+        Assert.Equal(0.9982 + Rho(0.3, 4.0566, -0.606) + (CurrentBuffer.RhoTwater(20) - 0.9982), CDbl(main.lblDensity.Text), 4)
     End Sub
 
     <Fact>
