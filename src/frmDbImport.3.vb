@@ -579,7 +579,7 @@ Partial Public Class frmDbImport
                             Dim CurrentTableRow As DataRow = ExtinctionTable.NewRow()
 
                             ' populate the fields. Note that an exception will be thrown if a violation of the primary key or unique constraints
-                            CurrentTableRow("name") = currentrow("name")
+                            CurrentTableRow("name") = ImportedName
                             CurrentTableRow("nm") = currentrow("nm")
                             CurrentTableRow("Extinction") = currentrow("ext")
                             CurrentTableRow("active") = 1

@@ -459,7 +459,7 @@ NextDenaturant:
                             ' keeps Imported = False, and the notice is logged once per run.
                             If OldRow("nm") >= 250 Then
                                 Dim NewRow As DataRow = ExtinctionTable.NewRow
-                                NewRow("name") = OldRow("name")
+                                NewRow("name") = ExtinctionName
                                 NewRow("nm") = OldRow("nm")
                                 NewRow("Extinction") = OldRow("ext")
                                 NewRow("active") = 1
@@ -1782,6 +1782,7 @@ NextBufferComposition:
                                 End If
                             Next
                             If CompoundFound = True Then
+                                CompoundFound = False
                                 For i = 0 To BufferTable.Rows.Count - 1
                                     If Trim(UCase(BufferTable.Rows(i)("name"))) = UCase(BufferName) Then
                                         VelocBufferKey = BufferTable.Rows(i)("id")
@@ -1791,8 +1792,8 @@ NextBufferComposition:
                                     End If
                                 Next
                                 If CompoundFound = False Then
-                                    rtbLog.AppendTextLine("Unable to locate buffer in current database corresponding to old buffer name '" & CurrentSampleName & "'. Perhaps that old buffer has not yet been imported. That old buffer was linked to the old velocity experiment named'" & OldRow("name") & "'. This link will therefore not be present in the imported velocity experiment record.")
-                                    VelocExptKey = 0
+                                    rtbLog.AppendTextLine("Unable to locate buffer in current database corresponding to old buffer name '" & BufferName & "'. Perhaps that old buffer has not yet been imported. That old buffer was linked to the old velocity experiment named'" & OldRow("name") & "'. This link will therefore not be present in the imported velocity experiment record.")
+                                    VelocBufferKey = 0
                                 End If
                             Else
                                 rtbLog.AppendTextLine("Unable to locate buffer in old database corresponding to old buffer ID # " & OldRow("buffer_id") & "'. That old buffer was linked to the old velocity experiment record named'" & OldRow("name") & "'. This link will therefore not be present in the imported velocity experiment record.")
@@ -1949,6 +1950,7 @@ SkipVel:
                                 End If
                             Next
                             If CompoundFound = True Then
+                                CompoundFound = False
                                 For i = 0 To BufferTable.Rows.Count - 1
                                     If Trim(UCase(BufferTable.Rows(i)("name"))) = UCase(BufferName) Then
                                         VelocBufferKey = BufferTable.Rows(i)("id")
@@ -1958,8 +1960,8 @@ SkipVel:
                                     End If
                                 Next
                                 If CompoundFound = False Then
-                                    rtbLog.AppendTextLine("Unable to locate buffer in current database corresponding to old buffer name '" & CurrentSampleName & "'. Perhaps that old buffer has not yet been imported. That old buffer was linked to the old velocity experiment named'" & OldRow("name") & "'. This link will therefore not be present in the imported velocity experiment record.")
-                                    VelocExptKey = 0
+                                    rtbLog.AppendTextLine("Unable to locate buffer in current database corresponding to old buffer name '" & BufferName & "'. Perhaps that old buffer has not yet been imported. That old buffer was linked to the old velocity experiment named'" & OldRow("name") & "'. This link will therefore not be present in the imported velocity experiment record.")
+                                    VelocBufferKey = 0
                                 End If
                             Else
                                 rtbLog.AppendTextLine("Unable to locate buffer in old database corresponding to old buffer ID # " & OldRow("buffer_id") & "'. That old buffer was linked to the old velocity experiment record named'" & OldRow("name") & "'. This link will therefore not be present in the imported velocity experiment record.")

@@ -41,7 +41,7 @@ Partial Friend Class frmMain
         Select Case CurrentResults.fState
             Case CResult.rsltfState.rsltFrom_S
                 ' S20w needs vbar at 20 °C, converted from the velocity experiment's value.
-                txtF.Value = CurrentResults.CalcFfromS20w(CurrentVelExp.S20w, CurrentSample.MW, CurrentSample.CalcVBarAtT(CurrentVelExp.Vbar, 20))
+                txtF.Value = CurrentResults.CalcFfromS20w(CurrentVelExp.S20w, CurrentSample.MW, CurrentSample.CalcVBar20FromT(CurrentVelExp.Vbar, CurrentVelExp.Temperature))
                 Vbar20 = CurrentSample.CalcVBar20FromT(CurrentVelExp.Vbar, CurrentVelExp.Temperature)
             Case CResult.rsltfState.rsltFrom_Diffusion
                 txtF.Value = CurrentResults.CalcFfromD20w(CurrentDiffExp.D20w)

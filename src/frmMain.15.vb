@@ -457,7 +457,8 @@ NoOpen: 'If open is cancelled, go here
         CurrentSample.MWState = CSample.sampMWState.sampSoverDVel
 
 
-        CurrentSample.MW = txtMfromVel.Value
+        ' The velocity experiment's M, which "Both s and M" mode keeps out of txtMfromVel.
+        CurrentSample.MW = CurrentVelExp.MW
         ShowMWOptionsState()
 
     End Sub

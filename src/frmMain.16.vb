@@ -54,7 +54,8 @@ Partial Friend Class frmMain
 
         ' Lists are refilled after the dialog closes, whether or not anything was imported.
         FillAllLists()
-        ' Imported solutes join the buffer's solute list, as at a restart.
+        ' Imported solutes join the buffer's solute list in name order, as at a restart.
+        FillBufferDataSet()
         InitComponentArrays()
         LoadSolutesGrid()
 
@@ -72,6 +73,7 @@ Partial Friend Class frmMain
         frmImport.ShowDialog()
 
         FillAllLists()
+        FillBufferDataSet()
         InitComponentArrays()
         LoadSolutesGrid()
 

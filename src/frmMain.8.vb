@@ -87,12 +87,13 @@ Partial Friend Class frmMain
             i = CvDbl(Me.txtTotalAA.Text)
         End If
         ' Per residue divides by all residues. Per peptide bond divides by residues minus chains,
-        ' since a chain of n residues has n-1 bonds. Example: 66000 Da, 600 residues, 1 chain
-        ' gives 110 and 66000/599 = 110.184.
+        ' since a chain of n residues has n-1 bonds, and an oligomer has the chains of each
+        ' monomer. Example: a monomer of 66000 Da, 600 residues, 1 chain gives 110 and
+        ' 66000/599 = 110.184.
         rtbReport.AppendTextLine("Mean residue weight (per residue) = " & _
             Format$(txtMWFromComp.Value / i, "###.###" _
             ) & "; (per peptide bond) = " & _
-            Format$(txtMWFromComp.Value / (i - Val(txtChainNumber.Text)), _
+            Format$(txtMWFromComp.Value / (i - Val(txtChainNumber.Text) * If(WorkingSample.IsOligomer, WorkingSample.NMer, 1)), _
             "###.###" _
             ))
         rtbReport.AppendTextLine("")

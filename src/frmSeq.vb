@@ -144,6 +144,15 @@ Friend Class frmSeq
 
     Private Sub txtSeq_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtSeq.TextChanged
         If mblnSettingButtons Then Exit Sub
+        ' Clearing the whole box (Ctrl+A, then BackSpace) takes the line end too. It is put back,
+        ' and the ruler rebuilt, with the caret where it was.
+        If InStr(txtSeq.Text, Chr(10)) = 0 Then
+            Dim SelSt As Integer = txtSeq.SelectionStart
+            TotalSegs = 0
+            txtSeq.Text &= vbCrLf
+            txtSeq.SelectionStart = SelSt
+            Exit Sub
+        End If
 
         ' The line feed's position minus the CR/LF pair is the sequence length; e.g. "ABC" plus
         ' CrLf puts the LF at 5, so lastlen is 3.

@@ -45,6 +45,11 @@ Public Class ExperimentTests
         Dim s0 As Double = main.txtS20wFromVel.Value, d0 As Double = main.txtD20wFromVel.Value
         Assert.Equal(s0 * RErg * 293.15 / (d0 * (1 - (0.73 + 0.000425 * (20 - 25)) * Rho20Water)), main.txtMfromVel.Value, 0)
         Assert.Equal(s0 * RErg * 293.15 / d0, main.txtMbFromVel.Value, 0)
+        ' In "Both s and M" mode the sample takes the M typed for the run.
+        main.optSandM.Checked = True
+        MainWindow.Type(main.txtVelD, "66000")
+        MainWindow.Raise(main.chkMassFromVel, "Click")
+        Assert.Equal(66000.0, CurrentSample.MW)
     End Sub
 
     <Fact>

@@ -16,7 +16,7 @@ Public Class ImportTests
         "INSERT INTO conjugates VALUES (1, 'Heme', 616.5, 0.75, 0, 0, 0, 0, 0, 0, 1), (2, 'Detergent', 500, 0.9, 0, 0, 0, 0, 0, 0, 0);" &
         "CREATE TABLE denature (ID INTEGER PRIMARY KEY, name TEXT, rhomin REAL, v3 REAL, g3 REAL, Md REAL, carbo INTEGER);" &
         "CREATE TABLE extinction (ID INTEGER PRIMARY KEY, name TEXT, nm REAL, ext REAL);" &
-        "INSERT INTO extinction VALUES (1, 'HYP', 240, 10), (2, 'HYP', 280, 20);" &
+        "INSERT INTO extinction VALUES (1, 'HYP', 240, 10), (2, 'HYP', 280, 20), (3, 'TYR', 280, 1490);" &
         "CREATE TABLE rhoseries (ID INTEGER PRIMARY KEY, name TEXT, a REAL, b REAL, c REAL, d REAL, e REAL, f REAL, Cmax REAL, ErrorMax REAL);" &
         "INSERT INTO rhoseries VALUES (1, 'MgCl2', 0.99823, 0.0767, 0, 0, 0, 0, 2, 0.001), (2, 'NaCl', 0.9982, 0, 4.0, -0.6, 0, 0, 5, 0.001);" &
         "CREATE TABLE viscseries (ID INTEGER PRIMARY KEY, name TEXT, a REAL, b REAL, c REAL, d REAL, e REAL, Cmax REAL, ErrorMax REAL);"
@@ -43,6 +43,7 @@ Public Class ImportTests
         "CREATE TABLE conjugates (id INTEGER PRIMARY KEY, name TEXT, Mr REAL, vbar REAL, Hiph7 REAL, Hiph4 REAL, extinction REAL, charge INTEGER, pKa REAL, carbo INTEGER, covalent INTEGER, active INTEGER);" &
         "CREATE TABLE denature (id INTEGER PRIMARY KEY, name TEXT, rhomin REAL, v3 REAL, g3 REAL, Md REAL, carbo INTEGER, active INTEGER);" &
         "CREATE TABLE extinction (id INTEGER PRIMARY KEY, name TEXT, nm REAL, ext REAL, active INTEGER);" &
+        "INSERT INTO extinction VALUES (1, 'PHE', 257, 200, 1);" &
         "CREATE TABLE rhoseries (id INTEGER PRIMARY KEY, name TEXT, a REAL, b REAL, c REAL, d REAL, e REAL, f REAL, Cmax REAL, ErrorMax REAL);" &
         "CREATE TABLE viscseries (id INTEGER PRIMARY KEY, name TEXT, a REAL, b REAL, c REAL, d REAL, e REAL, Cmax REAL, ErrorMax REAL);" &
         "INSERT INTO viscseries VALUES (1, 'CaCl2', 1.0, 0.02, 0, 0, 0, 2, 0.001);" &
@@ -137,11 +138,17 @@ Public Class ImportTests
             Answering(DialogResult.OK, Sub() main.cmbVelExpName.SelectedIndex = Array.IndexOf(VelExpListIds, runId))
             Assert.Equal("Old MgCl2 buffer", CurrentBuffer.BufferName)
             Assert.Single(main.grdSolutesAvailable.Rows.Cast(Of DataGridViewRow)(), Function(r) CStr(r.Cells(0).Value) = "MgCl2")
+            ' The solute list stays in name order, as its search needs.
+            main.txtSearch.Text = "Mg"
+            Assert.Equal("MgCl2", main.grdSolutesAvailable.CurrentCell.Value)
 
             Dim samples As Double = Number("SELECT COUNT(*) FROM Samples")
             Dim again = RunImport(main.mnuImportV1Database, folder, ini, Sub(import) import.chkIgnore.Checked = True)
             Assert.Contains("Sample 'Old collagen' has already been imported and therefore will be skipped.", again.Item1)
             Assert.Equal(samples, Number("SELECT COUNT(*) FROM Samples"))
+            ' The old tyrosine spectrum is stored under the name the program looks up, once.
+            Assert.Equal(1.0, Number("SELECT COUNT(*) FROM Extinction WHERE nm = 280 AND name IN ('Tyrosine', 'TYR')"))
+            Assert.Equal(1.0, Number("SELECT COUNT(*) FROM Extinction WHERE nm = 280 AND name = 'Tyrosine'"))
         Finally
             RestoreDefaults(defaults)
         End Try
@@ -171,18 +178,24 @@ Public Class ImportTests
             Assert.Equal(5.0, Number("SELECT EquilibriumTemperature FROM Defaults"))
             Assert.Equal(5.0, Number("SELECT DiffusionTemperature FROM Defaults"))
             Assert.Contains(main.cmbBufferName.Items.Cast(Of Object), Function(o) o.ToString().EndsWith("Old CaCl2 buffer"))
+            Assert.Equal(1.0, Number("SELECT COUNT(*) FROM Extinction WHERE nm = 257 AND name = 'Phenylalanine'"))
 
-            ' Again with the experiments: what was imported is skipped, the old experiment holding
-            ' both results becomes two, named in the split dialog.
+            ' Again with the experiments, the old buffer having been renamed here: what was imported
+            ' is skipped, the old experiment holding both results becomes two, named in the split
+            ' dialog, linked to the sample and, as the log says, not to the buffer.
+            Scalar("UPDATE Buffers SET name = 'Renamed CaCl2 buffer' WHERE name = 'Old CaCl2 buffer'")
+            ReadDatabaseAgain()
             Dim results As Double = Number("SELECT COUNT(*) FROM Results")
             Dim again = RunImport(main.mnuImportV2Database, source, "", Sub(import)
                                                                             import.chkMoveDefaults.Checked = False
+                                                                            import.chkImportBuffers.Checked = False
                                                                             import.chkImportExperiments.Checked = True
                                                                         End Sub)
             Assert.Contains("Sample 'Old peptide' has already been imported", again.Item1)
+            Assert.Contains("Unable to locate buffer in current database corresponding to old buffer name 'Old CaCl2 buffer'", again.Item1)
             Assert.Equal(results, Number("SELECT COUNT(*) FROM Results"))
-            Assert.Equal(1.0, Number("SELECT COUNT(*) FROM VelocExperiment WHERE name = 'Old pair (velocity)'"))
-            Assert.Equal(1.0, Number("SELECT COUNT(*) FROM EquilExperiment WHERE name = 'Old pair (equilibrium)'"))
+            Assert.Equal(1.0, Number("SELECT COUNT(*) FROM VelocExperiment WHERE name = 'Old pair (velocity)' AND Sample_ID IS NOT NULL AND Buffer_ID IS NULL"))
+            Assert.Equal(1.0, Number("SELECT COUNT(*) FROM EquilExperiment WHERE name = 'Old pair (equilibrium)' AND Sample_ID IS NOT NULL AND Buffer_ID IS NULL"))
         Finally
             RestoreDefaults(defaults)
         End Try

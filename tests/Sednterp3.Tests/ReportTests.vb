@@ -39,6 +39,8 @@ Public Class ReportTests
         Assert.StartsWith("{\rtf", rtf)
         Assert.Contains("Molar mass (Da) = " & main.txtMWFromComp.Text, rtf)
         Assert.Contains(Format(100 / 9, "#0.00"), rtf)
+        ' Two chains of eight peptide bonds.
+        Assert.Contains("(per peptide bond) = " & Format(main.txtMWFromComp.Value / 16, "###.###"), rtf)
         main.chkPeptideNMer.Checked = False
     End Sub
 
@@ -63,6 +65,23 @@ Public Class ReportTests
         Assert.StartsWith("MKVLAE", pasted)
         Assert.Equal("MKVLAE", copied)
         Assert.Equal("MKVLAE", WorkingSample.Polypeptide.Sequence.Trim())
+    End Sub
+
+    <Fact>
+    Public Sub EmptiedSequenceBoxTakesANewSequence()
+        Dim main As frmMain = Fresh()
+        PasteSequence(main, "MKVLAAGIVGLL")
+        Dim shown As String = Nothing
+        Answering(Sub(f)
+                      Dim seq As frmSeq = DirectCast(f, frmSeq)
+                      ' Ctrl+A, then BackSpace, takes the ruler and the line end too; then a new sequence is typed.
+                      seq.txtSeq.Text = ""
+                      seq.txtSeq.SelectedText = "MKW"
+                      shown = seq.txtSeq.Text
+                      seq.cmdOk.PerformClick()
+                  End Sub, Sub() main.cmdPeptideEdit.PerformClick())
+        Assert.Equal("MKW" & vbCrLf & "   5|", shown)
+        Assert.Equal("MKW", WorkingSample.Polypeptide.Sequence.Trim())
     End Sub
 
     <Fact>

@@ -37,6 +37,12 @@ Public Class ResultsTests
         Assert.InRange(main.txtFoverF0.Value, 1.25, 1.4)
         Assert.Equal(f / (6 * Math.PI * Vis20Water), main.txtRstokesFromF.Value, 10)
         Assert.True(main.chrtAxialRatio.Series(0).Points.Count > 10)
+        ' A run at 25 C: s20,w takes the run's vbar back to 20 C.
+        CurrentVelExp = New CVelocityExperiment With {.Sstar = 4.4E-13, .Temperature = 25, .Vbar = 0.733 + 5 * 0.000425, .Rho = Rho20Water, .Viscosity = Vis20Water}
+        CurrentVelExp.CalcS20w()
+        main.tabMain.SelectedIndex = 0
+        Assert.Empty(Go(main))
+        Assert.Equal(1.0, main.txtF.Value * NA * CurrentVelExp.S20w / (66000 * (1 - 0.733 * Rho20Water)), 4)
     End Sub
 
     <Fact>
