@@ -41,8 +41,8 @@ Partial Friend Class frmMain
         Select Case CurrentResults.fState
             Case CResult.rsltfState.rsltFrom_S
                 ' S20w needs vbar at 20 °C, converted from the velocity experiment's value.
-                txtF.Value = CurrentResults.CalcFfromS20w(CurrentVelExp.S20w, CurrentSample.MW, CurrentSample.CalcVBar20FromT(CurrentVelExp.Vbar, CurrentVelExp.Temperature))
                 Vbar20 = CurrentSample.CalcVBar20FromT(CurrentVelExp.Vbar, CurrentVelExp.Temperature)
+                txtF.Value = CurrentResults.CalcFfromS20w(CurrentVelExp.S20w, CurrentSample.MW, Vbar20)
             Case CResult.rsltfState.rsltFrom_Diffusion
                 txtF.Value = CurrentResults.CalcFfromD20w(CurrentDiffExp.D20w)
                 Vbar20 = CurrentSample.VBar20

@@ -52,10 +52,11 @@ Partial Friend Class frmMain
         frmImport.tabMain.SelectedIndex = 0
         frmImport.ShowDialog()
 
-        ' Lists are refilled after the dialog closes, whether or not anything was imported.
-        FillAllLists()
-        ' Imported solutes join the buffer's solute list in name order, as at a restart.
+        ' Lists are refilled after the dialog closes, whether or not anything was imported. The
+        ' buffer tables are read again first, so the buffer list comes from the table kept, and
+        ' imported solutes join the buffer's solute list in name order, as at a restart.
         FillBufferDataSet()
+        FillAllLists()
         InitComponentArrays()
         LoadSolutesGrid()
 
@@ -72,8 +73,8 @@ Partial Friend Class frmMain
         frmImport.tabMain.SelectedIndex = 0
         frmImport.ShowDialog()
 
-        FillAllLists()
         FillBufferDataSet()
+        FillAllLists()
         InitComponentArrays()
         LoadSolutesGrid()
 
