@@ -155,6 +155,14 @@ Public Class frmDatabaseEdit
         Dim ResultOfPriorChanges As MsgBoxResult
         Dim ChangesTable As DataTable
 
+        ' Under Mono the grid kept a cell it could not leave, and clearing its columns threw, so
+        ' the cell being edited is committed, or dropped with its message when its check refuses
+        ' it, and let go.
+        If Not grdRecordEdit.EndEdit() Then
+            grdRecordEdit.CancelEdit()
+            Label4.Text = ""
+        End If
+        grdRecordEdit.CurrentCell = Nothing
         ' First, check whether there are any changes from the prior table's state:
         ChangesTable = CurrentTable.GetChanges
         If IsNothing(ChangesTable) Then
@@ -397,7 +405,8 @@ Public Class frmDatabaseEdit
             ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles grdRecordEdit.CellValidating
 
         Dim j As Integer
-        Select Case cmbTableChoice.SelectedIndex
+        ' The checks are the shown table's: during a table switch the combo box names the next.
+        Select Case CurrentIndex
             Case 0  ' Amino acid table
                 Select Case e.ColumnIndex
                     Case 1      ' Name
@@ -660,6 +669,9 @@ Public Class frmDatabaseEdit
         grdRecordEdit.CurrentCell = Nothing
         CurrentTable.RejectChanges()
         grdRecordEdit.AllowUserToAddRows = False
+        ' The removed rows had advanced NextID; the next one is again the table's, as on a switch.
+        FillIdSequenceTable()
+        NextID = GetHighestID(CurrentTable.TableName) + 1
 
     End Sub
 

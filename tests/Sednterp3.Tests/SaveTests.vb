@@ -228,7 +228,8 @@ Public Class SaveTests
     Public Sub RowAddedInTheEditorIsStoredWithItsDefaultsAndListed()
         Dim main As frmMain = MainWindow.Fresh()
         Dim id As Long = CLng(Scalar("SELECT seq FROM sqlite_sequence WHERE name = 'Denaturant'")) + 1
-        Dim solutes As Integer
+        Dim solutes, densities As Integer
+        Dim shown As Long
         Try
             MainWindow.Answering(Sub(f)
                                      Dim ed As frmDatabaseEdit = DirectCast(f, frmDatabaseEdit)
@@ -246,12 +247,25 @@ Public Class SaveTests
                                      typeIn("name", "Formamide")
                                      typeIn("g3", "0.9")
                                      MainWindow.Answering(DialogResult.OK, Sub() ed.cmdApply.PerformClick())
+                                     shown = CLng(ed.grdRecordEdit.Rows(ed.grdRecordEdit.Rows.Count - 1).Cells("id").Value)
                                      ed.cmbTableChoice.SelectedIndex = 2
                                      solutes = ed.grdRecordEdit.Rows.Count
+                                     ' KCl's refractive-index ID 0 is refused; the table switch drops it, though asked to save.
+                                     ed.grdRecordEdit.CurrentCell = ed.grdRecordEdit.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("name").Value) = "KCl").Cells("SoluteRefrIndexID")
+                                     ed.grdRecordEdit.BeginEdit(True)
+                                     ed.grdRecordEdit.EditingControl.Text = "0"
+                                     MainWindow.Answering(DialogResult.Yes, Sub()
+                                                                               ed.cmdApply.PerformClick()
+                                                                               ed.cmbTableChoice.SelectedIndex = 3
+                                                                           End Sub)
+                                     densities = ed.grdRecordEdit.Rows.Count
                                      ed.cmdDone.PerformClick()
                                  End Sub, Sub() main.mnuUpdateDenaturants.PerformClick())
             Assert.Equal("Formamide 1 50.0 0.9 null", CStr(Scalar("SELECT name || ' ' || active || ' ' || Md || ' ' || g3 || ' ' || ifnull(v3, 'null') FROM Denaturant WHERE id = " & id)))
+            Assert.Equal(id, shown)
             Assert.Equal(CLng(Scalar("SELECT COUNT(*) FROM Solutes WHERE active = 1")), CLng(solutes))
+            Assert.Equal(CLng(Scalar("SELECT COUNT(*) FROM RhoSeries WHERE active = 1")), CLng(densities))
+            Assert.Equal("null", CStr(Scalar("SELECT ifnull(SoluteRefrIndexID, 'null') FROM Solutes WHERE name = 'KCl'")))
             Assert.Contains("Formamide", main.cmbDenaturants.Items.Cast(Of String)())
         Finally
             Scalar("DELETE FROM Denaturant WHERE name = 'Formamide'")
