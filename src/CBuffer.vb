@@ -326,6 +326,7 @@ Friend Class CBuffer
         menumViscosityState = bufRhoState.bufDefault
         mdblViscosityIn = DefaultVisc
         mdblViscosityInT = 20.0
+        mdblpH = DefaultpH
     End Sub
     Private Sub Class_Terminate_Renamed()
 

@@ -122,8 +122,9 @@ Partial Friend Class frmMain
         End If
         mblnSettingButtons = False
         ' The compute button runs only after the grids, pKa values and covolume/termini options
-        ' are loaded, so the computed values reflect this sample.
-        Me.cmdCompute.PerformClick()
+        ' are loaded, so the computed values reflect this sample. Its handler is called, as
+        ' PerformClick does nothing while the button's Composition tab is not the one shown.
+        cmdCompute_Click(cmdCompute, EventArgs.Empty)
         If CurrentSample.MWState = CSample.sampMWState.sampComposition Then
             Me.chkReturnMr.Checked = True
         Else

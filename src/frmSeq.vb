@@ -126,7 +126,7 @@ Friend Class frmSeq
             txtSeq.Text = vbCrLf
         End If
         mblnSettingButtons = False
-        TotalSegs = Len(txtSeq.Text) \ 5 + 1
+        TotalSegs = (InStr(txtSeq.Text, Chr(13)) - 1) \ 5 + 1
 
         SetFormSize(Me, ReSize1)
         ' Runs while the form is still hidden, so CreateRuler neither hides the box nor moves

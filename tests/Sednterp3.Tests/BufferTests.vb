@@ -138,6 +138,8 @@ Public Class BufferTests
     <Fact>
     Public Sub StoredBufferFillsTheTabAndItsComposition()
         Dim main As frmMain = OpenComposition()
+        ' A new buffer has the defaults' pH.
+        Assert.Equal(DefaultpH, main.txtNewBufpH.Value)
         AddSolute(main, "NaCl", "0.15")
         MainWindow.Type(main.txtNewBufpH, "8")
         main.cmdBufferOk.PerformClick()

@@ -70,16 +70,18 @@ Public Class ReportTests
     <Fact>
     Public Sub EmptiedSequenceBoxTakesANewSequence()
         Dim main As frmMain = Fresh()
-        PasteSequence(main, "MKVLAAGIVGLL")
-        Dim shown As String = Nothing
+        PasteSequence(main, "MKVLAAGIVGLLA")
+        Dim opened As String = Nothing, shown As String = Nothing
         Answering(Sub(f)
                       Dim seq As frmSeq = DirectCast(f, frmSeq)
+                      opened = seq.txtSeq.Text
                       ' Ctrl+A, then BackSpace, takes the ruler and the line end too; then a new sequence is typed.
                       seq.txtSeq.Text = ""
                       seq.txtSeq.SelectedText = "MKW"
                       shown = seq.txtSeq.Text
                       seq.cmdOk.PerformClick()
                   End Sub, Sub() main.cmdPeptideEdit.PerformClick())
+        Assert.Equal("MKVLAAGIVGLLA" & vbCrLf & "   5|  10|  15|", opened)
         Assert.Equal("MKW" & vbCrLf & "   5|", shown)
         Assert.Equal("MKW", WorkingSample.Polypeptide.Sequence.Trim())
     End Sub

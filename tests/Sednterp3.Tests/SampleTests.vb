@@ -279,6 +279,14 @@ Public Class SampleTests
             Assert.Equal(2 * 5690.0, main.txtExtinction1.Value)
             Assert.Equal(2 * 5690.0 / main.txtMWFromComp.Value, main.txtAbsorptivity1.Value, 6)
             Assert.True(main.chrtTitration.Series(0).Points.Count > 0)
+            ' Closed on its Absorbance tab, the panel computes the next sample when it opens on it again.
+            main.tbCompositionMain.SelectedIndex = 1
+            main.cmdCompositionCancel.PerformClick()
+            main.mnuFileNew.PerformClick()
+            MainWindow.Raise(main.chkMWfromComp, "Click")
+            Assert.Equal(0.0, main.txtMWFromComp.Value)
+            main.tbCompositionMain.SelectedIndex = 0
+            main.cmdCompositionCancel.PerformClick()
         Finally
             Using con As New Data.SQLite.SQLiteConnection("Data Source=" & MainWindow.DatabasePath), cmd As New Data.SQLite.SQLiteCommand("UPDATE Amino SET HasSpectrum = 0 WHERE namethree = 'TRP'", con)
                 con.Open()
