@@ -378,6 +378,11 @@ Public Class frmDatabaseEdit
         ' This clears the message left by validation once the edit ends.
         grdRecordEdit.Rows(e.RowIndex).ErrorText = ""
         Label4.Text = ""
+        ' The amino acid codes are stored in uppercase whatever case was typed. This runs once the
+        ' typed text is committed, which a write during validation would not outlast.
+        If CurrentIndex = 0 AndAlso (e.ColumnIndex = 2 OrElse e.ColumnIndex = 3) AndAlso Not IsDBNull(grdRecordEdit.Rows(e.RowIndex).Cells(e.ColumnIndex).Value) Then
+            grdRecordEdit.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = UCase(grdRecordEdit.Rows(e.RowIndex).Cells(e.ColumnIndex).Value)
+        End If
 
     End Sub
 
@@ -435,7 +440,7 @@ Public Class frmDatabaseEdit
                         Else
                             For j = 0 To grdRecordEdit.Rows.Count - 1
                                 If j <> e.RowIndex Then
-                                    If grdRecordEdit.Rows(j).Cells(2).FormattedValue = e.FormattedValue Then
+                                    If grdRecordEdit.Rows(j).Cells(2).FormattedValue = UCase(e.FormattedValue) Then
                                         grdRecordEdit.Rows(e.RowIndex).ErrorText = "The amino acid 3-letter code must be unique!"
                                         Label4.Text = grdRecordEdit.Rows(e.RowIndex).ErrorText
                                         e.Cancel = True
@@ -443,8 +448,6 @@ Public Class frmDatabaseEdit
                                 End If
                             Next
                         End If
-                        ' The three-letter code is stored in uppercase whatever case was typed.
-                        grdRecordEdit.Rows(e.RowIndex).Cells(2).Value = UCase(e.FormattedValue)
 
                     Case 3  ' NameOne
                         If e.FormattedValue = "" Then
@@ -471,7 +474,6 @@ Public Class frmDatabaseEdit
                                 End If
                             Next
                         End If
-                        grdRecordEdit.Rows(e.RowIndex).Cells(3).Value = UCase(e.FormattedValue)
                     Case 4  ' Molar mass
                         ' Value must be non-zero
                         If CvDbl(e.FormattedValue) = 0 Then
@@ -762,6 +764,9 @@ Public Class frmDatabaseEdit
                 FillSampleDataSet()
             Case 8 ' defaults table
                 LoadDefaults()
+                ' LoadDefaults makes a new DefaultsTable; the grid shows it, as after a table
+                ' switch, so that the next Apply writes what is shown.
+                cmbTableChoice_SelectedIndexChanged(cmbTableChoice, EventArgs.Empty)
         End Select
 
     End Sub

@@ -183,6 +183,13 @@ Public Class SaveTests
                                                                                For Each row As DataGridViewRow In ed.grdRecordEdit.Rows
                                                                                    If CStr(row.Cells("name").Value) = "Methionine" Then row.Cells("Mr").Value = 132.5
                                                                                Next
+                                                                               ' Alanine's code retyped in lower case; Asparagine's "a" and Arginine's "asn" are refused, then Escape.
+                                                                               For Each entry As String() In {({"Alanine", "nameone", "a"}), ({"Asparagine", "nameone", "a"}), ({"Arginine", "namethree", "asn"})}
+                                                                                   ed.grdRecordEdit.CurrentCell = ed.grdRecordEdit.Rows.Cast(Of DataGridViewRow)().First(Function(r) CStr(r.Cells("name").Value) = entry(0)).Cells(entry(1))
+                                                                                   ed.grdRecordEdit.BeginEdit(True)
+                                                                                   ed.grdRecordEdit.EditingControl.Text = entry(2)
+                                                                                   If Not ed.grdRecordEdit.EndEdit() Then ed.grdRecordEdit.CancelEdit()
+                                                                               Next
                                                                                ed.cmdApply.PerformClick()
                                                                            End Sub)
                                      ed.cmdDone.PerformClick()
@@ -191,6 +198,7 @@ Public Class SaveTests
                                  End If
                              End Sub, Sub() main.mnuUpdateAmino.PerformClick())
         Assert.Equal(132.5, CDbl(Scalar("SELECT Mr FROM Amino WHERE NameThree = 'MET'")))
+        Assert.Equal("AALA RARG NASN", CStr(Scalar("SELECT group_concat(nameone || namethree, ' ') FROM Amino WHERE id <= 3")))
         MainWindow.PasteSequence(main, "M")
         Assert.Equal(132.5 + 18.0153, main.txtMWFromComp.Value, 4)
         main.cmdCompositionCancel.PerformClick()
@@ -277,20 +285,25 @@ Public Class SaveTests
     Public Sub AlteredProgramDefaultIsStoredAndUsed()
         Dim main As frmMain = MainWindow.Fresh()
         Dim defaults As Object() = DefaultsTable.Rows(0).ItemArray
+        Dim rows As Integer
         Try
             MainWindow.Answering(Sub(f)
                                      Dim ed As frmDatabaseEdit = DirectCast(f, frmDatabaseEdit)
                                      MainWindow.Answering(DialogResult.OK, Sub()
-                                                                               ' Typed into the pH cell of the single row.
-                                                                               ed.grdRecordEdit.CurrentCell = ed.grdRecordEdit.Rows(0).Cells("pH")
-                                                                               ed.grdRecordEdit.BeginEdit(True)
-                                                                               ed.grdRecordEdit.EditingControl.Text = "6.5"
-                                                                               ed.grdRecordEdit.EndEdit()
-                                                                               ed.cmdApply.PerformClick()
+                                                                               ' Typed into the pH cell of the single row, then changed again and applied again.
+                                                                               For Each pH As String In {"7.2", "6.5"}
+                                                                                   ed.grdRecordEdit.CurrentCell = ed.grdRecordEdit.Rows(0).Cells("pH")
+                                                                                   ed.grdRecordEdit.BeginEdit(True)
+                                                                                   ed.grdRecordEdit.EditingControl.Text = pH
+                                                                                   ed.grdRecordEdit.EndEdit()
+                                                                                   ed.cmdApply.PerformClick()
+                                                                               Next
                                                                            End Sub)
+                                     rows = ed.grdRecordEdit.Rows.Count
                                      ed.cmdDone.PerformClick()
                                  End Sub, Sub() main.mnuSaveDefaults.PerformClick())
             Assert.Equal(6.5, CDbl(Scalar("SELECT pH FROM Defaults")))
+            Assert.Equal(1, rows)
             Assert.Equal(6.5, DefaultpH)
         Finally
             MainWindow.RestoreDefaults(defaults)
