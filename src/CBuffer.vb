@@ -403,7 +403,7 @@ Friend Class CBuffer
                     w1 = solute.Concentration * ((1000 * newrho - ScoBar - QTerp * solute.MW) / 1000)
                     counter = counter + 1
                     '''' exit if a silly number of iterations has passed
-                Loop Until (Math.Abs((solute.Molarity - QTerp) / QTerp) < concprecision And Math.Abs(newrho - oldrho) < rhoprecision) Or counter > 50
+                Loop Until (Math.Abs((w1 - QTerp) / QTerp) < concprecision And Math.Abs(newrho - oldrho) < rhoprecision) Or counter > 50
                 If counter > 50 Then MsgBox("Conversion of molality to molarity did not converge")
                 ' After the message, the last estimate is still stored.
                 solute.Molarity = QTerp
@@ -701,10 +701,10 @@ Friend Class CBuffer
         Dim RIT20 As Double
         Dim lbar As Double
         ' Each dispersion term divides by a constant minus lbar squared, so lambda must be
-        ' nonzero. The refractivity is then scaled from 288.15 K by absolute temperature.
+        ' nonzero. The refractivity is then scaled from 288.15 K inversely with absolute temperature.
         lbar = 1000 / lambda
         RIT20 = 0.00000001 * (5792105 / (238.0185 - lbar * lbar) + 167917 / (57.362 - lbar * lbar))
-        Return 1.0 + RIT20 * (tempC + 273.15) / (273.15 + 15)
+        Return 1.0 + RIT20 * (273.15 + 15) / (tempC + 273.15)
     End Function
 
     Public Function CalculateRIAtT(ByVal RI20 As Double, ByVal tempC As Double, ByVal lambda As Double) As Double
