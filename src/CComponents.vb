@@ -57,7 +57,7 @@ Friend Class CComponents
         Next comp
         ' Example: spectra 240-320 in steps of 1 and 250-300 in steps of 2 give a grid from 250 to
         ' 300 in steps of 2, which is (300-250)/2+1 = 26 points.
-        npts = (maxLambda - minLambda) / minInc + 1
+        If NComps = 0 Then npts = 0 Else npts = Int((maxLambda - minLambda) / minInc) + 1
         ' ReDim zeroes the array, so the totals in column 1 accumulate from 0.
         ReDim fExtinctions(0 To npts - 1, 0 To 1)
         For j = 0 To npts - 1 : fExtinctions(j, 0) = minLambda + j * minInc : Next
@@ -75,7 +75,7 @@ Friend Class CComponents
                 If Math.Abs(fExtArray(i, 0, m) - fLambda) < 0.0001 Then
                     fExtinctions(j, 1) = fExtinctions(j, 1) + fExtArray(i, 1, m)
                 Else
-                    fExt = fExtArray(i - 1, 1, m) + (fExtArray(i, 1, m) - fExtArray(i - 1, 1, m)) * (fExtArray(i, 0, m) - fLambda) / mintNInc(m)
+                    fExt = fExtArray(i - 1, 1, m) + (fExtArray(i, 1, m) - fExtArray(i - 1, 1, m)) * (fLambda - fExtArray(i - 1, 0, m)) / mintNInc(m)
                     fExtinctions(j, 1) = fExtinctions(j, 1) + fExt
                 End If
             Next m
