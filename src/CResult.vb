@@ -498,17 +498,17 @@ Friend Class CResult
         alpha1(0, 0) = guess(1) * guess(1)
         alpha1(0, 1) = (2 * guess(0) * guess(1))
         alpha1(1, 0) = 0.09439549081689111 - (fricco * ((1 / guess(0)) - ((0.561 * guess(1)) / (guess(0) ^ 2)) - ((0.2 * (guess(1) ^ 2)) / (guess(0) ^ 3))))
-        alpha1(1, 1) = -fricco * ((1 / guess(1)) + (0.561 / guess(0)) - ((0.2 * guess(1)) / (guess(0) ^ 2)))
+        alpha1(1, 1) = -fricco * ((-1 / guess(1)) + (0.561 / guess(0)) + ((0.2 * guess(1)) / (guess(0) ^ 2)))
     End Sub
     'My own versions of the Numerical Recipes matrix and root-finding routines:
     Private Sub LUBacksub(ByVal A(,) As Double, ByVal N As Integer, ByVal np As Integer, ByVal indx() As Integer, ByVal B() As Double)
-        Dim i As Integer, ii As Integer = 0, ip As Integer
+        Dim i As Integer, ii As Integer = -1, ip As Integer
         Dim j As Integer, sum As Object
         For i = 0 To N - 1
             ip = indx(i)
             sum = B(ip)
             B(ip) = B(i)
-            If ii <> 0 Then
+            If ii <> -1 Then
                 For j = ii To i - 1
                     sum = sum - A(i, j) * B(j)
                 Next
