@@ -716,10 +716,10 @@ Friend Class CSample
         'find out how many spectral points there are going to be
         Dim RecsPerComp As Integer
 
-        ' Example: hiWL 250, lowWL 350 and thisWL 0.5 give 100 / 0.5 + 1 = 201 points. CInt rounds
-        ' to the nearest whole number, so a range that is not a whole multiple of the step ends at
-        ' the nearest step.
-        RecsPerComp = CInt((lowWL - hiWL) / thisWL + 1)
+        ' Example: hiWL 250, lowWL 350 and thisWL 0.5 give 100 / 0.5 + 1 = 201 points. Int rounds
+        ' down, so a range that is not a whole multiple of the step ends at the last step inside
+        ' the range.
+        RecsPerComp = CInt(Int((lowWL - hiWL) / thisWL)) + 1
 
         ' ReDim without Preserve zeroes the array, and the += accumulation below depends on that.
         ReDim mdblExtinctions(RecsPerComp - 1, 1)
