@@ -127,7 +127,7 @@ Friend Class CSolutes
         'it is declared as a Variant
         'Syntax: x.Remove(xyz)
 
-        If IsNumeric(vntIndexKey) And vntIndexKey > mCol.Count Then
+        If IsNumeric(vntIndexKey) AndAlso vntIndexKey > mCol.Count Then
             Exit Sub
         End If
         mCol.Remove(vntIndexKey)
