@@ -26,6 +26,7 @@ Partial Module Database_module
                 Exit For
             End If
         Next
+        If i = VelExptTable.Rows.Count Then Exit Sub
         ' If the stored row has no sample, the conflict check is skipped and every loaded
         ' experiment stays as it is.
         If Not IsDBNull(VelExptTable.Rows(i)("Sample_ID")) Then
@@ -265,6 +266,7 @@ Partial Module Database_module
                 Exit For
             End If
         Next
+        If i = DiffExpTable.Rows.Count Then Exit Sub
 
         ' Same conflict rule as the velocity loader, checked against the loaded velocity and
         ' equilibrium experiments instead.

@@ -160,6 +160,8 @@ Public Class ResultsTests
         main.cmbHydration.SelectedIndex = 2
         MainWindow.Type(main.txtHydration, "0.4")
         CurrentResults.ResultsName = "Stored result"
+        ' A link to a velocity run that is no longer stored.
+        CurrentResults.VelocityExptID = 999
         Dim id As Long = SaveResultRecord(CurrentResults)
         Assert.Equal(id, CurrentResults.ID)
         FillResultList()
