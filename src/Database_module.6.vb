@@ -399,7 +399,7 @@ Partial Module Database_module
 
                 If smpl.Polypeptide.AminoAcids.Count > 0 Then
                     For idx = 0 To PeptideCompositionTable.Rows.Count - 1
-                        If Not IsDBNull(PeptideCompositionTable.Rows(idx).ItemArray(0)) Then If PeptideCompositionTable.Rows(idx).ItemArray(0) = NewID Then PeptideCompositionTable.Rows(idx).Delete()
+                        If Not IsDBNull(PeptideCompositionTable.Rows(idx)("SampleId")) Then If PeptideCompositionTable.Rows(idx)("SampleId") = NewID Then PeptideCompositionTable.Rows(idx).Delete()
                     Next idx
                     idx = WriteTableUpdates(PeptideCompositionTable, "PeptideComposition")
                     FillPeptideCompositionTable()
