@@ -89,7 +89,7 @@ Partial Module Database_module
 
                 For Each Comp In smpl.Polypeptide.AminoAcids
                     FoundRow = False
-                    SearchRows = AminoTable.Select("[Name] = '" & Comp.ComponentName & "'")
+                    SearchRows = AminoTable.Select("[Name] = '" & Comp.ComponentName.Replace("'", "''") & "'")
                     ' Only the first row with a matching name is used.
                     If SearchRows IsNot Nothing AndAlso SearchRows.Length > 0 Then
                         AminoId = SearchRows(0).Item("Id")
@@ -153,7 +153,7 @@ Partial Module Database_module
 
                 For Each Comp In smpl.Conjugates
                     FoundRow = False
-                    SearchRows = ConjugatesTable.Select("Name = '" & Comp.ComponentName & "'")
+                    SearchRows = ConjugatesTable.Select("Name = '" & Comp.ComponentName.Replace("'", "''") & "'")
                     If SearchRows IsNot Nothing AndAlso SearchRows.Length > 0 Then
                         ConjugateId = SearchRows(0).Item("Id")
                     Else
@@ -349,6 +349,7 @@ Partial Module Database_module
                 Dim solute As CSolute
                 Dim ID1 As Long
                 Dim i As Integer
+                Dim SoluteMissing As Boolean = False
 
                 ' IDs for the composition rows run on from the highest stored BufferComposition
                 ' ID, one per solute.
@@ -363,6 +364,11 @@ Partial Module Database_module
                     For i = 0 To SolutesTable.Rows.Count - 1
                         If SolutesTable.Rows(i)("Name") = solute.Name Then Exit For
                     Next
+                    If i > SolutesTable.Rows.Count - 1 Then
+                        MsgBox("Unable to locate solute with name =" & solute.Name & " in the solutes table, aborting buffer composition write.", MsgBoxStyle.Exclamation, TheProgram)
+                        SoluteMissing = True
+                        Exit For
+                    End If
                     R.Item("SoluteId") = SolutesTable.Rows(i)("id")
                     R.Item("Concentration") = solute.Concentration
                     R.Item("Units") = solute.ConcentrationUnits
@@ -371,12 +377,13 @@ Partial Module Database_module
                     R.Item("Modified") = Now
                     BufferCompositionTable.Rows.Add(R)
                 Next
-                If WriteTableUpdates(BufferCompositionTable, "BufferComposition") = False Then
+                If SoluteMissing OrElse WriteTableUpdates(BufferCompositionTable, "BufferComposition") = False Then
                     Dim errs() As DataRow
                     errs = BufferCompositionTable.GetErrors()
                     If UBound(errs) > -1 Then
                         MsgBox("Error: " & errs(0).RowError & " during buffer composition records writing routine.", MsgBoxStyle.Exclamation, TheProgram)
                     End If
+                    BufferCompositionTable.RejectChanges()
                     'Need to back out the previously stored Buffer record for this solution, since something went wrong.
                     Dim Index As Integer
                     ' The buffer row written above is found by its ID, deleted and written again,
@@ -457,7 +464,7 @@ Partial Module Database_module
 
                 For Each Comp In bufr.Solutes
                     FoundRow = False
-                    SearchRows = SolutesTable.Select("[Name] = '" & Comp.Name & "'")
+                    SearchRows = SolutesTable.Select("[Name] = '" & Comp.Name.Replace("'", "''") & "'")
                     If SearchRows IsNot Nothing AndAlso SearchRows.Length > 0 Then
                         SoluteID = SearchRows(0).Item("Id")
                     Else
