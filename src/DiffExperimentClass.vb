@@ -226,8 +226,8 @@ Friend Class DiffExperimentClass
         If mdblD20w > 0 Then menumD020wState = CVelocityExperiment.expD020wState.expFromKD
     End Sub
     Public Sub CalcRstokesFromD20w()
-        If menumD020wState <> expD20wState.expUnknown Then
-            ' Rstokes is inversely proportional to D20w. An unknown D020wState zeroes it instead.
+        If menumD20wState <> expD20wState.expUnknown Then
+            ' Rstokes is inversely proportional to D20w. An unknown D20wState zeroes it instead.
             mdblRstokes = 4.0473725435E-14 / (18.84955592153876 * mdblD20w * 0.010015672646030016)
             menumRstokesState = CVelocityExperiment.expSState.expCalculated
         Else
@@ -241,7 +241,7 @@ Friend Class DiffExperimentClass
             ' is proportional to absolute temperature and inversely proportional to radius and
             ' viscosity.
             mdblDstar = 1.380649E-16 * (mdblT + 273.15) / (18.84955592153876 * mdblRstokes * mdblViscosity)
-            If menumD020wState = CVelocityExperiment.expD020wState.expFromKD Then
+            If menumD020wState = CVelocityExperiment.expD020wState.expFromKD And mdblConcentration > 0.0 And Me.menumkDstate <> CSample.sampKDState.sampDefault Then
                 ' If D20w was extrapolated to zero concentration, the kD factor is put back so
                 ' Dstar refers to the measured concentration.
                 mdblDstar *= 1 + mdblkD * mdblConcentration
