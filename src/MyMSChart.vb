@@ -54,6 +54,7 @@ Public Class MyMSChart
     Private Sub mnuCopyPNG_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCopyPNG.Click
         Dim Stream As New MemoryStream
         SaveImage(Stream, System.Drawing.Imaging.ImageFormat.Png)
+        Stream.Seek(0, SeekOrigin.Begin)
         Dim Bmp As New Bitmap(Stream)
         System.Windows.Forms.Clipboard.SetDataObject(Bmp) ' tried setting to .Data but failed
     End Sub
@@ -102,6 +103,8 @@ Public Class MyMSChart
 
         ' Only the original handle is deleted here; the copy now belongs to the clipboard.
         hRes = DeleteEnhMetaFile(EhmfHandle)
+        metafile1.Dispose()
+        enhMetafile.Dispose()
     End Sub
 
     Private Sub mnuCopyData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCopyData.Click
@@ -167,9 +170,9 @@ Public Class MyMSChart
                     Me.Titles(i1).Font = Me.ChartAreas(0).AxisX.TitleFont
                 Next
                 ' The expanded graph fills its parent's client area from the top left corner.
-                Me.Width = Me.Parent.Width
+                Me.Width = Me.Parent.ClientSize.Width
                 Me.IsSettingChartSize = False
-                Me.Height = Me.Parent.Height
+                Me.Height = Me.Parent.ClientSize.Height
                 Me.Top = 0
                 Me.Left = 0
                 blnIsExpanded = True
