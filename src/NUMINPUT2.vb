@@ -111,7 +111,7 @@ Module NUMINPUT2
         temp2 = tb.Text
 
         If tb.SelectionLength > 0 Then
-            curpos = tb.SelectionLength
+            curpos = tb.SelectionStart
         Else
             curpos = tb.SelectionStart
         End If
@@ -185,7 +185,7 @@ Module NUMINPUT2
 
 
             Case DecimalMarker      '   decimal point
-                If InStr(temp2, ".") <> 0 Then
+                If InStr(temp2, Chr(DecimalMarker)) <> 0 Then
                     key = 0    '   only one decimal point allowed
                 ElseIf (curpos >= ePos) And (ePos <> 0) Then
                     key = 0   '   decimal not allowed in exponent
@@ -217,6 +217,7 @@ Module NUMINPUT2
         Dim temp2 As String
 
         temp2 = tb.Text
+        curpos = tb.SelectionStart
 
         If first = 0 And tb.SelectionLength > 0 And tb.SelectionStart = 0 Then
             If key <> 8 And key <> 13 And key <> 9 And key <> 27 Then   'overwrite highlighted text
