@@ -24,7 +24,7 @@ Public Class RichTextBoxPrinter
 	''' format a range of text for a specified device.</summary>
 	Private Const EM_FORMATRANGE As Integer = WM_USER + 57
 	''' <summary>There are 14.4 twips in a hundredth of an inch</summary>
-	Private Const Hundredth2Twips As Integer = 14
+	Private Const Hundredth2Twips As Double = 14.4
 
 	'Declare the SendMessage API so that we can send a message directly to 
 	'the underlying Win32 classes, bypassing the .NET event model.
@@ -98,13 +98,13 @@ Public Class RichTextBoxPrinter
 		fmt.hdcTarget = hdc	  'Point at printer hDC
 		' rc is in twips, from hundredths of an inch. The hard margin is subtracted because the
 		' printer DC origin is the corner of the printable area. Margin 100 with hard margin 25
-		' gives 75 * 14 = 1050.
+		' gives 75 * 14.4 = 1080.
 		fmt.rc.Top = Convert.ToInt32((e.MarginBounds.Top - e.PageSettings.HardMarginY) * Hundredth2Twips)
-		fmt.rc.Bottom = Convert.ToInt32(e.MarginBounds.Bottom * Hundredth2Twips)
+		fmt.rc.Bottom = Convert.ToInt32((e.MarginBounds.Bottom - e.PageSettings.HardMarginY) * Hundredth2Twips)
 		fmt.rc.Left = Convert.ToInt32((e.MarginBounds.Left - e.PageSettings.HardMarginX) * Hundredth2Twips)
-		fmt.rc.Right = Convert.ToInt32(e.MarginBounds.Right * Hundredth2Twips)
-		' The integer factor 14 makes one inch 1400 twips, not 1440, so the page area comes out
-		' about 3% smaller.
+		fmt.rc.Right = Convert.ToInt32((e.MarginBounds.Right - e.PageSettings.HardMarginX) * Hundredth2Twips)
+		' The factor 14.4 makes one inch 1440 twips, so the page area is
+		' measured at full size.
 		fmt.rcPage.Top = Convert.ToInt32(e.PageBounds.Top * Hundredth2Twips)
 		fmt.rcPage.Bottom = Convert.ToInt32(e.PageBounds.Bottom * Hundredth2Twips)
 		fmt.rcPage.Left = Convert.ToInt32(e.PageBounds.Left * Hundredth2Twips)
@@ -138,6 +138,9 @@ Public Class RichTextBoxPrinter
 		' The result is the first character that did not fit, which becomes the start of the next
 		' page.
 		charFrom = res.ToInt32
+
+		' After the last page, the control's cached formatting data is freed.
+		If charFrom >= charTo Then SendMessage(box.Handle, EM_FORMATRANGE, IntPtr.Zero, IntPtr.Zero)
 
 		Return charFrom < charTo
 	End Function

@@ -7,10 +7,11 @@ Imports System.Runtime.InteropServices
 
 Module User32
     Private Const EM_FORMATRANGE As Integer = &H400 + 57
-    Private Const Hundredth2Twips As Single = 14
+    Private Const Hundredth2Twips As Single = 14.4
 
     Public Function SendMessage(ByVal hWnd As IntPtr, ByVal msg As Integer, ByVal wp As IntPtr, ByVal lp As IntPtr) As IntPtr
-        If msg <> EM_FORMATRANGE Then Return IntPtr.Zero
+        ' A null FORMATRANGE only frees the cached formatting, which this stand-in keeps none of.
+        If msg <> EM_FORMATRANGE OrElse lp = IntPtr.Zero Then Return IntPtr.Zero
         Dim box As RichTextBox = DirectCast(Control.FromHandle(hWnd), RichTextBox)
         ' FORMATRANGE: hdc, hdcTarget, rc and rcPage (left, top, right, bottom), then cpMin, cpMax.
         Dim rc As Integer = 2 * IntPtr.Size
