@@ -243,7 +243,9 @@ Public Class frmExtrapolate
     End Sub
 
     Private Sub DisplayFitResults()
-        If WorkingDilution.IsDiffusion Then
+        If WorkingDilution.Intercept = 0 Then
+            ClearResults()
+        ElseIf WorkingDilution.IsDiffusion Then
             txtKs.Value = WorkingDilution.Slope / WorkingDilution.Intercept
             txtS020w.Value = WorkingDilution.Intercept
             txtS020wSigma.Value = WorkingDilution.SigmaIntercept
