@@ -311,7 +311,7 @@ Partial Friend Class frmMain
             ' With S available but unchecked, switch to S when D is disabled and velocity-D is not
             ' the checked one, or when neither D option is checked.
             If optCalcFromD.Enabled = False Then
-                If optCalcFromVelD.Enabled = True And Not optCalcFromVelD.Checked Then
+                If Not optCalcFromVelD.Checked Then
                     optCalcFromS.Checked = True
                     CurrentResults.fState = CResult.rsltfState.rsltFrom_S
                 End If

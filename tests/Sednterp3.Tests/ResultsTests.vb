@@ -80,6 +80,7 @@ Public Class ResultsTests
         Assert.Equal(6 * Math.PI * Vis20Water * 3.0E-07, main.txtF0.Value, 12)
         ' f from the diffusion experiment's D20,w: f = kT / D.
         CurrentDiffExp.D20w = 6.0E-07
+        CurrentDiffExp.D20wState = DiffExperimentClass.expD20wState.expFromDstar
         main.optCalcFromD.Checked = True
         Assert.Equal(1.380649E-16 * 293.15 / 6.0E-07, main.txtF.Value, 10)
         main.chkVbarMethod.Checked = True
