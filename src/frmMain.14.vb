@@ -129,7 +129,7 @@ Partial Friend Class frmMain
         ' ==================================================================
         ' Preset Y-axis intervals (if necessary)
         ' ==================================================================
-        If chrtShape.ChartAreas(0).AxisY.Maximum < 10 Then chrtShape.ChartAreas(0).AxisY.Interval = 1
+        If chrtShape.ChartAreas(0).AxisY.Maximum <= 10 Then chrtShape.ChartAreas(0).AxisY.Interval = 1
         ' These tests run in order and the last true one wins. Example: a maximum of 60 passes 10,
         ' 16, 20 and 50, giving an interval of 10.
         If chrtShape.ChartAreas(0).AxisY.Maximum > 10 Then chrtShape.ChartAreas(0).AxisY.Interval = 2
@@ -463,10 +463,10 @@ Partial Friend Class frmMain
         chtHt = CInt(chrtShape.Height * chrtShape.ChartAreas(0).Position.Height * chrtShape.ChartAreas(0).InnerPlotPosition.Height / 10000.0F)
         If Math.Abs(chtWd - chtHt) > 1 Then
             ' If widening the area to match the height would push it past 100 % of the chart, pin
-            ' the width at 100 % and shrink the height by the same ratio instead.
+            ' the width at 100 % and shrink the height to match the widened width instead.
             If (chrtShape.ChartAreas(0).Position.Width * chtHt / chtWd) > 100 Then
+                chrtShape.ChartAreas(0).Position.Height *= (chtWd * 100.0F / chrtShape.ChartAreas(0).Position.Width / chtHt)
                 chrtShape.ChartAreas(0).Position.Width = 100.0F
-                chrtShape.ChartAreas(0).Position.Height *= (chtWd / chtHt)
             Else
                 chrtShape.ChartAreas(0).Position.Width *= (chtHt / chtWd)
                 ' Re-centre the widened area. The inner plot's left edge in chart percent is X +
