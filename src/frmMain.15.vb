@@ -256,6 +256,7 @@ RetryOpen:
                     DBCon.Close()
                 End If
             Catch ex As Exception
+                If DBCon IsNot Nothing AndAlso DBCon.State = ConnectionState.Open Then DBCon.Close()
                 MsgBox("Error: " & ex.Message & " during database open attempt", vbExclamation, TheProgram)
                 ' A failed open skips the default-path question and the File New step below.
                 Exit Sub
