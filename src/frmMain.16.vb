@@ -348,7 +348,10 @@ Partial Friend Class frmMain
         FolderBrowserDialog1.ShowNewFolderButton = True
         FolderBrowserDialog1.Description = "Set Folder for SEDNTERP Database file"
         FolderBrowserDialog1.RootFolder = Environment.SpecialFolder.MyComputer
-        FolderBrowserDialog1.ShowDialog()
+        If FolderBrowserDialog1.ShowDialog() <> DialogResult.OK OrElse FolderBrowserDialog1.SelectedPath = "" Then
+            DBPath = My.Application.Info.DirectoryPath & "\sednterp3.db"
+            Return True
+        End If
         If My.Computer.FileSystem.FileExists(FolderBrowserDialog1.SelectedPath & "\sednterp3.db") Then
             MsgBox("A SEDNTERP database file already exists in that folder. It will not be over-written, but it will be used and set as the default database",
                     MsgBoxStyle.Information, TheProgram)
