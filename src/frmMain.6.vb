@@ -107,6 +107,7 @@ Partial Friend Class frmMain
                         AddressOf ComboBox_SelectionChangeCommitted
                 End If
             ElseIf grdSolutesAdded.CurrentCell.ColumnIndex = 1 Then
+                RemoveHandler e.Control.PreviewKeyDown, AddressOf grdSolutesAdded_PreviewKeyDown
                 AddHandler e.Control.PreviewKeyDown, AddressOf grdSolutesAdded_PreviewKeyDown
             End If
         Catch ex As Exception
@@ -149,7 +150,7 @@ Partial Friend Class frmMain
                     CheckForConcRecursion()
 
                     'This seems unnecessary, but it clears out any old tooltiptext from cells in the grid which still have old text
-                    For i = 1 To grdSolutesAdded.Rows.Count
+                    For i = 1 To WorkingBuffer.Solutes.Count
                         If WorkingBuffer.Solutes(i).ConcentrationUnits <> 0 Then
                             grdSolutesAdded.Rows(i - 1).Cells(1).ToolTipText = "this corresponds to " & Format(NUMINPUT2.Rounded(WorkingBuffer.Solutes(i).Molarity, 4), "") & " molar"
                         Else
@@ -259,9 +260,9 @@ Partial Friend Class frmMain
                         PriorVol(i) = WorkingBuffer.CalculateRho20FromComp()
                         ' This is the relative change in molarity. For example, 1.0000 M moving to
                         ' 1.0002 M gives 0.0002, which is above 0.0001, so another pass is needed.
-                        ' Only increases larger than the limits fail the test.
-                        If (Molality(i) - PreviousMolality(i)) / PreviousMolality(i) > 0.0001 Then YesOKCalc = False
-                        If (PriorVol(i) - NowVol(i)) > 0.000001 Then YesOKCalc = False
+                        ' Changes in either direction larger than the limits fail the test.
+                        If Math.Abs((Molality(i) - PreviousMolality(i)) / PreviousMolality(i)) > 0.0001 Then YesOKCalc = False
+                        If Math.Abs(PriorVol(i) - NowVol(i)) > 0.000001 Then YesOKCalc = False
 
                     Next
                     CalcLoop +=1
