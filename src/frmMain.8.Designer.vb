@@ -1035,7 +1035,7 @@ Partial Class frmMain
         Me.txtDifKd.LowerLimit = 0R
         Me.txtDifKd.MaxLength = 0
         Me.txtDifKd.Name = "txtDifKd"
-        Me.txtDifKd.NextControl = Me.chkEvaluateKD
+        Me.txtDifKd.NextControl = Me.chkEvaluateKD1
         Me.txtDifKd.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.txtDifKd.ScaleFactor = 1000.0R
         Me.txtDifKd.SignificantFigures = 5
