@@ -392,17 +392,19 @@ Partial Public Class frmSaveToDatabase
     ''' </summary>
     Private Sub SetBufferToID(ByVal newID As Integer, ByVal LoadRecord As Boolean)
 
+        Dim ctr As Integer
         Dim Bufferno As Integer
 
         If newID = 0 Then
             Exit Sub
         End If
       'Get the right buffer no.
-        For Bufferno = 0 To UBound(BufferIDList)
-            If BufferIDList(Bufferno) = newID Then
+        For ctr = 0 To UBound(BufferIDList)
+            If BufferIDList(ctr) = newID Then
+                Bufferno = ctr
                 Exit For
             End If
-        Next Bufferno
+        Next ctr
         If Not LoadRecord Then
             blnSettingButtons = True
         End If
