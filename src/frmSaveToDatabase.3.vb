@@ -289,9 +289,9 @@ Partial Public Class frmSaveToDatabase
                 End If
 
                 If EqExpToSave.DiffusionExptID > 0 And SampleToSave.MWState = CSample.sampMWState.sampSedEq And DiffExpToSave.D20wState <> DiffExperimentClass.expD20wState.expUnknown And DiffExpToSave.SampleID = SampleToSave.ID Then 'sample check added 5/13/13; previously not checked
-                    chkLinkVelExpt.Checked = True
-                    Call SetVelExptToID(EqExpToSave.VelocityExptID, False)
-                    SetLinkedVelExptToID(EqExpToSave.VelocityExptID)
+                    chkLinkDiffExpt.Checked = True
+                    Call SetDiffExptToID(EqExpToSave.DiffusionExptID, False)
+                    SetLinkedDiffExptToID(EqExpToSave.DiffusionExptID)
                 End If
             End If
         End If
@@ -786,13 +786,13 @@ Partial Public Class frmSaveToDatabase
 
         ' An unchecked link stores 0, the same "no link" value that the ID > 0 tests elsewhere
         ' rely on.
-        If chkLinkSDilution.Checked Then
+        If chkLinkSDilution.Checked And cmbLinkSDil.SelectedIndex > -1 Then
             SampleToSave.s_DilutionSeriesID = CInt(SDilutionIDList(cmbLinkSDil.SelectedIndex))
         Else
             SampleToSave.s_DilutionSeriesID = 0
         End If
 
-        If chkLinkDDilution.Checked Then
+        If chkLinkDDilution.Checked And cmbLinkDDil.SelectedIndex > -1 Then
             SampleToSave.D_DilutionSeriesID = CInt(DDilutionIDList(cmbLinkDDil.SelectedIndex))
         Else
             SampleToSave.D_DilutionSeriesID = 0
