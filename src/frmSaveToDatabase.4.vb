@@ -100,34 +100,32 @@ Partial Public Class frmSaveToDatabase
         Dim NewLinkID As Long = DiffExpToSave.ID
         ' Saving an existing experiment under a different name makes a new record and leaves the
         ' old one stored. Renaming in place is done by cmdRename_Click.
-        If DiffExpToSave.ID > 0 And cmbDiffExpName.Text <> DiffExpToSave.ExperimentName Then
-            DiffExpToSave.ID = 0
-        End If
-        DiffExpToSave.ExperimentName = cmbDiffExpName.Text
-        ' An unchecked link is stored as 0. A checked link takes the ID at the link combo's
-        ' SelectedIndex, which relies on the ID list being in the same order as the combo items.
-        If chkLinkSample.Checked Then
+        Dim IsRename As Boolean = DiffExpToSave.ID > 0 And cmbDiffExpName.Text <> DiffExpToSave.ExperimentName
+        ' An unchecked link, or a checked one with nothing selected, is stored as 0. A checked link
+        ' takes the ID at the link combo's SelectedIndex, which relies on the ID list being in the
+        ' same order as the combo items.
+        If chkLinkSample.Checked And cmbLinkSample.SelectedIndex > -1 Then
             DiffExpToSave.SampleID = SampleIDList(cmbLinkSample.SelectedIndex)
         Else
             DiffExpToSave.SampleID = 0
         End If
-        If chkLinkBuffer.Checked Then
+        If chkLinkBuffer.Checked And cmbLinkBuffer.SelectedIndex > -1 Then
             DiffExpToSave.BufferID = BufferIDList(cmbLinkBuffer.SelectedIndex)
         Else
             DiffExpToSave.BufferID = 0
         End If
-        If chkLinkEqExpt.Checked Then
+        If chkLinkEqExpt.Checked And cmbLinkEq.SelectedIndex > -1 Then
             DiffExpToSave.EquilibriumExptID = EqExpIDList(cmbLinkEq.SelectedIndex)
         Else
             DiffExpToSave.EquilibriumExptID = 0
         End If
-        If chkLinkVelExpt.Checked Then
+        If chkLinkVelExpt.Checked And cmbLinkVel.SelectedIndex > -1 Then
             DiffExpToSave.VelocityExptID = VelExpIDList(cmbLinkVel.SelectedIndex)
         Else
             DiffExpToSave.VelocityExptID = 0
         End If
 
-        If chkLinkDDilution.Checked Then DiffExpToSave.D_DilutionSeriesID = DDilutionIDList(cmbLinkDDil.SelectedIndex) Else DiffExpToSave.D_DilutionSeriesID = 0
+        If chkLinkDDilution.Checked And cmbLinkDDil.SelectedIndex > -1 Then DiffExpToSave.D_DilutionSeriesID = DDilutionIDList(cmbLinkDDil.SelectedIndex) Else DiffExpToSave.D_DilutionSeriesID = 0
 
         Dim OtherVelExp As CVelocityExperiment
 
@@ -153,6 +151,10 @@ Partial Public Class frmSaveToDatabase
                 Exit Sub
             End If
         End If
+        ' The ID and name change only once the checks pass, so a save they abort leaves a renamed
+        ' stored experiment as it was.
+        If IsRename Then DiffExpToSave.ID = 0
+        DiffExpToSave.ExperimentName = cmbDiffExpName.Text
 
         ' This warning is advisory only, and the save still goes ahead. It fires only when the
         ' experiment loaded in this window is the one being linked. It then switches to its tab (2
@@ -204,33 +206,30 @@ Partial Public Class frmSaveToDatabase
         Dim NewLinkID As Long = VelExpToSave.ID
         ' As with diffusion experiments, a changed name turns an existing record into a new one on
         ' save.
-        If VelExpToSave.ID > 0 And cmbVelExpName.Text <> VelExpToSave.ExperimentName Then
-            VelExpToSave.ID = 0
-        End If
-        VelExpToSave.ExperimentName = cmbVelExpName.Text
-        If chkLinkSample.Checked Then
+        Dim IsRename As Boolean = VelExpToSave.ID > 0 And cmbVelExpName.Text <> VelExpToSave.ExperimentName
+        If chkLinkSample.Checked And cmbLinkSample.SelectedIndex > -1 Then
             VelExpToSave.SampleID = SampleIDList(cmbLinkSample.SelectedIndex)
         Else
             VelExpToSave.SampleID = 0
         End If
-        If chkLinkBuffer.Checked Then
+        If chkLinkBuffer.Checked And cmbLinkBuffer.SelectedIndex > -1 Then
             VelExpToSave.BufferID = BufferIDList(cmbLinkBuffer.SelectedIndex)
         Else
             VelExpToSave.BufferID = 0
         End If
-        If chkLinkEqExpt.Checked Then
+        If chkLinkEqExpt.Checked And cmbLinkEq.SelectedIndex > -1 Then
             VelExpToSave.EquilibriumExptID = EqExpIDList(cmbLinkEq.SelectedIndex)
         Else
             VelExpToSave.EquilibriumExptID = 0
         End If
-        If chkLinkDiffExpt.Checked Then
+        If chkLinkDiffExpt.Checked And cmbLinkDiff.SelectedIndex > -1 Then
             VelExpToSave.DiffusionExptID = DiffExpIDList(cmbLinkDiff.SelectedIndex)
         Else
             VelExpToSave.DiffusionExptID = 0
         End If
 
-        If chkLinkSDilution.Checked Then VelExpToSave.s_DilutionSeriesID = SDilutionIDList(cmbLinkSDil.SelectedIndex) Else VelExpToSave.s_DilutionSeriesID = 0
-        If chkLinkDDilution.Checked Then VelExpToSave.D_DilutionSeriesID = DDilutionIDList(cmbLinkDDil.SelectedIndex) Else VelExpToSave.D_DilutionSeriesID = 0
+        If chkLinkSDilution.Checked And cmbLinkSDil.SelectedIndex > -1 Then VelExpToSave.s_DilutionSeriesID = SDilutionIDList(cmbLinkSDil.SelectedIndex) Else VelExpToSave.s_DilutionSeriesID = 0
+        If chkLinkDDilution.Checked And cmbLinkDDil.SelectedIndex > -1 Then VelExpToSave.D_DilutionSeriesID = DDilutionIDList(cmbLinkDDil.SelectedIndex) Else VelExpToSave.D_DilutionSeriesID = 0
 
         ' The sample consistency check runs against both the equilibrium and the diffusion link
         ' before anything is written.
@@ -253,6 +252,8 @@ Partial Public Class frmSaveToDatabase
                 Exit Sub
             End If
         End If
+        If IsRename Then VelExpToSave.ID = 0
+        VelExpToSave.ExperimentName = cmbVelExpName.Text
 
         ' Advisory only, and the save continues. The tab index points at the unsaved linked
         ' experiment.
@@ -472,6 +473,7 @@ Partial Public Class frmSaveToDatabase
 
         ' Rows.Find looks the ID up through the table's primary key.
         Dim dr As DataRow = dt.Rows.Find(recId)
+        If dr Is Nothing Then Exit Sub
         Dim rownum As Integer = dt.Rows.IndexOf(dr)
 
         'set record to inactive and remove from datatable

@@ -171,6 +171,29 @@ Public Class SaveTests
                                                    End Sub)
         Assert.Contains(said, Function(s) s.Contains("different sample"))
         Assert.Equal(0L, CLng(Scalar("SELECT COUNT(*) FROM VelocExperiment WHERE Name = 'Run linked'")))
+        ' A link box ticked with nothing chosen stores no link. A stored run renamed and then refused
+        ' is still that run: with its name typed back it is overwritten.
+        said = InSaveDialog(Sub() main.cmdSaveVelExp.PerformClick(),
+                            Sub(d)
+                                d.tabMain.SelectedIndex = 2
+                                d.cmbVelExpName.Text = "Run kept"
+                                d.VelExpDatePicker.Value = Today.AddDays(-1)
+                                d.cmbLinkBuffer.SelectedIndex = -1
+                                d.chkLinkBuffer.Checked = True
+                                d.cmdSaveVel.PerformClick()
+                                d.cmbVelExpName.Text = "Run linked"
+                                d.chkLinkEqExpt.Checked = True
+                                d.cmbLinkEq.SelectedIndex = Array.IndexOf(EqExpListIds, eqId)
+                                d.cmdSaveVel.PerformClick()
+                                d.chkLinkEqExpt.Checked = False
+                                ' Typed into the combo's edit box, which chooses no list item.
+                                Dim typed As Object = GetType(ComboBox).GetField("textbox_ctrl", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(d.cmbVelExpName)
+                                DirectCast(typed, TextBox).Text = "Run kept"
+                                d.cmdSaveVel.PerformClick()
+                            End Sub, DialogResult.Yes)
+        Assert.Contains(said, Function(s) s.Contains("over-write"))
+        Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM VelocExperiment WHERE Name = 'Run kept' AND IFNULL(Buffer_ID, 0) = 0")))
+        Assert.Equal(1L, CLng(Scalar("SELECT COUNT(*) FROM VelocExperiment WHERE Name = 'Run kept'")))
     End Sub
 
     <Fact>
