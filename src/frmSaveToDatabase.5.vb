@@ -27,35 +27,31 @@ Partial Public Class frmSaveToDatabase
         'It does not perform the consistency checks on the assocaitions of this
         '   result which are being saves
 
+        Dim IsRename As Boolean = False
         If ResultToSave.ID > 0 And cmbResultName.Text <> ResultToSave.ResultsName Then
             'this is a case in which the user is saving a result with the name of an existing record
             'in this circumstance, a new record should be made
-            ResultToSave.ID = 0
+            IsRename = True
         End If
 
-        ' The name is copied only after the rename test above. Assigning it first would make the
-        ' name always match and hide a rename.
-        ResultToSave.ResultsName = cmbResultName.Text
-        If chkLinkSample.Checked Then
-            ' Requires a selection whenever the box is checked. SelectedIndex -1 would index
-            ' outside the ID list.
+        If chkLinkSample.Checked And cmbLinkSample.SelectedIndex > -1 Then
             ResultToSave.SampleID = SampleIDList(cmbLinkSample.SelectedIndex)
         Else
             ResultToSave.SampleID = 0
         End If
 
-        If chkLinkVelExpt.Checked Then
+        If chkLinkVelExpt.Checked And cmbLinkVel.SelectedIndex > -1 Then
             ResultToSave.VelocityExptID = VelExpIDList(cmbLinkVel.SelectedIndex)
         Else
             ResultToSave.VelocityExptID = 0
         End If
-        If chkLinkEqExpt.Checked Then
+        If chkLinkEqExpt.Checked And cmbLinkEq.SelectedIndex > -1 Then
             ResultToSave.EquilibriumExptID = EqExpIDList(cmbLinkEq.SelectedIndex)
         Else
             ResultToSave.EquilibriumExptID = 0
         End If
 
-        If chkLinkDiffExpt.Checked Then
+        If chkLinkDiffExpt.Checked And cmbLinkDiff.SelectedIndex > -1 Then
             ResultToSave.DiffusionExptID = DiffExpIDList(cmbLinkDiff.SelectedIndex)
         Else
             ResultToSave.DiffusionExptID = 0
@@ -96,6 +92,12 @@ Partial Public Class frmSaveToDatabase
 
             End If
         End If
+        If IsRename Then
+            ResultToSave.ID = 0
+        End If
+        ' The name is copied only after the rename test above. Assigning it first would make the
+        ' name always match and hide a rename.
+        ResultToSave.ResultsName = cmbResultName.Text
         'simply warn the user if the linked experiments are dirty: cannot force them to save these.
         If chkLinkVelExpt.Checked And VelExpToSave.IsDirty And VelExpToSave.ID = ResultToSave.VelocityExptID Then
             ' These warnings never stop the save. If several linked experiments are dirty, each
@@ -161,39 +163,33 @@ Partial Public Class frmSaveToDatabase
         '  info in the object to the db, either as a new eq. experiment, or as an update
         '  and does repopulate the Eq Expt list in frmsavetodtatabase (unlike the sample)
 
-        If EqExpToSave.ID > 0 And cmbEqExpName.Text <> EqExpToSave.ExperimentName Then
-            'this is a case in which the user is saving an eq. expt with the name of an existing record
-            'in this circumstance, a new record should be made
-            EqExpToSave.ID = 0
-        End If
-
-        ' The rename test must run before this assignment, for the same reason as in the result
-        ' save.
-        EqExpToSave.ExperimentName = cmbEqExpName.Text
+        'this is a case in which the user is saving an eq. expt with the name of an existing record
+        'in this circumstance, a new record should be made
+        Dim IsRename As Boolean = EqExpToSave.ID > 0 And cmbEqExpName.Text <> EqExpToSave.ExperimentName
         'simply warn the user if the linked experiments are dirty: cannot force them to save these.
-        If chkLinkVelExpt.Checked And VelExpToSave.IsDirty And VelExpToSave.ID = EqExpToSave.VelocityExptID Then
+        If chkLinkVelExpt.Checked AndAlso cmbLinkVel.SelectedIndex > -1 AndAlso VelExpToSave.IsDirty AndAlso VelExpToSave.ID = VelExpIDList(cmbLinkVel.SelectedIndex) Then
             MsgBox("The velocity experiment you are linking to has changes that were not saved to the database. You should probably save those before saving your equilibrium experiment.", MsgBoxStyle.Information, TheProgram)
             tabMain.SelectedIndex = 2 'switch to the tabpage with the vel. experiments
         End If
-        If chkLinkDiffExpt.Checked And DiffExpToSave.IsDirty And DiffExpToSave.ID = EqExpToSave.DiffusionExptID Then
+        If chkLinkDiffExpt.Checked AndAlso cmbLinkDiff.SelectedIndex > -1 AndAlso DiffExpToSave.IsDirty AndAlso DiffExpToSave.ID = DiffExpIDList(cmbLinkDiff.SelectedIndex) Then
             MsgBox("The diffusion experiment you are linking to has changes that were not saved to the database. You should probably save those before saving your equilibrium experiment.", MsgBoxStyle.Information, TheProgram)
             tabMain.SelectedIndex = 4 'switch to the tabpage with the Diff experiments
         End If
 
-        If chkLinkSample.Checked Then
+        If chkLinkSample.Checked And cmbLinkSample.SelectedIndex > -1 Then
             EqExpToSave.SampleID = SampleIDList(cmbLinkSample.SelectedIndex)
         Else
             EqExpToSave.SampleID = 0
         End If
 
-        If chkLinkVelExpt.Checked Then
+        If chkLinkVelExpt.Checked And cmbLinkVel.SelectedIndex > -1 Then
             EqExpToSave.VelocityExptID = VelExpIDList(cmbLinkVel.SelectedIndex)
         Else
             EqExpToSave.VelocityExptID = 0
         End If
 
 
-        If chkLinkDiffExpt.Checked Then
+        If chkLinkDiffExpt.Checked And cmbLinkDiff.SelectedIndex > -1 Then
             EqExpToSave.DiffusionExptID = DiffExpIDList(cmbLinkDiff.SelectedIndex)
         Else
             EqExpToSave.DiffusionExptID = 0
@@ -220,6 +216,9 @@ Partial Public Class frmSaveToDatabase
 
             End If
         End If
+        ' As in the result save, the ID and name change only once the checks pass.
+        If IsRename Then EqExpToSave.ID = 0
+        EqExpToSave.ExperimentName = cmbEqExpName.Text
 
         'this combined test catches the condition in which a new record is being entered with the name of an existing record.
         'in this case, ID is not greater than 0, but the name of the record has bee changed to equal that of the selected, existing record.
