@@ -71,7 +71,7 @@ Friend Class frmSeq
 
     Private Sub cmdOk_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOk.Click
         '==========================================================================================
-        WorkingSample.Polypeptide.Sequence = Strings.Left(txtSeq.Text, InStr(txtSeq.Text, Chr(13)))
+        WorkingSample.Polypeptide.Sequence = Strings.Left(txtSeq.Text, Math.Max(InStr(txtSeq.Text, Chr(13)) - 1, 0))
         Me.Close()
     End Sub
 
