@@ -35,6 +35,7 @@ Partial Module Database_module
                 Exit For
             End If
         Next
+        If rowCnt = SampleTable.Rows.Count Then Exit Sub
 
         'Setup reference to sample:
         If samp Is Nothing Then
@@ -353,6 +354,7 @@ Partial Module Database_module
                 Exit For
             End If
         Next
+        If rowCnt = BufferTable.Rows.Count Then Exit Sub
 
         'Setup reference to buffer:
         buf = New CBuffer

@@ -26,6 +26,7 @@ Partial Module Database_module
         For idx = 0 To EqExptTable.Rows.Count - 1
             If EqExptTable.Rows(idx)("id") = id Then Exit For
         Next idx
+        If idx = EqExptTable.Rows.Count Then Exit Sub
 
         ' A null sample cannot conflict, so the check is skipped.
         If Not IsDBNull(EqExptTable.Rows(idx)("Sample_ID")) Then
