@@ -105,7 +105,7 @@ Friend Class CResult
             Case Is = rsltRState.rsltUser
                 ' 18.8495... is 6π, so this is the Stokes form f = 6π·η·R. Unlike the other
                 ' branches it does not store the result in fo.
-                Return 18.84955592153876 * mdblRin * 0.010015672646030016
+                Return 18.84955592153876 * mdblRin * Vis20Water
             Case Is = rsltRState.rsltUnknown
                 Return 0
         End Select
@@ -119,7 +119,7 @@ Friend Class CResult
             Case Is = rsltRState.rsltUser
                 ' 1.1351...E+25 is Avogadro's number times 6π, so this is the same formula as the
                 ' branches above with Rin as the radius.
-                Return MW * (1 - vbar * 0.9982126161705054) / (1.135146790229979E+25 * mdblRin * 0.010015672646030016)
+                Return MW * (1 - vbar * 0.9982126161705054) / (1.135146790229979E+25 * mdblRin * Vis20Water)
             Case Is = rsltRState.rsltUnknown
                 Return 0
         End Select
@@ -255,12 +255,12 @@ Friend Class CResult
     End Property
     'Functions that will interact with class variables, others that do generalized computations that don't depend on the state of the class variables:
     Public Function CalcFo()
-        mdblfo = 18.84955592153876 * mdblRo * 0.010015672646030016
+        mdblfo = 18.84955592153876 * mdblRo * Vis20Water
         Return mdblfo
     End Function
 
     Public Function CalcFp()
-        mdblfp = 18.84955592153876 * mdblRp * 0.010015672646030016
+        mdblfp = 18.84955592153876 * mdblRp * Vis20Water
         Return mdblfp
     End Function
     Public Function CalcRp(MW As Double) As Double

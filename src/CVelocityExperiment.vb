@@ -344,7 +344,7 @@ Friend Class CVelocityExperiment
     Public Sub CalcS20w()
         'Member of CVelocityExperiment
         'Calculate S20w from Sstar
-        mdblS20w = mdblS * (1 - (mdblVbar + 0.000425 * (20 - mdblTemperature)) * 0.9982126161705054) * mdblViscosity / ((1 - mdblVbar * mdblRho) * 0.010015672646030016)
+        mdblS20w = mdblS * (1 - (mdblVbar + 0.000425 * (20 - mdblTemperature)) * 0.9982126161705054) * mdblViscosity / ((1 - mdblVbar * mdblRho) * Vis20Water)
         ' A zero result, for example from s* = 0, leaves the previous state.
         If mdblS20w <> 0 Then menumS20wState = expS20wState.expFromSstar
     End Sub
@@ -366,7 +366,7 @@ Friend Class CVelocityExperiment
     Public Sub CalcD20w()
         'Element of CVelocityExperiment
         'Calculates D20w from Dstar
-        mdblD20w = mdblD * mdblViscosity * 293.15 / (0.010015672646030016 * (mdblTemperature + 273.15))
+        mdblD20w = mdblD * mdblViscosity * 293.15 / (Vis20Water * (mdblTemperature + 273.15))
         If mdblD20w <> 0 Then menumD20wState = expD20wState.expFromDstar
     End Sub
     ''' <summary>

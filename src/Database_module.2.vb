@@ -75,7 +75,7 @@ Partial Module Database_module
 
     Friend DefaultVBar As Double = 0.73
     Friend DefaultRho As Double = 0.9982126161705054
-    Friend DefaultVisc As Double = 0.010015672646030016
+    Friend DefaultVisc As Double = Vis20Water
     Friend DefaultVelTemp As Double = 20
     Friend DefaultEqTemp As Double = 20
     Friend DefaultDiffTemp As Double = 20

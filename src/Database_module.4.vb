@@ -409,7 +409,7 @@ Partial Module Database_module
 
 
         If IsDBNull(BufferTable.Rows(rowCnt)("ViscosityStandard")) Then
-            buf.ViscosityIn = 0.010015672646030016
+            buf.ViscosityIn = Vis20Water
         Else
             buf.ViscosityIn = BufferTable.Rows(rowCnt)("ViscosityStandard")
         End If

@@ -214,7 +214,7 @@ Friend Class DiffExperimentClass
     Public Sub CalcD20w()
         ' D20w = Dstar * Viscosity * 293.15 / (constant * (T + 273.15)). At T = 20, with Viscosity
         ' equal to that constant, D20w equals Dstar. The state changes only for a positive result.
-        mdblD20w = mdblDstar * mdblViscosity * 293.15 / (0.010015672646030016 * (mdblT + 273.15))
+        mdblD20w = mdblDstar * mdblViscosity * 293.15 / (Vis20Water * (mdblT + 273.15))
         If mdblD20w > 0 Then menumD20wState = expD20wState.expFromDstar
     End Sub
     Public Sub CalcD020w()
@@ -228,7 +228,7 @@ Friend Class DiffExperimentClass
     Public Sub CalcRstokesFromD20w()
         If menumD20wState <> expD20wState.expUnknown Then
             ' Rstokes is inversely proportional to D20w. An unknown D20wState zeroes it instead.
-            mdblRstokes = 4.0473725435E-14 / (18.84955592153876 * mdblD20w * 0.010015672646030016)
+            mdblRstokes = 4.0473725435E-14 / (18.84955592153876 * mdblD20w * Vis20Water)
             menumRstokesState = CVelocityExperiment.expSState.expCalculated
         Else
             mdblRstokes = 0
@@ -254,7 +254,7 @@ Friend Class DiffExperimentClass
     End Sub
     Public Sub CalcD20wFromRstokes()
         If Me.RstokesState = CVelocityExperiment.expSState.expUser Then
-            mdblD20w = 4.0473725435E-14 / (18.84955592153876 * mdblRstokes * 0.010015672646030016)
+            mdblD20w = 4.0473725435E-14 / (18.84955592153876 * mdblRstokes * Vis20Water)
             menumD20wState = expD20wState.expCalculated
         Else
             mdblD20w = 0

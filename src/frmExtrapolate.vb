@@ -254,8 +254,8 @@ Public Class frmExtrapolate
                 ' Scales by Viscosity and by 293.15 K over the run temperature in K. At 20 °C the
                 ' temperature ratio is 1, and if Viscosity also equals the constant the value is
                 ' unchanged.
-                txtS020w.Value *= Viscosity * 293.15 / (0.010015672646030016 * (Temperature + 273.15))
-                txtS020wSigma.Value *= Viscosity * 293.15 / (0.010015672646030016 * (Temperature + 273.15))
+                txtS020w.Value *= Viscosity * 293.15 / (Vis20Water * (Temperature + 273.15))
+                txtS020wSigma.Value *= Viscosity * 293.15 / (Vis20Water * (Temperature + 273.15))
             End If
             txtKsSigma.Value = WorkingDilution.SigmaSlope / WorkingDilution.Intercept
             txtRMSD.Value = WorkingDilution.RMSD
@@ -270,8 +270,8 @@ Public Class frmExtrapolate
             If Not WorkingDilution.ValuesAre20w Then
                 ' The intercept and its sigma get the same factor, so the relative uncertainty is
                 ' kept; both lines must change together.
-                txtS020w.Value *= (1 - (VBar20 + 0.000425 * (20 - Temperature)) * 0.9982126161705054) * Viscosity / ((1 - VBar20 * Rho) * 0.010015672646030016)
-                txtS020wSigma.Value *= (1 - (VBar20 + 0.000425 * (20 - Temperature)) * 0.9982126161705054) * Viscosity / ((1 - VBar20 * Rho) * 0.010015672646030016)
+                txtS020w.Value *= (1 - (VBar20 + 0.000425 * (20 - Temperature)) * 0.9982126161705054) * Viscosity / ((1 - VBar20 * Rho) * Vis20Water)
+                txtS020wSigma.Value *= (1 - (VBar20 + 0.000425 * (20 - Temperature)) * 0.9982126161705054) * Viscosity / ((1 - VBar20 * Rho) * Vis20Water)
             End If
             txtKsSigma.Value = WorkingDilution.SigmaSlope / WorkingDilution.Intercept
             txtRMSD.Value = WorkingDilution.CalcInverseRMSD()

@@ -669,7 +669,7 @@ NoOpen: 'If open is cancelled, go here
                 ' to the constant and by 293.15 over the experiment temperature in kelvin. At 20
                 ' °C, with viscosity equal to the constant, the factor is 1. At 25 °C it is
                 ' viscosity / constant times 293.15 / 298.15.
-                If Not WorkingDilution.ValuesAre20w Then CurrentDiffExp.D20w *= CurrentDiffExp.Viscosity * (273.15 + 20) / (0.010015672646030016 * (CurrentDiffExp.Temperature + 273.15))
+                If Not WorkingDilution.ValuesAre20w Then CurrentDiffExp.D20w *= CurrentDiffExp.Viscosity * (273.15 + 20) / (Vis20Water * (CurrentDiffExp.Temperature + 273.15))
                 CurrentDiffExp.D020wState = CVelocityExperiment.expD020wState.expFromFit
                 CurrentDiffExp.D20wState = DiffExperimentClass.expD20wState.expFromDstar
                 SetDiffExptIsDirty()
@@ -783,7 +783,7 @@ NoOpen: 'If open is cancelled, go here
                 ' Vbar of 0.73 becomes 0.72788. The denominator uses the uncorrected Vbar with the
                 ' experiment Rho. The factor is only applied when the fit was done on non-20,w
                 ' values.
-                If Not WorkingDilution.ValuesAre20w Then CurrentVelExp.S20w *= ((1 - (CurrentVelExp.Vbar + 0.000425 * (20 - CurrentVelExp.Temperature)) * 0.9982126161705054) * CurrentVelExp.Viscosity) / ((1 - CurrentVelExp.Vbar * CurrentVelExp.Rho) * 0.010015672646030016)
+                If Not WorkingDilution.ValuesAre20w Then CurrentVelExp.S20w *= ((1 - (CurrentVelExp.Vbar + 0.000425 * (20 - CurrentVelExp.Temperature)) * 0.9982126161705054) * CurrentVelExp.Viscosity) / ((1 - CurrentVelExp.Vbar * CurrentVelExp.Rho) * Vis20Water)
                 CurrentVelExp.S020wState = CVelocityExperiment.expS020wState.expFromFit
                 CurrentVelExp.S20wState = CVelocityExperiment.expS20wState.expFromSstar
                 SetVelExptIsDirty()
@@ -847,7 +847,7 @@ NoOpen: 'If open is cancelled, go here
                 ' Same standard-condition scaling as the diffusion path, using the velocity
                 ' experiment's viscosity and temperature. It is skipped when the dilution values
                 ' are already at 20,w.
-                If Not WorkingDilution.ValuesAre20w Then CurrentVelExp.D20w *= CurrentVelExp.Viscosity * (273.15 + 20) / (0.010015672646030016 * (CurrentVelExp.Temperature + 273.15))
+                If Not WorkingDilution.ValuesAre20w Then CurrentVelExp.D20w *= CurrentVelExp.Viscosity * (273.15 + 20) / (Vis20Water * (CurrentVelExp.Temperature + 273.15))
                 CurrentVelExp.D020wState = CVelocityExperiment.expD020wState.expFromFit
                 CurrentVelExp.D20wState = CVelocityExperiment.expD20wState.expFromDstar
                 SetVelExptIsDirty()
