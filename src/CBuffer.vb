@@ -386,7 +386,7 @@ Friend Class CBuffer
                     ' density increments.
                     ScoBar += other_solute.Molarity * other_solute.MW
                 Next
-                OtherRho += 0.9982126161705054
+                OtherRho += Rho20Water
 
                 '''' Now estimate the density using the old Molarity and a rho estimate
                 w1 = solute.Concentration
@@ -415,7 +415,7 @@ Friend Class CBuffer
                     OtherRho += other_solute.CalcDensityIncrement(blnIsPresent, dblRhoLiq)
                     ScoBar += other_solute.Molarity * other_solute.MW
                 Next
-                OtherRho += 0.9982126161705054
+                OtherRho += Rho20Water
 
                 '''' Now estimate the density using the old Molarity and a rho estimate
                 w1 = solute.Concentration * 10 * OtherRho / solute.MW

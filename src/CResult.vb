@@ -113,13 +113,13 @@ Friend Class CResult
     Public Function ReturnSmax(MW As Double, vbar As Double) As Double
         Select Case RState
             Case Is = rsltRState.rsltTeller
-                Return MW * (1 - vbar * 0.9982126161705054) / (6.02214076E+23 * CalcFp())
+                Return MW * (1 - vbar * Rho20Water) / (6.02214076E+23 * CalcFp())
             Case Is = rsltRState.rsltVbar
-                Return MW * (1 - vbar * 0.9982126161705054) / (6.02214076E+23 * CalcFo())
+                Return MW * (1 - vbar * Rho20Water) / (6.02214076E+23 * CalcFo())
             Case Is = rsltRState.rsltUser
                 ' 1.1351...E+25 is Avogadro's number times 6π, so this is the same formula as the
                 ' branches above with Rin as the radius.
-                Return MW * (1 - vbar * 0.9982126161705054) / (1.135146790229979E+25 * mdblRin * Vis20Water)
+                Return MW * (1 - vbar * Rho20Water) / (1.135146790229979E+25 * mdblRin * Vis20Water)
             Case Is = rsltRState.rsltUnknown
                 Return 0
         End Select
@@ -274,7 +274,7 @@ Friend Class CResult
         If S20w > 0 Then
             ' Svedberg relation f = M(1 − vbar·ρ)/(N_A·s). A coefficient of 0 or less stores and
             ' returns 0 instead of dividing by it.
-            mdblF = (MW * (1 - vbar * 0.9982126161705054)) / (S20w * 6.02214076E+23)
+            mdblF = (MW * (1 - vbar * Rho20Water)) / (S20w * 6.02214076E+23)
         Else
             mdblF = 0
         End If

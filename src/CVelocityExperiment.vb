@@ -344,7 +344,7 @@ Friend Class CVelocityExperiment
     Public Sub CalcS20w()
         'Member of CVelocityExperiment
         'Calculate S20w from Sstar
-        mdblS20w = mdblS * (1 - (mdblVbar + 0.000425 * (20 - mdblTemperature)) * 0.9982126161705054) * mdblViscosity / ((1 - mdblVbar * mdblRho) * Vis20Water)
+        mdblS20w = mdblS * (1 - (mdblVbar + 0.000425 * (20 - mdblTemperature)) * Rho20Water) * mdblViscosity / ((1 - mdblVbar * mdblRho) * Vis20Water)
         ' A zero result, for example from s* = 0, leaves the previous state.
         If mdblS20w <> 0 Then menumS20wState = expS20wState.expFromSstar
     End Sub
@@ -402,7 +402,7 @@ Friend Class CVelocityExperiment
                 Exit Sub
             End If
         End If
-        mdblD20w = 0.00001 * mdblS20w * 8314461815324.0 * 293.15 / (mdblMW * (1 - (mdblVbar + 0.000425 * (20 - mdblTemperature)) * 0.9982126161705054))
+        mdblD20w = 0.00001 * mdblS20w * 8314461815324.0 * 293.15 / (mdblMW * (1 - (mdblVbar + 0.000425 * (20 - mdblTemperature)) * Rho20Water))
         ' If S20w was already extrapolated to zero concentration, the result counts as D020w.
         ' Otherwise it counts as D20w only.
         If menumS020wState = expS020wState.expFromKs Or menumS020wState = expS020wState.expUser Or menumS020wState = expS020wState.expFromFit Then
@@ -421,7 +421,7 @@ Friend Class CVelocityExperiment
         If mdblS = 0 Or mdblD = 0 Or menumSState = expSState.expUnknown Or menumDState = expSState.expUnknown Then
             menumMWState = CSample.sampMWState.sampUnknown
         ElseIf menumS020wState <> expS020wState.expUnknown And menumD020wState <> expD020wState.expUnknown Then
-            mdblMW = 0.00001 * mdblS20w * 8314461815324.0 * 293.15 / (mdblD20w * (1 - (mdblVbar + 0.000425 * (20 - mdblTemperature)) * 0.9982126161705054)) 'S20w in 10^-13 sec, D20w in 10^-13 cm^2/sec
+            mdblMW = 0.00001 * mdblS20w * 8314461815324.0 * 293.15 / (mdblD20w * (1 - (mdblVbar + 0.000425 * (20 - mdblTemperature)) * Rho20Water)) 'S20w in 10^-13 sec, D20w in 10^-13 cm^2/sec
             menumMWState = CSample.sampMWState.sampSoverDVel
         Else
             mdblMW = 0.00001 * mdblS * 8314461815324.0 * (mdblTemperature + 273.15) / (mdblD * (1 - mdblVbar * mdblRho))

@@ -74,7 +74,7 @@ Partial Module Database_module
     Friend DenaturantListIds As Long()
 
     Friend DefaultVBar As Double = 0.73
-    Friend DefaultRho As Double = 0.9982126161705054
+    Friend DefaultRho As Double = Rho20Water
     Friend DefaultVisc As Double = Vis20Water
     Friend DefaultVelTemp As Double = 20
     Friend DefaultEqTemp As Double = 20
@@ -88,7 +88,7 @@ Partial Module Database_module
     Friend DefaultpKaAmino As Double = 8.0
     Friend DefaultpKaCarboxy As Double = 3.67
     Friend DefaultDelta1 As Double = 0.3
-    Friend DefaultRhoBound As Double = 0.9982126161705054
+    Friend DefaultRhoBound As Double = Rho20Water
 
     Friend UseTellerMethod As Boolean = True
     Friend Covolume As Double = 12.4

@@ -380,7 +380,7 @@ Partial Module Database_module
         'Populate with Default densities
 
         If IsDBNull(BufferTable.Rows(rowCnt)("DensityStandard")) Then
-            buf.RhoIn = 0.9982126161705054
+            buf.RhoIn = Rho20Water
         Else
             buf.RhoIn = BufferTable.Rows(rowCnt)("DensityStandard")
         End If

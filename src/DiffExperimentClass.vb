@@ -274,7 +274,7 @@ Friend Class DiffExperimentClass
             ' CurrentVelExp and CurrentSample set; a VBar20 that makes the bracket zero divides by
             ' zero.
             mdblMWfromSandD = CurrentVelExp.S20w * 8.314461815324E+12 * 0.0029315 / (mdblD20w * (1.0 - _
-            CurrentSample.VBar20 * 0.9982126161705054))
+            CurrentSample.VBar20 * Rho20Water))
             menumMWfromSDstate = MWfromSDstate.expCalculated
         Else
             mdblMWfromSandD = 0

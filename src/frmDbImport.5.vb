@@ -2212,7 +2212,7 @@ NextExperimentRecord:
                                 ' Example: sstar 4.0, vbar 0.73, sstarT 20, vis 0.01 and rho 1.0
                                 ' give 4.0 × 0.27130 × 0.01 / (0.27 × 0.0100157) ≈ 4.013. The same
                                 ' values with sstarT 10 use a vbar of 0.73425.
-                                S20wvalue = VelExptOld.Rows(OldVelexptPrimaryKeyRecord)("sstar") * (1.0 - (VelExptOld.Rows(OldVelexptPrimaryKeyRecord)("vbar") + (0.000425 * (20.0 - VelExptOld.Rows(OldVelexptPrimaryKeyRecord)("sstarT")))) * 0.9982126161705054) * VelExptOld.Rows(OldVelexptPrimaryKeyRecord)("vis") / ((1.0 - VelExptOld.Rows(OldVelexptPrimaryKeyRecord)("vbar") * VelExptOld.Rows(OldVelexptPrimaryKeyRecord)("rho")) * Vis20Water)
+                                S20wvalue = VelExptOld.Rows(OldVelexptPrimaryKeyRecord)("sstar") * (1.0 - (VelExptOld.Rows(OldVelexptPrimaryKeyRecord)("vbar") + (0.000425 * (20.0 - VelExptOld.Rows(OldVelexptPrimaryKeyRecord)("sstarT")))) * Rho20Water) * VelExptOld.Rows(OldVelexptPrimaryKeyRecord)("vis") / ((1.0 - VelExptOld.Rows(OldVelexptPrimaryKeyRecord)("vbar") * VelExptOld.Rows(OldVelexptPrimaryKeyRecord)("rho")) * Vis20Water)
                                 ' The computed value is stored only when a current sample was
                                 ' matched and mgml is positive. The ks correction is applied only
                                 ' when that sample has a ks value. Example: 4.013 with mgml 1.0

@@ -270,8 +270,8 @@ Public Class frmExtrapolate
             If Not WorkingDilution.ValuesAre20w Then
                 ' The intercept and its sigma get the same factor, so the relative uncertainty is
                 ' kept; both lines must change together.
-                txtS020w.Value *= (1 - (VBar20 + 0.000425 * (20 - Temperature)) * 0.9982126161705054) * Viscosity / ((1 - VBar20 * Rho) * Vis20Water)
-                txtS020wSigma.Value *= (1 - (VBar20 + 0.000425 * (20 - Temperature)) * 0.9982126161705054) * Viscosity / ((1 - VBar20 * Rho) * Vis20Water)
+                txtS020w.Value *= (1 - (VBar20 + 0.000425 * (20 - Temperature)) * Rho20Water) * Viscosity / ((1 - VBar20 * Rho) * Vis20Water)
+                txtS020wSigma.Value *= (1 - (VBar20 + 0.000425 * (20 - Temperature)) * Rho20Water) * Viscosity / ((1 - VBar20 * Rho) * Vis20Water)
             End If
             txtKsSigma.Value = WorkingDilution.SigmaSlope / WorkingDilution.Intercept
             txtRMSD.Value = WorkingDilution.CalcInverseRMSD()

@@ -783,7 +783,7 @@ NoOpen: 'If open is cancelled, go here
                 ' Vbar of 0.73 becomes 0.72788. The denominator uses the uncorrected Vbar with the
                 ' experiment Rho. The factor is only applied when the fit was done on non-20,w
                 ' values.
-                If Not WorkingDilution.ValuesAre20w Then CurrentVelExp.S20w *= ((1 - (CurrentVelExp.Vbar + 0.000425 * (20 - CurrentVelExp.Temperature)) * 0.9982126161705054) * CurrentVelExp.Viscosity) / ((1 - CurrentVelExp.Vbar * CurrentVelExp.Rho) * Vis20Water)
+                If Not WorkingDilution.ValuesAre20w Then CurrentVelExp.S20w *= ((1 - (CurrentVelExp.Vbar + 0.000425 * (20 - CurrentVelExp.Temperature)) * Rho20Water) * CurrentVelExp.Viscosity) / ((1 - CurrentVelExp.Vbar * CurrentVelExp.Rho) * Vis20Water)
                 CurrentVelExp.S020wState = CVelocityExperiment.expS020wState.expFromFit
                 CurrentVelExp.S20wState = CVelocityExperiment.expS20wState.expFromSstar
                 SetVelExptIsDirty()
