@@ -113,9 +113,9 @@ Friend Class CResult
     Public Function ReturnSmax(MW As Double, vbar As Double) As Double
         Select Case RState
             Case Is = rsltRState.rsltTeller
-                Return MW * (1 - vbar * Rho20Water) / (6.02214076E+23 * CalcFp())
+                Return MW * (1 - vbar * Rho20Water) / (NA * CalcFp())
             Case Is = rsltRState.rsltVbar
-                Return MW * (1 - vbar * Rho20Water) / (6.02214076E+23 * CalcFo())
+                Return MW * (1 - vbar * Rho20Water) / (NA * CalcFo())
             Case Is = rsltRState.rsltUser
                 ' 1.1351...E+25 is Avogadro's number times 6π, so this is the same formula as the
                 ' branches above with Rin as the radius.
@@ -268,13 +268,13 @@ Friend Class CResult
     End Function
     Public Function CalcRo(MW As Double, vbar As Double) As Double
         ' Radius of an anhydrous sphere whose volume is MW·vbar/N_A.
-        mdblRo = ((3 * MW * vbar) / (4 * Pi * 6.02214076E+23)) ^ (1 / 3) : Return mdblRo
+        mdblRo = ((3 * MW * vbar) / (4 * Pi * NA)) ^ (1 / 3) : Return mdblRo
     End Function
     Public Function CalcFfromS20w(S20w, MW, vbar) As Double
         If S20w > 0 Then
             ' Svedberg relation f = M(1 − vbar·ρ)/(N_A·s). A coefficient of 0 or less stores and
             ' returns 0 instead of dividing by it.
-            mdblF = (MW * (1 - vbar * Rho20Water)) / (S20w * 6.02214076E+23)
+            mdblF = (MW * (1 - vbar * Rho20Water)) / (S20w * NA)
         Else
             mdblF = 0
         End If
@@ -458,15 +458,15 @@ Friend Class CResult
     'Note this could also depend on specified length of either the semiminor or semimajor axis; here the length of the semimajor axis is given.
     Public Sub ComputeProlateDimensions(ByRef A As Double, ByRef B As Double, ByRef volw As Double, ByRef volp As Double, aoverb As Double, delta1 As Double, MW As Double, vbar As Double)
         ' MW·vbar/N_A is a volume in cm³; 10^21 converts cm³ to nm³ (1 cm = 10^7 nm).
-        volp = (MW * vbar * 10 ^ 21) / 6.02214076E+23 ' nm^3
-        volw = (MW * delta1 * 10 ^ 21) / (6.02214076E+23 * DefaultRhoBound) ' nm^3
+        volp = (MW * vbar * 10 ^ 21) / NA ' nm^3
+        volw = (MW * delta1 * 10 ^ 21) / (NA * DefaultRhoBound) ' nm^3
         ' For a prolate ellipsoid V = 4/3·π·a·b² with b = a/p, so a³ = 3·V·p²/(4π).
         A = ((volw + volp) * aoverb * aoverb * 3 / (4 * Pi)) ^ (1 / 3)
         B = A / aoverb
     End Sub
     Public Sub ComputeOblateDimensions(ByRef A As Double, ByRef B As Double, ByRef volw As Double, ByRef volp As Double, aoverb As Double, delta1 As Double, MW As Double, vbar As Double)
-        volp = (MW * vbar * 10 ^ 21) / 6.02214076E+23 ' nm^3
-        volw = (MW * delta1 * 10 ^ 21) / (6.02214076E+23 * DefaultRhoBound) ' nm^3
+        volp = (MW * vbar * 10 ^ 21) / NA ' nm^3
+        volw = (MW * delta1 * 10 ^ 21) / (NA * DefaultRhoBound) ' nm^3
         ' For an oblate ellipsoid V = 4/3·π·a²·b with b = a/p, so a³ = 3·V·p/(4π).
         A = ((volw + volp) * aoverb * 3 / (4 * Pi)) ^ (1 / 3)
         B = A / aoverb

@@ -96,7 +96,7 @@ Partial Friend Class frmMain
                         ' Avogadro's number. The hydration shell volume is MW·δ1/(NA·ρbound) and
                         ' the dry volume is MW·vbar/NA. For example, MW 100000 with vbar 0.73
                         ' gives about 121.2 nm³ dry.
-                        CurrentResults.ComputeCylinderDimensions(a, b, 1.0E+21 * CurrentSample.MW * txtHydration.Value / (6.02214076E+23 * DefaultRhoBound), 1.0E+21 * CurrentSample.MW * Vbar20 / 6.02214076E+23, txtAoverB.Value)
+                        CurrentResults.ComputeCylinderDimensions(a, b, 1.0E+21 * CurrentSample.MW * txtHydration.Value / (NA * DefaultRhoBound), 1.0E+21 * CurrentSample.MW * Vbar20 / NA, txtAoverB.Value)
                         ' Cylinder results are shown as returned, not doubled as the ellipsoid
                         ' semi-axes are.
                         txt2a.Value = a
@@ -107,7 +107,7 @@ Partial Friend Class frmMain
                         ' The routine the rod uses with length/diameter gets the reciprocal of D/H
                         ' here. Its two outputs come back in the rod's order, so they are swapped
                         ' when shown and graphed.
-                        CurrentResults.ComputeCylinderDimensions(a, b, 1.0E+21 * CurrentSample.MW * txtHydration.Value / (6.02214076E+23 * DefaultRhoBound), 1.0E+21 * CurrentSample.MW * Vbar20 / 6.02214076E+23, 1 / txtAoverB.Value)
+                        CurrentResults.ComputeCylinderDimensions(a, b, 1.0E+21 * CurrentSample.MW * txtHydration.Value / (NA * DefaultRhoBound), 1.0E+21 * CurrentSample.MW * Vbar20 / NA, 1 / txtAoverB.Value)
                         txt2a.Value = b
                         txt2b.Value = a
                         GraphSampleShape(b, a, txtFhydOverFo.Value)
@@ -132,13 +132,13 @@ Partial Friend Class frmMain
                         GraphSampleShape(a, b, txtFhydOverFo.Value)
                     Case CResult.rsltShapeChoice.rsltRod
                         txtAoverB.Value = CurrentResults.CalcRodLoverD(txtPerrin.Value)
-                        CurrentResults.ComputeCylinderDimensions(a, b, 1.0E+21 * CurrentSample.MW * txtHydration.Value / (6.02214076E+23 * DefaultRhoBound), 1.0E+21 * CurrentSample.MW * Vbar20 / 6.02214076E+23, txtAoverB.Value)
+                        CurrentResults.ComputeCylinderDimensions(a, b, 1.0E+21 * CurrentSample.MW * txtHydration.Value / (NA * DefaultRhoBound), 1.0E+21 * CurrentSample.MW * Vbar20 / NA, txtAoverB.Value)
                         txt2a.Value = a
                         txt2b.Value = b
                         GraphSampleShape(a, b, txtFhydOverFo.Value)
                     Case CResult.rsltShapeChoice.rsltDisk
                         txtAoverB.Value = CurrentResults.CalcDiskDoverH(txtPerrin.Value)
-                        CurrentResults.ComputeCylinderDimensions(a, b, 1.0E+21 * CurrentSample.MW * txtHydration.Value / (6.02214076E+23 * DefaultRhoBound), 1.0E+21 * CurrentSample.MW * Vbar20 / 6.02214076E+23, 1 / txtAoverB.Value)
+                        CurrentResults.ComputeCylinderDimensions(a, b, 1.0E+21 * CurrentSample.MW * txtHydration.Value / (NA * DefaultRhoBound), 1.0E+21 * CurrentSample.MW * Vbar20 / NA, 1 / txtAoverB.Value)
                         txt2a.Value = b
                         txt2b.Value = a
                         GraphSampleShape(b, a, txtFhydOverFo.Value)
@@ -163,13 +163,13 @@ Partial Friend Class frmMain
                         GraphSampleShape(a, b, txtFhydOverFo.Value)
                     Case CResult.rsltShapeChoice.rsltRod
                         txtAoverB.Value = CurrentResults.CalcRodLoverD(txtPerrin.Value)
-                        CurrentResults.ComputeCylinderDimensions(a, b, 1.0E+21 * CurrentSample.MW * txtHydration.Value / (6.02214076E+23 * DefaultRhoBound), 1.0E+21 * CurrentSample.MW * Vbar20 / 6.02214076E+23, txtAoverB.Value)
+                        CurrentResults.ComputeCylinderDimensions(a, b, 1.0E+21 * CurrentSample.MW * txtHydration.Value / (NA * DefaultRhoBound), 1.0E+21 * CurrentSample.MW * Vbar20 / NA, txtAoverB.Value)
                         txt2a.Value = a
                         txt2b.Value = b
                         GraphSampleShape(a, b, txtFhydOverFo.Value)
                     Case CResult.rsltShapeChoice.rsltDisk
                         txtAoverB.Value = CurrentResults.CalcDiskDoverH(txtPerrin.Value)
-                        CurrentResults.ComputeCylinderDimensions(a, b, 1.0E+21 * CurrentSample.MW * txtHydration.Value / (6.02214076E+23 * DefaultRhoBound), 1.0E+21 * CurrentSample.MW * Vbar20 / 6.02214076E+23, 1 / txtAoverB.Value)
+                        CurrentResults.ComputeCylinderDimensions(a, b, 1.0E+21 * CurrentSample.MW * txtHydration.Value / (NA * DefaultRhoBound), 1.0E+21 * CurrentSample.MW * Vbar20 / NA, 1 / txtAoverB.Value)
                         txt2a.Value = b
                         txt2b.Value = a
                         GraphSampleShape(b, a, txtFhydOverFo.Value)
@@ -220,7 +220,7 @@ Partial Friend Class frmMain
                 CurrentResults.Delta1 = txtHydration.Value
                 txtFhydOverFo.Value = CurrentResults.CalcFhydOverFo(txtHydration.Value, Vbar20)
                 txtPerrin.Value = txtFoverF0.Value / txtFhydOverFo.Value
-                CurrentResults.ComputeCylinderDimensions(a, b, 1.0E+21 * CurrentSample.MW * txtHydration.Value / (6.02214076E+23 * DefaultRhoBound), 1.0E+21 * CurrentSample.MW * Vbar20 / 6.02214076E+23, txtAoverB.Value)
+                CurrentResults.ComputeCylinderDimensions(a, b, 1.0E+21 * CurrentSample.MW * txtHydration.Value / (NA * DefaultRhoBound), 1.0E+21 * CurrentSample.MW * Vbar20 / NA, txtAoverB.Value)
                 txt2a.Value = a
                 txt2b.Value = b
                 GraphSampleShape(a, b, txtFhydOverFo.Value)
@@ -236,7 +236,7 @@ Partial Friend Class frmMain
                 CurrentResults.Delta1 = txtHydration.Value
                 txtFhydOverFo.Value = CurrentResults.CalcFhydOverFo(txtHydration.Value, Vbar20)
                 txtPerrin.Value = txtFoverF0.Value / txtFhydOverFo.Value
-                CurrentResults.ComputeCylinderDimensions(a, b, 1.0E+21 * CurrentSample.MW * txtHydration.Value / (6.02214076E+23 * DefaultRhoBound), 1.0E+21 * CurrentSample.MW * Vbar20 / 6.02214076E+23, 1 / txtAoverB.Value)
+                CurrentResults.ComputeCylinderDimensions(a, b, 1.0E+21 * CurrentSample.MW * txtHydration.Value / (NA * DefaultRhoBound), 1.0E+21 * CurrentSample.MW * Vbar20 / NA, 1 / txtAoverB.Value)
                 txt2a.Value = b
                 txt2b.Value = a
                 GraphSampleShape(b, a, txtFhydOverFo.Value)
@@ -265,13 +265,13 @@ Partial Friend Class frmMain
                         GraphSampleShape(a, b, 1#)
                     Case CResult.rsltShapeChoice.rsltRod
                         txtAoverB.Value = CurrentResults.CalcRodLoverD(txtFoverF0.Value)
-                        CurrentResults.ComputeCylinderDimensions(a, b, 1.0E+21 * CurrentSample.MW * txtHydration.Value / (6.02214076E+23 * DefaultRhoBound), 1.0E+21 * CurrentSample.MW * Vbar20 / 6.02214076E+23, txtAoverB.Value)
+                        CurrentResults.ComputeCylinderDimensions(a, b, 1.0E+21 * CurrentSample.MW * txtHydration.Value / (NA * DefaultRhoBound), 1.0E+21 * CurrentSample.MW * Vbar20 / NA, txtAoverB.Value)
                         txt2a.Value = a
                         txt2b.Value = b
                         GraphSampleShape(a, b, 1#)
                     Case CResult.rsltShapeChoice.rsltDisk
                         txtAoverB.Value = CurrentResults.CalcDiskDoverH(txtFoverF0.Value)
-                        CurrentResults.ComputeCylinderDimensions(a, b, 1.0E+21 * CurrentSample.MW * txtHydration.Value / (6.02214076E+23 * DefaultRhoBound), 1.0E+21 * CurrentSample.MW * Vbar20 / 6.02214076E+23, 1 / txtAoverB.Value)
+                        CurrentResults.ComputeCylinderDimensions(a, b, 1.0E+21 * CurrentSample.MW * txtHydration.Value / (NA * DefaultRhoBound), 1.0E+21 * CurrentSample.MW * Vbar20 / NA, 1 / txtAoverB.Value)
                         txt2a.Value = b
                         txt2b.Value = a
                         GraphSampleShape(b, a, 1#)
