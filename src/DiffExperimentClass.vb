@@ -273,7 +273,7 @@ Friend Class DiffExperimentClass
             ' Svedberg relation: MW is proportional to S20w / (D20w * (1 - VBar20 * rho)). Needs
             ' CurrentVelExp and CurrentSample set; a VBar20 that makes the bracket zero divides by
             ' zero.
-            mdblMWfromSandD = CurrentVelExp.S20w * 8.314461815324E+12 * 0.0029315 / (mdblD20w * (1.0 - _
+            mdblMWfromSandD = CurrentVelExp.S20w * R * 0.0029315 / (mdblD20w * (1.0 - _
             CurrentSample.VBar20 * Rho20Water))
             menumMWfromSDstate = MWfromSDstate.expCalculated
         Else
