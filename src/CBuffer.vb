@@ -552,8 +552,8 @@ Friend Class CBuffer
         Dim termtwo As Double
         ' tau and epsilon divide by zero at 319.85 C and -41.15 C, so tempc must stay between
         ' those values.
-        tau = 10.0 / (593.0 - tempc - 273.15)
-        Dim epsilon As Double = 10.0 / (tempc + 273.15 - 232.0)
+        tau = 10.0 / (593.0 - tempc - DegKelvin)
+        Dim epsilon As Double = 10.0 / (tempc + DegKelvin - 232.0)
         termone = 0.0193763157 + 6744.58446 * tau ^ 4 + -222521.604 * tau ^ 5 + 100231247.0 * tau ^ 7 + -1635521180.0# * tau ^ 8 + 8322996580.0# * tau ^ 9
 
         termone += 0.00578545292 * epsilon + -0.0153195665 * epsilon ^ 2 + 0.0311337859 * epsilon ^ 3 _
@@ -580,7 +580,7 @@ Friend Class CBuffer
     Public Function ViscTWater(ByVal tempc As Double) As Double
         '''' Using the Iapws formulation for Water viscosity, pg 4 of 9.
         '''' For tempc below 370   
-        Dim rho_bar As Double = (tempc + 273.15) / 300.0
+        Dim rho_bar As Double = (tempc + DegKelvin) / 300.0
         Return concprecision * (280.68 * rho_bar ^ -1.9 + 511.45 * rho_bar ^ -7.7 + 61.131 * rho_bar ^ -19.6 + 0.45903 * rho_bar ^ -40)
 
     End Function
@@ -671,7 +671,7 @@ Friend Class CBuffer
         Dim TK As Double
         ' TK is absolute temperature relative to 273.15 K, lbar is the wavelength relative to 589,
         ' and RhoBar is the water density from RhoTwater.
-        TK = (273.15 + tempC) / 273.15
+        TK = (DegKelvin + tempC) / DegKelvin
         Dim RhoBar As Double
         RhoBar = RhoTwater(tempC)
         Dim lbar As Double
@@ -688,7 +688,7 @@ Friend Class CBuffer
     End Function
 
     Public Function RIofD2O(ByVal tempC As Double, ByVal lambda As Double) As Double
-        Dim dblTempK As Double = tempC + 273.15
+        Dim dblTempK As Double = tempC + DegKelvin
         Dim dblN As Double
         '''' Note that this equation gives RI of D2O at R.T. only
         dblN = 1.0244 + 3329.2 / (lambda * lambda) + 0.0026048 * dblTempK
@@ -704,7 +704,7 @@ Friend Class CBuffer
         ' nonzero. The refractivity is then scaled from 288.15 K inversely with absolute temperature.
         lbar = 1000 / lambda
         RIT20 = 0.00000001 * (5792105 / (238.0185 - lbar * lbar) + 167917 / (57.362 - lbar * lbar))
-        Return 1.0 + RIT20 * (273.15 + 15) / (tempC + 273.15)
+        Return 1.0 + RIT20 * (DegKelvin + 15) / (tempC + DegKelvin)
     End Function
 
     Public Function CalculateRIAtT(ByVal RI20 As Double, ByVal tempC As Double, ByVal lambda As Double) As Double

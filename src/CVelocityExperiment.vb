@@ -366,7 +366,7 @@ Friend Class CVelocityExperiment
     Public Sub CalcD20w()
         'Element of CVelocityExperiment
         'Calculates D20w from Dstar
-        mdblD20w = mdblD * mdblViscosity * 293.15 / (Vis20Water * (mdblTemperature + 273.15))
+        mdblD20w = mdblD * mdblViscosity * 293.15 / (Vis20Water * (mdblTemperature + DegKelvin))
         If mdblD20w <> 0 Then menumD20wState = expD20wState.expFromDstar
     End Sub
     ''' <summary>
@@ -386,7 +386,7 @@ Friend Class CVelocityExperiment
     Public Sub CalcDfromSandM()
         'Element of CVelocityExperiment
         'calculates D from S and M
-        mdblD = mdblS * 8314461815324.0 * (mdblTemperature + 273.15) / (mdblMW * (1 - mdblVbar * mdblRho)) 'in units of 10^-13 cm^2/s
+        mdblD = mdblS * 8314461815324.0 * (mdblTemperature + DegKelvin) / (mdblMW * (1 - mdblVbar * mdblRho)) 'in units of 10^-13 cm^2/s
         menumDState = expSState.expCalculated
     End Sub
     Public Sub CalcD20wFromS20wAndM()
@@ -424,7 +424,7 @@ Friend Class CVelocityExperiment
             mdblMW = 0.00001 * mdblS20w * 8314461815324.0 * 293.15 / (mdblD20w * (1 - (mdblVbar + 0.000425 * (20 - mdblTemperature)) * Rho20Water)) 'S20w in 10^-13 sec, D20w in 10^-13 cm^2/sec
             menumMWState = CSample.sampMWState.sampSoverDVel
         Else
-            mdblMW = 0.00001 * mdblS * 8314461815324.0 * (mdblTemperature + 273.15) / (mdblD * (1 - mdblVbar * mdblRho))
+            mdblMW = 0.00001 * mdblS * 8314461815324.0 * (mdblTemperature + DegKelvin) / (mdblD * (1 - mdblVbar * mdblRho))
             menumMWState = CSample.sampMWState.sampSoverDVel
         End If
     End Sub
@@ -440,7 +440,7 @@ Friend Class CVelocityExperiment
             mdblMb = 0.00001 * mdblS20w * 8314461815324.0 * 293.15 / mdblD20w 'S20w in 10^-13 sec, D20w in 10^-13 cm^2/sec
             menumMbState = expSState.expCalculated
         Else
-            mdblMb = 0.00001 * mdblS * 8314461815324.0 * (mdblTemperature + 273.15) / mdblD
+            mdblMb = 0.00001 * mdblS * 8314461815324.0 * (mdblTemperature + DegKelvin) / mdblD
             menumMbState = expSState.expCalculated
         End If
     End Sub

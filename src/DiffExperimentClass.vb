@@ -214,7 +214,7 @@ Friend Class DiffExperimentClass
     Public Sub CalcD20w()
         ' D20w = Dstar * Viscosity * 293.15 / (constant * (T + 273.15)). At T = 20, with Viscosity
         ' equal to that constant, D20w equals Dstar. The state changes only for a positive result.
-        mdblD20w = mdblDstar * mdblViscosity * 293.15 / (Vis20Water * (mdblT + 273.15))
+        mdblD20w = mdblDstar * mdblViscosity * 293.15 / (Vis20Water * (mdblT + DegKelvin))
         If mdblD20w > 0 Then menumD20wState = expD20wState.expFromDstar
     End Sub
     Public Sub CalcD020w()
@@ -240,7 +240,7 @@ Friend Class DiffExperimentClass
             ' Dstar comes from the user radius at the experiment's temperature and viscosity: it
             ' is proportional to absolute temperature and inversely proportional to radius and
             ' viscosity.
-            mdblDstar = 1.380649E-16 * (mdblT + 273.15) / (18.84955592153876 * mdblRstokes * mdblViscosity)
+            mdblDstar = 1.380649E-16 * (mdblT + DegKelvin) / (18.84955592153876 * mdblRstokes * mdblViscosity)
             If menumD020wState = CVelocityExperiment.expD020wState.expFromKD And mdblConcentration > 0.0 And Me.menumkDstate <> CSample.sampKDState.sampDefault Then
                 ' If D20w was extrapolated to zero concentration, the kD factor is put back so
                 ' Dstar refers to the measured concentration.

@@ -254,8 +254,8 @@ Public Class frmExtrapolate
                 ' Scales by Viscosity and by 293.15 K over the run temperature in K. At 20 °C the
                 ' temperature ratio is 1, and if Viscosity also equals the constant the value is
                 ' unchanged.
-                txtS020w.Value *= Viscosity * 293.15 / (Vis20Water * (Temperature + 273.15))
-                txtS020wSigma.Value *= Viscosity * 293.15 / (Vis20Water * (Temperature + 273.15))
+                txtS020w.Value *= Viscosity * 293.15 / (Vis20Water * (Temperature + DegKelvin))
+                txtS020wSigma.Value *= Viscosity * 293.15 / (Vis20Water * (Temperature + DegKelvin))
             End If
             txtKsSigma.Value = WorkingDilution.SigmaSlope / WorkingDilution.Intercept
             txtRMSD.Value = WorkingDilution.RMSD

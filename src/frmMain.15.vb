@@ -669,7 +669,7 @@ NoOpen: 'If open is cancelled, go here
                 ' to the constant and by 293.15 over the experiment temperature in kelvin. At 20
                 ' °C, with viscosity equal to the constant, the factor is 1. At 25 °C it is
                 ' viscosity / constant times 293.15 / 298.15.
-                If Not WorkingDilution.ValuesAre20w Then CurrentDiffExp.D20w *= CurrentDiffExp.Viscosity * (273.15 + 20) / (Vis20Water * (CurrentDiffExp.Temperature + 273.15))
+                If Not WorkingDilution.ValuesAre20w Then CurrentDiffExp.D20w *= CurrentDiffExp.Viscosity * (DegKelvin + 20) / (Vis20Water * (CurrentDiffExp.Temperature + DegKelvin))
                 CurrentDiffExp.D020wState = CVelocityExperiment.expD020wState.expFromFit
                 CurrentDiffExp.D20wState = DiffExperimentClass.expD20wState.expFromDstar
                 SetDiffExptIsDirty()
@@ -847,7 +847,7 @@ NoOpen: 'If open is cancelled, go here
                 ' Same standard-condition scaling as the diffusion path, using the velocity
                 ' experiment's viscosity and temperature. It is skipped when the dilution values
                 ' are already at 20,w.
-                If Not WorkingDilution.ValuesAre20w Then CurrentVelExp.D20w *= CurrentVelExp.Viscosity * (273.15 + 20) / (Vis20Water * (CurrentVelExp.Temperature + 273.15))
+                If Not WorkingDilution.ValuesAre20w Then CurrentVelExp.D20w *= CurrentVelExp.Viscosity * (DegKelvin + 20) / (Vis20Water * (CurrentVelExp.Temperature + DegKelvin))
                 CurrentVelExp.D020wState = CVelocityExperiment.expD020wState.expFromFit
                 CurrentVelExp.D20wState = CVelocityExperiment.expD20wState.expFromDstar
                 SetVelExptIsDirty()
