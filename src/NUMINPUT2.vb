@@ -110,11 +110,7 @@ Module NUMINPUT2
 
         temp2 = tb.Text
 
-        If tb.SelectionLength > 0 Then
-            curpos = tb.SelectionStart
-        Else
-            curpos = tb.SelectionStart
-        End If
+        curpos = tb.SelectionStart
 
         ePos = FindE(tb.Text)
 
