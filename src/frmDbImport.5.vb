@@ -1666,6 +1666,10 @@ NextBufferComposition:
                     Dim ImportPairedExperiment As Boolean = False
                     Dim ImportEqExperiment As Boolean = False
                     Dim ImportPair As Boolean = False
+                    ' The id of this old row's velocity experiment, new or matched, and the velocity
+                    ' row made for it, if one was.
+                    Dim PairVelID As Long = 0
+                    Dim PairVelRow As DataRow = Nothing
                     Dim VelName As String = ""
                     Dim EquilName As String = ""
                     Dim VelDate As DateTime = Now()
@@ -1725,6 +1729,7 @@ NextBufferComposition:
                         ' part. The equilibrium part below still runs for the same old row.
                         If CompoundFound = True Then
                             OldRow("Imported") = True
+                            PairVelID = VelExptTable.Rows(i)("id")
                             rtbLog.AppendTextLine("Velocity experiment '" & VelName & " dated " & FormatDateTime(VelDate, DateFormat.ShortDate) & "' exists in the current database and therefore will not be imported.")
                             GoTo SkipVel
                         End If
@@ -1871,13 +1876,16 @@ NextBufferComposition:
                             NewRow("buffer_id") = VelocBufferKey
                         End If
                         ' Set to the current NewIDeq, which the equilibrium branch below assigns
-                        ' to the row it creates.
+                        ' to the row it creates, or replaces with the id of the stored experiment it
+                        ' matches.
                         If ImportPair Then NewRow("equil_expt_id") = NewIDeq
 
                         NewRow("active") = 1
                         NewRow("modified") = Now()
                         NewRow("ID") = NewID
                         VelExptTable.Rows.Add(NewRow)
+                        PairVelID = NewID
+                        PairVelRow = NewRow
                         OldRow("Imported") = True
                         rtbLog.AppendBoldTextLine("Velocity experiment '" & VelName & " dated " & FormatDateTime(VelDate, DateFormat.ShortDate) & "' does not exist in the current database and therefore will be imported.")
                         NewID = NewID + 1
@@ -1900,6 +1908,7 @@ SkipVel:
 
                         If CompoundFound = True Then
                             OldRow("Imported") = True
+                            If Not PairVelRow Is Nothing Then PairVelRow("equil_expt_id") = EqExptTable.Rows(i)("id")
                             rtbLog.AppendTextLine("Equilibrium experiment '" & EquilName & " dated " & FormatDateTime(EquilDate, DateFormat.ShortDate) & "' exists in the current database and therefore will not be imported.")
                             GoTo SkipEq
                         End If
@@ -1999,9 +2008,9 @@ SkipVel:
                             ' has dimensions (1, 2).
                             ReDim Preserve delayedLinks(1, i_eqn_delayed_link)
                             delayedLinks(0, i_eqn_delayed_link) = NewIDeq
-                            ' NewID was already incremented after the velocity row was added, so
-                            ' NewID - 1 is the id the velocity branch gave to its last new row.
-                            delayedLinks(1, i_eqn_delayed_link) = NewID - 1
+                            ' The velocity branch set PairVelID to the id it gave this pair's
+                            ' velocity row, or to the stored experiment that row matched.
+                            delayedLinks(1, i_eqn_delayed_link) = PairVelID
                             i_eqn_delayed_link += 1
                         End If
                         NewRow("active") = 1
@@ -2354,10 +2363,11 @@ NextResult:
             MsgBox("Error: " & ex.Message & "during database import, aborting...", MsgBoxStyle.Exclamation, TheProgram)
             rtbLog.SelectionIndent = 0
 
-            ' TA is Nothing until the sample or buffer step starts its transactions. Writes made
+            ' TA is Nothing until the sample or buffer step starts its transactions, and its
+            ' Connection is Nothing once that step has committed or rolled them back. Writes made
             ' outside TA, such as physical constants, solutes, experiments, results and defaults,
             ' are not undone by this rollback.
-            If Not TA Is Nothing Then
+            If Not TA Is Nothing AndAlso Not TA.Connection Is Nothing Then
                 TA.Rollback()
                 TA.Dispose()
                 TA_old.Rollback()

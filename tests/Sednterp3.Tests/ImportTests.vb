@@ -74,7 +74,7 @@ Public Class ImportTests
     ''' sets the options and presses Start; every box the import shows is answered as a user would.
     ''' Returns the log and the texts of the boxes.
     ''' </summary>
-    Private Shared Function RunImport(menu As ToolStripMenuItem, source As String, iniPath As String, setOptions As Action(Of frmDbImport)) As Tuple(Of String, List(Of String))
+    Private Shared Function RunImport(menu As ToolStripMenuItem, source As String, iniPath As String, setOptions As Action(Of frmDbImport), Optional boxAnswer As DialogResult = DialogResult.No) As Tuple(Of String, List(Of String))
         Dim log As String = ""
         Dim said As New List(Of String)
         Dim answer As Action(Of Form) =
@@ -92,7 +92,7 @@ Public Class ImportTests
                     f.Controls.OfType(Of TextBox).First().Text = "95.21"
                     DirectCast(f.AcceptButton, Button).PerformClick()
                 Else
-                    f.DialogResult = DialogResult.No ' message boxes; "Is the solute a liquid?" No
+                    f.DialogResult = boxAnswer ' message boxes; "Is the solute a liquid?" No
                 End If
             End Sub
         Answering(Sub(f)
@@ -196,6 +196,19 @@ Public Class ImportTests
             Assert.Equal(results, Number("SELECT COUNT(*) FROM Results"))
             Assert.Equal(1.0, Number("SELECT COUNT(*) FROM VelocExperiment WHERE name = 'Old pair (velocity)' AND Sample_ID IS NOT NULL AND Buffer_ID IS NULL"))
             Assert.Equal(1.0, Number("SELECT COUNT(*) FROM EquilExperiment WHERE name = 'Old pair (equilibrium)' AND Sample_ID IS NOT NULL AND Buffer_ID IS NULL"))
+
+            ' A third run on two old pairs, each with one half matching a stored experiment (answered
+            ' Yes): the new half is linked to its own pair's stored half. An empty old defaults table
+            ' then ends the import with its error message, after the committed sample step.
+            Scalar("UPDATE VelocExperiment SET name = 'Other pair (velocity)' WHERE name = 'Old pair (velocity)'")
+            ReadDatabaseAgain()
+            TestDatabase.Execute(source, "UPDATE Experiment SET Imported = 0; CREATE TEMP TABLE t AS SELECT * FROM Experiment; UPDATE t SET id = 10, name = 'Other pair'; INSERT INTO Experiment SELECT * FROM t; DELETE FROM defaults;")
+            Dim third = RunImport(main.mnuImportV2Database, source, "", Sub(import)
+                                                                            import.chkMoveDefaults.Checked = True
+                                                                        End Sub, DialogResult.Yes)
+            Assert.Contains("Aborting further database import due to error...", third.Item1)
+            Assert.Equal(Number("SELECT id FROM EquilExperiment WHERE name = 'Old pair (equilibrium)'"), Number("SELECT equil_expt_id FROM VelocExperiment WHERE name = 'Old pair (velocity)'"))
+            Assert.Equal(Number("SELECT id FROM VelocExperiment WHERE name = 'Other pair (velocity)'"), Number("SELECT veloc_expt_id FROM EquilExperiment WHERE name = 'Other pair (equilibrium)'"))
         Finally
             RestoreDefaults(defaults)
         End Try
