@@ -582,6 +582,8 @@ Partial Friend Class frmMain
         Dim usingLinkedId As Long
         Dim blnEqIDNotFound As Boolean, blnDifIDNotFound As Boolean, blnDimerDiffNotFound As Boolean
         Dim NotUsedG As CVelocityExperiment
+        ' As in the diffusion handler: no selection means nothing to load.
+        If inList.SelectedIndex = -1 Then Exit Sub
         usingLinkedId = VelExpListIds(inList.SelectedIndex)
         LoadVelocityExperimentByID(usingLinkedId, blnEqIDNotFound, blnDifIDNotFound, NotUsedG)
         'load or create a new equilibrium experiment
@@ -722,9 +724,9 @@ Partial Friend Class frmMain
             If CurrentDiffExp.D_DilutionSeriesID <> CurrentDDilution.ID Then
                 LoadDilutionByID(CurrentDiffExp.D_DilutionSeriesID, CurrentDDilution)
             End If
-            sDilutionLoadedByLink = True
+            DDilutionLoadedByLink = True
         Else
-            sDilutionLoadedByLink = False
+            DDilutionLoadedByLink = False
         End If
         'need to change this to load sample, toggle isdirty off
         'need to check if anything else needs to be done here  initializations
