@@ -241,9 +241,9 @@ Public Class MyRichTextBox
         nextfs = InStr(nextps, crbtext, "\")
         If nextfs < nextbs Then nextbs = nextfs
         nextval = factor * Val(Mid(crbtext, nextps, nextbs - nextps))
-        Mid(crbtext, nextps, nextbs - nextps) = Format(nextval, "")
+        crbtext = Mid(crbtext, 1, nextps - 1) & Format(nextval, "") & Mid(crbtext, nextbs)
         ' The next search starts after this number, so each \cellx is scaled once.
-        nextps = nextbs
+        nextps = nextps + Len(Format(nextval, ""))
 
         GoTo Getbetween
 
