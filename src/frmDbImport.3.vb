@@ -1787,6 +1787,10 @@ SkipOldExtinctionEntry:
                 Dim EqIDs(,) As Long = Nothing
                 Dim EqIDCounter As Integer = 0
                 Dim blnSplitNames As Boolean
+                ' The id of the record's velocity experiment, new or matched, and the velocity row
+                ' made for it, if one was.
+                Dim PairVelID As Long
+                Dim PairVelRow As DataRow
                 Dim blnUseVelsigma, blnUseVelsstar As Boolean
                 Dim strNewVelName, strNewEqName As String
                 Dim NewVelTempDate, NewEqTempDate As Date
@@ -1802,6 +1806,8 @@ SkipOldExtinctionEntry:
                         blnUseVelsstar = False
                         blnUseVelsigma = False
                         blnSplitNames = False
+                        PairVelID = 0
+                        PairVelRow = Nothing
                         strNewVelName = ""
                         strNewEqName = ""
                         ' These Now() values are always replaced by one of the two branches
@@ -1862,6 +1868,7 @@ SkipOldExtinctionEntry:
                                 'for now just skip trying to update older experiment records
                                 'but mark the imported remains true, so that future reimports will also just skip them
                                 currentrow("Imported") = True
+                                PairVelID = VelExptTable.Rows(i)("id")
                                 rtbLog.AppendTextLine("Velocity experiment '" & strNewVelName & " dated " & FormatDateTime(NewVelTempDate, DateFormat.ShortDate) & "' exists in the current database and therefore will not be imported.")
                             Else 'need to import the data from the old record
 
@@ -1979,6 +1986,7 @@ SkipOldExtinctionEntry:
                                 ' if this is an experiment from which both a linked sigma and sstar value were used 
                                 ' to make corresponding velocity and equilibrium experiments then add in
                                 ' the eqid of the corresponding Equilibrium experiment from the Equilibrium experiment table
+                                ' (replaced below by the id of the stored experiment it matches, if it does)
                                 If blnSplitNames Then CurrentTableRow("equil_expt_id") = eqid
 
                                 CurrentTableRow("active") = 1
@@ -1989,6 +1997,8 @@ SkipOldExtinctionEntry:
 
                                 ' add the current row to the current database
                                 VelExptTable.Rows.Add(CurrentTableRow)
+                                PairVelID = id
+                                PairVelRow = CurrentTableRow
 
                                 ' mark the imported record as imported
                                 currentrow("Imported") = True
@@ -2020,6 +2030,7 @@ SkipOldExtinctionEntry:
                                 'for now just skip trying to update older experiment records
                                 'but mark the imported remains true, so that future reimports will also just skip them
                                 currentrow("Imported") = True
+                                If Not PairVelRow Is Nothing Then PairVelRow("equil_expt_id") = EqExptTable.Rows(i)("id")
                                 rtbLog.AppendTextLine("Equilibrium experiment '" & strNewEqName & " dated " & FormatDateTime(NewEqTempDate, DateFormat.ShortDate) & "' exists in the current database and therefore will not be imported.")
                             Else 'need to import the data from the old record
 
@@ -2092,11 +2103,9 @@ SkipOldExtinctionEntry:
                                     ' EqIDs(x, 1).
                                     ReDim Preserve EqIDs(1, EqIDCounter)
                                     EqIDs(0, EqIDCounter) = eqid
-                                    ' id was advanced right after the velocity row of this
-                                    ' same old record was added above. So id - 1 is that
-                                    ' velocity row's key whenever the velocity half of a split
-                                    ' record was imported in this pass.
-                                    EqIDs(1, EqIDCounter) = id - 1
+                                    ' PairVelID is the key of this same old record's velocity
+                                    ' row, added above or matched with a stored experiment.
+                                    EqIDs(1, EqIDCounter) = PairVelID
                                     EqIDCounter = EqIDCounter + 1
                                 End If
 

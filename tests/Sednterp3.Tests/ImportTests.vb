@@ -149,6 +149,15 @@ Public Class ImportTests
             ' The old tyrosine spectrum is stored under the name the program looks up, once.
             Assert.Equal(1.0, Number("SELECT COUNT(*) FROM Extinction WHERE nm = 280 AND name IN ('Tyrosine', 'TYR')"))
             Assert.Equal(1.0, Number("SELECT COUNT(*) FROM Extinction WHERE nm = 280 AND name = 'Tyrosine'"))
+
+            ' Two old pairs, each with one half stored here under its name and date: the new half is
+            ' linked to its own pair's stored half.
+            Scalar("UPDATE VelocExperiment SET name = 'Other run (velocity)' WHERE name = 'Both runs (velocity)'")
+            ReadDatabaseAgain()
+            TestDatabase.Execute(Path.Combine(folder, "sednterp.mdb"), "UPDATE Experiment SET Imported = 0; CREATE TEMP TABLE t AS SELECT * FROM Experiment; UPDATE t SET ID = 2, name = 'Other run'; INSERT INTO Experiment SELECT * FROM t;")
+            RunImport(main.mnuImportV1Database, folder, ini, Sub(import) import.chkIgnore.Checked = True)
+            Assert.Equal(Number("SELECT id FROM EquilExperiment WHERE name = 'Both runs (equilibrium)'"), Number("SELECT equil_expt_id FROM VelocExperiment WHERE name = 'Both runs (velocity)'"))
+            Assert.Equal(Number("SELECT id FROM VelocExperiment WHERE name = 'Other run (velocity)'"), Number("SELECT veloc_expt_id FROM EquilExperiment WHERE name = 'Other run (equilibrium)'"))
         Finally
             RestoreDefaults(defaults)
         End Try
