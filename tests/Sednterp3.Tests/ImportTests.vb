@@ -92,7 +92,7 @@ Public Class ImportTests
                     f.Controls.OfType(Of TextBox).First().Text = "95.21"
                     DirectCast(f.AcceptButton, Button).PerformClick()
                 Else
-                    f.DialogResult = boxAnswer ' message boxes; "Is the solute a liquid?" No
+                    f.DialogResult = boxAnswer ' message boxes; No unless a test asks otherwise ("Is the solute a liquid?" No)
                 End If
             End Sub
         Answering(Sub(f)
